@@ -1,0 +1,28 @@
+[System.Diagnostics.DebuggerNonUserCodeAttribute]
+internal sealed class ImageResources {
+    private static System.Resources.ResourceManager resourceManager;
+    private static System.Globalization.CultureInfo resourceCulture;
+    internal ImageResources() {
+    }
+    internal static System.Resources.ResourceManager GetResourceManager() {
+        if (object.ReferenceEquals(resourceManager, null)) {
+            System.Resources.ResourceManager manager = new System.Resources.ResourceManager(StringTable.GetString(1078647778), typeof(ImageResources).Assembly);
+            resourceManager = manager;
+        }
+        return resourceManager;
+    }
+    internal static System.Globalization.CultureInfo GetResourceCulture() {
+        return resourceCulture;
+    }
+    internal static void SetResourceCulture(System.Globalization.CultureInfo value) {
+        resourceCulture = value;
+    }
+    internal static System.Drawing.Bitmap GetBitmapResource1() {
+        object resource = GetResourceManager().GetObject(StringTable.GetString(1078647756), resourceCulture);
+        return (System.Drawing.Bitmap)resource;
+    }
+    internal static System.Drawing.Bitmap GetBitmapResource2() {
+        object resource = GetResourceManager().GetObject(StringTable.GetString(1078647612), resourceCulture);
+        return (System.Drawing.Bitmap)resource;
+    }
+}

@@ -1,0 +1,519 @@
+using System;
+using System.Drawing;
+using EvreRex.ToolBar;
+
+/// <summary>
+/// Draws shapes through GDI+ when possible and falls back to System.Drawing when forceManaged or
+/// GdiPlusHost.ek is set. The GDI+ token is static and shared by all instances.
+/// </summary>
+internal sealed class ShapeRenderer : IDisposable {
+    private static GdiPlusStartupOutput startupOutput;
+    private SmoothingMode smoothingMode;
+    private bool disposed;
+    public ShapeRenderer() {
+        // With forceManaged set, GDI+ is never started, so the native paths must not run in that
+        // state.
+        if (forceManaged) {
+            return;
+        }
+        // The token is static, so only the first instance starts GDI+; later instances reuse it.
+        if (gdiPlusToken == IntPtr.Zero) {
+            GdiPlusHost.en(out gdiPlusToken, new GdiPlusStartupInput(), out startupOutput);
+        }
+    }
+    internal static bool forceManaged = false;
+    private static IntPtr gdiPlusToken = IntPtr.Zero;
+    /// <summary>
+    /// Shutting down clears the shared token for every instance; the next native draw restarts GDI+
+    /// through EnsureGdiPlus.
+    /// </summary>
+    public void ShutdownGdiPlus() {
+        if (forceManaged) {
+            return;
+        }
+        if (gdiPlusToken != IntPtr.Zero) {
+            GdiPlusHost.eo(gdiPlusToken);
+            gdiPlusToken = IntPtr.Zero;
+        }
+    }
+    public void Dispose() {
+        ReleaseResources(true);
+        GC.SuppressFinalize((object)this);
+    }
+    public void DrawCircle(Graphics graphics, Color color, Rectangle bounds, float width) {
+        if (forceManaged || GdiPlusHost.ek) {
+            DrawCircleManaged(graphics, color, bounds, width);
+            return;
+        }
+        DrawCircleNative(graphics, color, bounds, width);
+    }
+    public void DrawEllipseOutline(Graphics graphics, Color color, Rectangle bounds, float width) {
+        if (forceManaged || GdiPlusHost.ek) {
+            using (Pen pen = new Pen(color, width)) {
+                graphics.DrawEllipse(pen, bounds);
+            }
+        } else {
+            DrawEllipseNative(graphics, color, bounds, width);
+        }
+    }
+    public void DrawLine(Graphics graphics, Color color, float x1, float y1, float x2, float y2, float width) {
+        if (forceManaged || GdiPlusHost.ek) {
+            using (Pen pen = new Pen(color, width)) {
+                // The managed path truncates float coordinates to int, so 2.9 becomes 2. The
+                // native path truncates the same way.
+                graphics.DrawLine(pen, (int)x1, (int)y1, (int)x2, (int)y2);
+            }
+        } else {
+            DrawLineNative(graphics, color, x1, y1, x2, y2, width);
+        }
+    }
+    public void DrawPolyline(Graphics graphics, Point[] points, Color color, float width) {
+        if (forceManaged || GdiPlusHost.ek) {
+            DrawPolylineManaged(graphics, points, color, width);
+            return;
+        }
+        DrawPolylineNative(graphics, points, color, width);
+    }
+    public void DrawRoundedRectangle(Graphics graphics, Rectangle bounds, float radius, Color color, float width) {
+        if (forceManaged || GdiPlusHost.ek) {
+            DrawRoundedRectangleManaged(graphics, bounds, radius, color, width);
+            return;
+        }
+        DrawRoundedRectangleNative(graphics, bounds, radius, color, width);
+    }
+    /// <summary>
+    /// Despite the name, the native path draws a circle: FillGradientCircleNative clips bounds to a
+    /// square on the shorter side.
+    /// </summary>
+    public void FillGradientRectangleInk(Graphics graphics, Rectangle bounds, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        if (forceManaged || GdiPlusHost.ek) {
+            InkRenderHelper.ams(graphics, bounds, fill, borderColor, borderWidth, direction);
+            return;
+        }
+        FillGradientCircleNative(graphics, bounds, fill, borderColor, borderWidth, direction);
+    }
+    public void FillEllipse(Graphics graphics, Color color, Rectangle bounds) {
+        if (forceManaged || GdiPlusHost.ek) {
+            using (SolidBrush brush = new SolidBrush(color)) {
+                graphics.FillEllipse(brush, bounds);
+            }
+        } else {
+            FillEllipseNative(graphics, color, bounds);
+        }
+    }
+    public void FillPolygon(Graphics graphics, Color color, Point[] points) {
+        if (forceManaged || GdiPlusHost.ek) {
+            using (SolidBrush brush = new SolidBrush(color)) {
+                graphics.FillPolygon(brush, points);
+            }
+        } else {
+            IntPtr hdc = graphics.GetHdc();
+            using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
+                NativePointF[] nativePoints = new NativePointF[points.Length];
+                for (int index = 0; index < points.Length; index++) {
+                    nativePoints[index] = new NativePointF((float)points[index].X, (float)points[index].Y);
+                }
+                nativeGraphics.tb(smoothingMode);
+                using (NativeSolidBrush brush = new NativeSolidBrush(color)) {
+                    nativeGraphics.qy(brush, nativePoints);
+                }
+            }
+            graphics.ReleaseHdc(hdc);
+        }
+    }
+    public void FillGradientCapsule(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        if (forceManaged || GdiPlusHost.ek) {
+            FillGradientCapsuleManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+            return;
+        }
+        FillGradientCapsuleNative(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+    }
+    public void FillGradientRoundedBox(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        if (forceManaged || GdiPlusHost.ek) {
+            FillGradientRoundedBoxManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+            return;
+        }
+        FillGradientRoundedBoxNative(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+    }
+    public void FillGradientRounded(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        if (forceManaged || GdiPlusHost.ek) {
+            FillGradientRoundedManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+            return;
+        }
+        FillGradientRoundedNative(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+    }
+    public void FillGradientRoundedDefault(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor) {
+        FillGradientRounded(graphics, bounds, radius, fill, borderColor, 1f, GradientFillDirection.TopToBottom);
+    }
+    public void FillGradientRoundedLarge(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        if (forceManaged || GdiPlusHost.ek) {
+            FillGradientRoundedLargeManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+            return;
+        }
+        FillGradientRoundedLargeNative(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+    }
+    public void FillGradientRoundedLargeDefault(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor) {
+        FillGradientRoundedLarge(graphics, bounds, radius, fill, borderColor, 1f, GradientFillDirection.TopToBottom);
+    }
+    public void FillGradientRectangle(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        if (forceManaged || GdiPlusHost.ek) {
+            FillGradientRectangleManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+            return;
+        }
+        FillGradientRectangleNative(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
+    }
+    /// <summary>
+    /// This is ignored while GdiPlusHost.ek is set, so the stored mode keeps its previous value.
+    /// The mode only affects native paths that apply the field.
+    /// </summary>
+    public void SetSmoothingMode(SmoothingMode mode) {
+        if (GdiPlusHost.ek) {
+            return;
+        }
+        smoothingMode = mode;
+    }
+    /// <summary>
+    /// Builds stops at 0, 50 and 100 percent. Color2 and Color3 are added only when not empty, and
+    /// both use position 50, so with both present two stops share the midpoint. Color4 is always
+    /// the end stop.
+    /// </summary>
+    private GradientDefinition CreateGradient(InkColor fill, GradientFillDirection direction) {
+        GradientDefinition gradient = new GradientDefinition();
+        gradient.cw = direction;
+        gradient.cx(new GradientStop(0, fill.Color1));
+        Color secondColor = fill.Color2;
+        if (!secondColor.Equals((object)Color.Empty)) {
+            gradient.cx(new GradientStop(50, fill.Color2));
+        }
+        if (!fill.Color3.Equals((object)Color.Empty)) {
+            gradient.cx(new GradientStop(50, fill.Color3));
+        }
+        gradient.cx(new GradientStop(100, fill.Color4));
+        return gradient;
+    }
+    private void DrawLineNative(Graphics graphics, Color color, float x1, float y1, float x2, float y2, float width) {
+        EnsureGdiPlus();
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
+            nativeGraphics.tb(smoothingMode);
+            using (NativePen pen = new NativePen(color, width)) {
+                nativeGraphics.pk(pen, new NativePoint((int)x1, (int)y1), new NativePoint((int)x2, (int)y2));
+            }
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    private void DrawPolylineNative(Graphics graphics, Point[] points, Color color, float width) {
+        EnsureGdiPlus();
+        NativePointF[] nativePoints = new NativePointF[points.Length];
+        int index;
+        for (index = 0; index < points.Length; index++) {
+            nativePoints[index].apo = points[index].X;
+            nativePoints[index].app = points[index].Y;
+        }
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
+            nativeGraphics.tb(smoothingMode);
+            using (NativePen pen = new NativePen(color, width)) {
+                nativeGraphics.pp(pen, nativePoints);
+            }
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    private void DrawPolylineManaged(Graphics graphics, Point[] points, Color color, float width) {
+        using (Pen pen = new Pen(color, width)) {
+            graphics.DrawLines(pen, points);
+        }
+    }
+    /// <summary>
+    /// Fills and outlines a shape rounded on the left corners. The radius is capped at half the
+    /// width; integer division means width 15 caps at 7.
+    /// </summary>
+    private void FillGradientRoundedNative(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        EnsureGdiPlus();
+        RectangleF boundsF = (RectangleF)bounds;
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
+            // Saves the current smoothing mode so it can be restored before the context is
+            // released; the fill itself is drawn with default smoothing.
+            SmoothingMode previousMode = nativeGraphics.sr();
+            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
+            GradientDefinition gradient = CreateGradient(fill, direction);
+            float cornerRadius = radius;
+            if (radius > bounds.Width / 2) {
+                cornerRadius = (float)(bounds.Width / 2);
+            }
+            nativeGraphics.rn(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, RoundedShapeKind.LeftCorners, cornerRadius);
+            NativePen pen;
+            // A Transparent border skips the outline completely. On Windows CE only, the outline
+            // is antialiased while the fill is not.
+            if (!Color.Transparent.Equals((object)borderColor)) {
+                if (Environment.OSVersion.Platform == PlatformID.WinCE) {
+                    nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                }
+                pen = new NativePen(borderColor, borderWidth);
+                try {
+                    nativeGraphics.qi(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, RoundedShapeKind.LeftCorners, cornerRadius);
+                } finally {
+                    if (pen != null) {
+                        ((IDisposable)pen).Dispose();
+                    }
+                }
+            }
+            nativeGraphics.tb(previousMode);
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    /// <summary>
+    /// The radius is truncated to int for the managed helper, so 4.7 draws as 4.
+    /// </summary>
+    private void FillGradientRoundedManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        InkRenderHelper.InkRoundStyle style = InkRenderHelper.InkRoundStyle.LeftCorners;
+        InkRenderHelper.ami(graphics, bounds, (int)radius, style, fill, borderColor, borderWidth, direction);
+    }
+    private void FillGradientRoundedLargeNative(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        EnsureGdiPlus();
+        RectangleF boundsF = (RectangleF)bounds;
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
+            SmoothingMode previousMode = nativeGraphics.sr();
+            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
+            GradientDefinition gradient = CreateGradient(fill, direction);
+            float cornerRadius = radius;
+            if (radius > bounds.Width / 2) {
+                cornerRadius = (float)(bounds.Width / 2);
+            }
+            nativeGraphics.rn(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, RoundedShapeKind.RightCorners, cornerRadius);
+            NativePen pen;
+            if (!Color.Transparent.Equals((object)borderColor)) {
+                if (Environment.OSVersion.Platform == PlatformID.WinCE) {
+                    nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                }
+                pen = new NativePen(borderColor, borderWidth);
+                try {
+                    nativeGraphics.qi(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, RoundedShapeKind.RightCorners, cornerRadius);
+                } finally {
+                    if (pen != null) {
+                        ((IDisposable)pen).Dispose();
+                    }
+                }
+            }
+            nativeGraphics.tb(previousMode);
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    private void FillGradientRoundedLargeManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        InkRenderHelper.InkRoundStyle style = InkRenderHelper.InkRoundStyle.RightCorners;
+        InkRenderHelper.ami(graphics, bounds, (int)radius, style, fill, borderColor, borderWidth, direction);
+    }
+    /// <summary>
+    /// Bottom-corner variant. Unlike the others, the radius is not capped here, and the managed
+    /// path always uses a border width of 1.
+    /// </summary>
+    private void FillGradientRoundedBoxNative(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        EnsureGdiPlus();
+        RectangleF boundsF = (RectangleF)bounds;
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
+            SmoothingMode previousMode = nativeGraphics.sr();
+            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
+            GradientDefinition gradient = CreateGradient(fill, direction);
+            nativeGraphics.rn(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, RoundedShapeKind.BottomCorners, radius);
+            NativePen pen;
+            if (!Color.Transparent.Equals((object)borderColor)) {
+                if (Environment.OSVersion.Platform == PlatformID.WinCE) {
+                    nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                }
+                pen = new NativePen(borderColor, borderWidth);
+                try {
+                    nativeGraphics.qi(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, RoundedShapeKind.BottomCorners, radius);
+                } finally {
+                    if (pen != null) {
+                        ((IDisposable)pen).Dispose();
+                    }
+                }
+            }
+            nativeGraphics.tb(previousMode);
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    private void FillGradientRoundedBoxManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        InkRenderHelper.InkRoundStyle style = InkRenderHelper.InkRoundStyle.BottomCorners;
+        InkRenderHelper.ami(graphics, bounds, (int)radius, style, fill, borderColor, 1f, direction);
+    }
+    /// <summary>
+    /// Top-corner variant. The radius is capped at half the height instead of the width, e.g.
+    /// height 20 gives a maximum of 10.
+    /// </summary>
+    private void FillGradientCapsuleNative(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        EnsureGdiPlus();
+        RectangleF boundsF = (RectangleF)bounds;
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
+            SmoothingMode previousMode = nativeGraphics.sr();
+            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
+            GradientDefinition gradient = CreateGradient(fill, direction);
+            float cornerRadius = radius;
+            if (radius > bounds.Height / 2) {
+                cornerRadius = (float)(bounds.Height / 2);
+            }
+            nativeGraphics.rn(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, RoundedShapeKind.TopCorners, cornerRadius);
+            NativePen pen;
+            if (!Color.Transparent.Equals((object)borderColor)) {
+                if (Environment.OSVersion.Platform == PlatformID.WinCE) {
+                    nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                }
+                pen = new NativePen(borderColor, borderWidth);
+                try {
+                    nativeGraphics.qi(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, RoundedShapeKind.TopCorners, cornerRadius);
+                } finally {
+                    if (pen != null) {
+                        ((IDisposable)pen).Dispose();
+                    }
+                }
+            }
+            nativeGraphics.tb(previousMode);
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    private void FillGradientCapsuleManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        InkRenderHelper.InkRoundStyle style = InkRenderHelper.InkRoundStyle.TopCorners;
+        InkRenderHelper.ami(graphics, bounds, (int)radius, style, fill, borderColor, 1f, direction);
+    }
+    /// <summary>
+    /// Lazily starts GDI+ before native drawing in case ShutdownGdiPlus or disposal cleared the
+    /// shared token.
+    /// </summary>
+    private void EnsureGdiPlus() {
+        if (forceManaged || GdiPlusHost.ek) {
+            return;
+        }
+        if (gdiPlusToken == IntPtr.Zero) {
+            GdiPlusHost.en(out gdiPlusToken, new GdiPlusStartupInput(), out startupOutput);
+        }
+    }
+    /// <summary>
+    /// Fully rounded rectangle. Antialiasing on Windows CE is switched on before the border check,
+    /// so it applies even when no border is drawn; the saved mode is restored afterwards.
+    /// </summary>
+    private void FillGradientRectangleNative(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        EnsureGdiPlus();
+        RectangleF boundsF = (RectangleF)bounds;
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
+            SmoothingMode previousMode = nativeGraphics.sr();
+            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
+            GradientDefinition gradient = CreateGradient(fill, direction);
+            nativeGraphics.rl(gradient, boundsF, radius);
+            if (Environment.OSVersion.Platform == PlatformID.WinCE) {
+                nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+            }
+            NativePen pen;
+            if (!Color.Transparent.Equals((object)borderColor)) {
+                pen = new NativePen(borderColor, borderWidth);
+                try {
+                    nativeGraphics.qh(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, radius);
+                } finally {
+                    if (pen != null) {
+                        ((IDisposable)pen).Dispose();
+                    }
+                }
+            }
+            nativeGraphics.tb(previousMode);
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    private void FillGradientRectangleManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        InkRenderHelper.amh(graphics, bounds, (int)radius, fill, borderColor, borderWidth, direction);
+    }
+    private void DrawRoundedRectangleNative(Graphics graphics, Rectangle bounds, float radius, Color color, float width) {
+        EnsureGdiPlus();
+        RectangleF boundsF = (RectangleF)bounds;
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
+            nativeGraphics.tb(smoothingMode);
+            using (NativePen pen = new NativePen(color, width)) {
+                nativeGraphics.qh(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, radius);
+            }
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    private void DrawRoundedRectangleManaged(Graphics graphics, Rectangle bounds, float radius, Color color, float width) {
+        InkRenderHelper.ame(graphics, bounds, (int)radius, color, width);
+    }
+    private void DrawEllipseNative(Graphics graphics, Color color, Rectangle bounds, float width) {
+        EnsureGdiPlus();
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
+            using (NativePen pen = new NativePen(color, width)) {
+                nativeGraphics.ot(pen, bounds.X, bounds.Y, bounds.Width, bounds.Height);
+            }
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    private void FillEllipseNative(Graphics graphics, Color color, Rectangle bounds) {
+        EnsureGdiPlus();
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
+            using (NativeSolidBrush brush = new NativeSolidBrush(color)) {
+                nativeGraphics.qq(brush, bounds.X, bounds.Y, bounds.Width, bounds.Height);
+            }
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    /// <summary>
+    /// Draws a circle whose diameter is the shorter side, anchored at the top-left of bounds, so
+    /// any extra length is left empty on the right or bottom.
+    /// </summary>
+    private void DrawCircleNative(Graphics graphics, Color color, Rectangle bounds, float width) {
+        EnsureGdiPlus();
+        IntPtr hdc = graphics.GetHdc();
+        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
+            nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+            using (NativePen pen = new NativePen(color, width)) {
+                if (bounds.Height <= bounds.Width) {
+                    nativeGraphics.ov(pen, bounds.X, bounds.Y, bounds.Height);
+                } else {
+                    nativeGraphics.ov(pen, bounds.X, bounds.Y, bounds.Width);
+                }
+            }
+        }
+        graphics.ReleaseHdc(hdc);
+    }
+    /// <summary>
+    /// Copies bounds, then shrinks the longer side to match the shorter one; e.g. 30x20 becomes
+    /// 20x20.
+    /// </summary>
+    private void DrawCircleManaged(Graphics graphics, Color color, Rectangle bounds, float width) {
+        Rectangle square = new Rectangle(bounds.X, bounds.Y, bounds.Width, bounds.Height);
+        if (bounds.Height <= bounds.Width) {
+            square.Width = square.Height;
+        } else {
+            square.Height = square.Width;
+        }
+        using (Pen pen = new Pen(color, width)) {
+            graphics.DrawEllipse(pen, square);
+        }
+    }
+    /// <summary>
+    /// A radius of half the side turns the rounded square into a circle; an odd side like 21 gives
+    /// radius 10.
+    /// </summary>
+    private void FillGradientCircleNative(Graphics graphics, Rectangle bounds, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
+        if (bounds.Height <= bounds.Width) {
+            FillGradientRectangleNative(graphics, new Rectangle(bounds.X, bounds.Y, bounds.Height, bounds.Height), bounds.Height / 2, fill, borderColor, borderWidth, direction);
+            return;
+        }
+        FillGradientRectangleNative(graphics, new Rectangle(bounds.X, bounds.Y, bounds.Width, bounds.Width), bounds.Width / 2, fill, borderColor, borderWidth, direction);
+    }
+    /// <summary>
+    /// Shuts down the shared GDI+ token even when other instances still exist; later native draws
+    /// restart it. The disposing flag is unused.
+    /// </summary>
+    protected void ReleaseResources(bool disposing) {
+        if (!disposed && !forceManaged && gdiPlusToken != IntPtr.Zero) {
+            GdiPlusHost.eo(gdiPlusToken);
+            gdiPlusToken = IntPtr.Zero;
+        }
+        disposed = true;
+    }
+}

@@ -1,0 +1,52 @@
+Partial Class ApplicationSettings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtBinReceiptPickGangPrefix As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents txtBinReceiptTruckCOmpanyPrefix As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents txtBinReceiptDocketPrefix As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel22 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents chkNoBinLotValidation As System.Windows.Forms.CheckBox
+    Friend WithEvents btnGetMasterdata As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel18 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel9 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents chkExtraLogging As System.Windows.Forms.CheckBox
+    Friend WithEvents lblAutoLogoutTime As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtAutoLogoutTime As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel23 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents chkAutoLogout As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlSettings3 As EvreRex.TransparentControls.TPanel
+    Friend WithEvents TLabel24 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents chkTimeSync As System.Windows.Forms.CheckBox
+    Friend WithEvents TLabel35 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents btnBack3 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnNext3 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnGetBinTransferMasterdata As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel26 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel27 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel28 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents cmbBinTransferTruckCo As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents cmbSiteToLoadout As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents cmbSiteToTransfer As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents TLabel25 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel29 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtCCQCPinPrefix As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel30 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents chkUsePalletInformationScreen As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlSettings4 As EvreRex.TransparentControls.TPanel
+    Friend WithEvents btnEmptyBinTransferMasterdata As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel33 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel34 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents cmbEmptyBinTruckCo As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents cmbEmptyBinBinType As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents TLabel36 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel38 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents btnBack4 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnNext4 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnGetBinAuditMasterdata As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnPurgeAllMAsterdata As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TPanel1 As EvreRex.TransparentControls.TPanel
+    Friend WithEvents TVistaButton3 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TVistaButton4 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel31 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel32 As EvreRex.TransparentControls.TLabel
+End Class

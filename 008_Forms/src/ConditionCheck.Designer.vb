@@ -1,0 +1,55 @@
+Partial Class ConditionCheck
+    Inherits EvreRex.TransparentControls.TForm
+
+    Friend WithEvents pnlSource As EvreRex.TransparentControls.TPanel
+    Friend WithEvents TLabel5 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtSourcePallet As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel2 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents btnNext1 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnClose1 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents pnlDefects As EvreRex.TransparentControls.TPanel
+    Friend WithEvents btnNext2 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents pnlSummary As EvreRex.TransparentControls.TPanel
+    Friend WithEvents pnlDonor As EvreRex.TransparentControls.TPanel
+    Friend WithEvents btnBack2 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnNew1 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnPass As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnFail As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel1 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents btnBack4 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel4 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel6 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtDonorPallet As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel15 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents cmbMarket As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents TLabel7 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblMaterialString1 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents grdSourcePalletLines As System.Windows.Forms.DataGrid
+    Friend WithEvents lblPackRun As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel9 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel11 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel12 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents grdDonorPalletLines As System.Windows.Forms.DataGrid
+    Friend WithEvents TLabel13 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents grdDefects As System.Windows.Forms.DataGrid
+    Friend WithEvents lblMaterialString4 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtDefectQuantity As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents cmbDefect As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents btnAddDefect As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel14 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel17 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents btnDefectRemove As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents cmbSampleSize As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents TLabel10 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel8 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel16 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtReference As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents btnBack3 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnNext3 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnSend As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents lstSummary As OpenNETCF.Windows.Forms.ListBox2
+    Friend WithEvents TLabel3 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents cmbQCUser As EvreRex.ComboBox.RoundComboBox
+    Friend WithEvents TLabel18 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel19 As EvreRex.TransparentControls.TLabel
+End Class

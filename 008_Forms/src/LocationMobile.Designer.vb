@@ -1,0 +1,65 @@
+Partial Class Location
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlLocate As EvreRex.TransparentControls.TPanel
+    Friend WithEvents TLabel2 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtRoom As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel1 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel6 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtItem As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel5 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtHeight As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel4 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtColumn As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents TLabel3 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtRow As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents btnSave As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnClose1 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnNext1 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents pnlView As EvreRex.TransparentControls.TPanel
+    Friend WithEvents TLabel11 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents tlBatchedLocations As EvreRex.TouchList
+    Friend WithEvents TLabel15 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents btnDelete As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnBack3 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnSend As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents lblLocationMode As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel7 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel8 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblBatchedCount As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblValidation As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel13 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents pnlBatched As EvreRex.TransparentControls.TPanel
+    Friend WithEvents tlSiteLocations As EvreRex.TouchList
+    Friend WithEvents btnBack4 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnClose4 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel16 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel14 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents btnGetLocations As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents lbl2 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lbl1 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents btnNext3 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents lblBatchedRows As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblBatchedRooms As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblBatched As EvreRex.TransparentControls.TLabel
+    Friend WithEvents pnlPalletInfo As EvreRex.TransparentControls.TPanel
+    Friend WithEvents btnNext2 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents btnBack2 As EvreRex.TransparentControls.TVistaButton
+    Friend WithEvents TLabel17 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtPalletInfoScan As EvreRex.RoundTextBox.RoundTextBox
+    Friend WithEvents lblLOPriority As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel9 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblClass As EvreRex.TransparentControls.TLabel
+    Friend WithEvents txtScanFocus As System.Windows.Forms.TextBox
+    Friend WithEvents TLabel12 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblLocation As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblMatIndicator As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel18 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblOrderNumber As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel19 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblPreloadStatus As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel20 As EvreRex.TransparentControls.TLabel
+    Friend WithEvents lblPalletStatus As EvreRex.TransparentControls.TLabel
+    Friend WithEvents TLabel22 As EvreRex.TransparentControls.TLabel
+
+End Class

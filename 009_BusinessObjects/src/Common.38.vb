@@ -1,0 +1,17 @@
+Partial Public Module Common
+    Public Function UpdateBinTemperature(ByVal szBinNumber As String, ByVal szTemperature As String, ByVal szDatabaseConnectionString As String, ByRef szErrorMessage As String) As Boolean
+        Dim objAccessMyData As DataAccess.AccessMyData = Nothing
+        Dim szSQL As String = "UPDATE Bin SET Temperature = '" & Replace(szTemperature, "'", "''") & "' WHERE BinNumber ='" & Replace(szBinNumber, "'", "''") & "'"
+
+        Try
+            objAccessMyData = New DataAccess.AccessMyData(szDatabaseConnectionString)
+            If Not objAccessMyData.ExecuteNonQuery(szSQL, szErrorMessage) Then Return False
+            Return True
+        Catch ex As Exception
+            szErrorMessage = "DeleteBin :" & ex.Message
+        Finally
+            objAccessMyData.Dispose()
+        End Try
+
+    End Function
+End Module
