@@ -51,8 +51,8 @@ Public Class AccessMyData
         Try
 
             ' Paths start at the device root. The SQLite interop library is copied there from the
-            ' install folder if it is not already present.
-            If Not File.Exists("\SQLite.Interop.066.DLL") Then
+            ' install folder, when the install folder has it and it is not already present.
+            If Not File.Exists("\SQLite.Interop.066.DLL") AndAlso File.Exists("\Program Files\TelroVikMobile\SQLite.Interop.066.DLL") Then
                 File.Copy("\Program Files\TelroVikMobile\SQLite.Interop.066.DLL", "\SQLite.Interop.066.DLL")
             End If
 
@@ -373,6 +373,7 @@ Public Class AccessMyData
                 cmd.CommandText = "CREATE TABLE " & szTablename & " " & szSQL
                 cmd.ExecuteScalar()
             End If
+            drResult.Close()
             Return True
         Catch ex As Exception
             szErrorMessage = "TableExists :" & ex.Message
