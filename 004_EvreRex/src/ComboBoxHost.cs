@@ -46,7 +46,7 @@ internal sealed class ComboBoxHost : UserControl
         // recently constructed host.
         ComboBoxList.scaleFactor = GetScaleFactor();
         rowStyles = new ComboRowCollection(this);
-        rowStyles.AddChangedHandler(new EvreRex.ComboBox.ItemChangedEventHandler(OnRowStyleChanged));
+        rowStyles.AddChangedHandler(new ItemChangedEventHandler(OnRowStyleChanged));
         CreateDefaultRowStyles();
         CreateList();
     }
@@ -583,7 +583,7 @@ internal sealed class ComboBoxHost : UserControl
         borderText.SetFont((GetTextFont() == null) ? new Font(StringTable.GetString(1078647451), 8f, FontStyle.Regular) : GetTextFont());
         borderText.SetTextColor(Color.DimGray);
         borderText.SetText(StringTable.GetString(1078646969));
-        borderRow.GetLayout().awr(borderText);
+        borderRow.GetLayout().AddItem(borderText);
         borderRow.SetCaption(StringTable.GetString(1078646952));
         borderRow.SetHeightFactor(25);
         ComboRow plainRow = new ComboRow();
@@ -593,7 +593,7 @@ internal sealed class ComboBoxHost : UserControl
         plainText.SetFont((GetTextFont() == null) ? new Font(StringTable.GetString(1078647451), 8f, FontStyle.Regular) : GetTextFont());
         plainText.SetTextColor(Color.White);
         plainText.SetText(StringTable.GetString(1078646913));
-        plainRow.GetLayout().awr(plainText);
+        plainRow.GetLayout().AddItem(plainText);
         plainRow.SetCaption(StringTable.GetString(1078647032));
         plainRow.SetHeightFactor(25);
         rowStyles.AddRow(borderRow);
@@ -750,7 +750,7 @@ internal sealed class ComboBoxHost : UserControl
             }
             for (int count = rowStyles.GetRow(styleIndex).GetLayout().Count, i = 0; i < count; i++)
             {
-                RowItemBase template = rowStyles.GetRow(styleIndex).GetLayout().awn(i);
+                RowItemBase template = rowStyles.GetRow(styleIndex).GetLayout().GetItem(i);
                 RequestRowItem(out RowItemBase2 rowItem, index, template, true);
                 // The application must supply an item for every template. A null item is an error.
                 if (rowItem == null)
@@ -775,7 +775,7 @@ internal sealed class ComboBoxHost : UserControl
             }
             for (int count = rowStyles.GetRow(styleIndex).GetLayout().Count, i = 0; i < count; i++)
             {
-                RowItemBase template = rowStyles.GetRow(styleIndex).GetLayout().awn(i);
+                RowItemBase template = rowStyles.GetRow(styleIndex).GetLayout().GetItem(i);
                 RequestRowItem(out RowItemBase2 rowItem, index, template, false);
                 if (rowItem == null)
                 {

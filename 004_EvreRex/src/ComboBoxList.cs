@@ -691,6 +691,11 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		}
 	}
 
+	public void Reset()
+	{
+		this.ResetScroll();
+	}
+
 	public void FinishFlick()
 	{
 		this.HandleFlick(FlickPhase.FlickFinished);
@@ -1328,7 +1333,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 						Debugger.Break();
 						return;
 					}
-					rowItemRectangle.__na4659069256128f1a9f9debb(g, rowItemRectangle2, offset);
+					rowItemRectangle.PaintAt(g, rowItemRectangle2, offset);
 				}
 			}
 		}

@@ -18,11 +18,27 @@ internal sealed class ImageResources {
         resourceCulture = value;
     }
     internal static System.Drawing.Bitmap GetBitmapResource1() {
-        object resource = GetResourceManager().GetObject(StringTable.GetString(1078647756), resourceCulture);
+        object resource = GetObject(StringTable.GetString(1078647756));
         return (System.Drawing.Bitmap)resource;
     }
     internal static System.Drawing.Bitmap GetBitmapResource2() {
-        object resource = GetResourceManager().GetObject(StringTable.GetString(1078647612), resourceCulture);
+        object resource = GetObject(StringTable.GetString(1078647612));
         return (System.Drawing.Bitmap)resource;
+    }
+    private static System.Drawing.Bitmap placeholder;
+    /// <summary>
+    /// The image resources are not part of this source; while they are missing a blank 16x16
+    /// placeholder stands in for each.
+    /// </summary>
+    private static object GetObject(string name) {
+        try {
+            return GetResourceManager().GetObject(name, resourceCulture);
+        }
+        catch (System.Resources.MissingManifestResourceException) {
+            if (placeholder == null) {
+                placeholder = new System.Drawing.Bitmap(16, 16);
+            }
+            return placeholder;
+        }
     }
 }

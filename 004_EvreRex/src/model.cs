@@ -314,27 +314,6 @@ internal class RowItemBase : IDisposable
 		FillBackground(graphics, area);
 	}
 }
-internal struct NativeHandle2
-{
-	internal nint Handle;
-
-	public static implicit operator nint(NativeHandle2 nativeHandle)
-	{
-		return nativeHandle.Handle;
-	}
-}
-internal sealed class ColorStop
-{
-	public int Offset;
-
-	public Color Color;
-
-	public ColorStop(int offset, Color color)
-	{
-		Offset = offset;
-		Color = color;
-	}
-}
 /// <summary>
 /// Holds an image collection and raises Changed only when the whole collection is replaced. Adding
 /// or removing entries raises nothing here.

@@ -25,6 +25,10 @@ namespace EvreRex.ComboBox
 	{
 		ByMouse = 0,
 		ByKeyboard = 1,
-		Unknown = 2
+		Unknown = 2,
+		/// <summary>
+		/// The press that picks a row: a tap (stylus or mouse).
+		/// </summary>
+		KeyPress = ByMouse
 	}
 }

@@ -1,5 +1,6 @@
 using System;
 using System.Drawing;
+using System.Drawing.Drawing2D;
 
 namespace EvreRex.ComboBox {
     /// <summary>
@@ -10,7 +11,10 @@ namespace EvreRex.ComboBox {
         public enum FillDirection
         {
             LeftToRight = 0,
-            TopToBottom = 1
+            TopToBottom = 1,
+            Vertical = TopToBottom,
+            TopDown = TopToBottom,
+            ForwardDiagonal = 2
         }
 
         public GradientFill()
@@ -24,6 +28,17 @@ namespace EvreRex.ComboBox {
         public static bool Fill (Graphics gr, Rectangle rc, 
             Color startColor, Color endColor, FillDirection fillDir)
         {
+            // Off Windows CE the gradient is drawn with a managed brush; gdi32 has no GradientFill there.
+            if (Environment.OSVersion.Platform != PlatformID.WinCE)
+            {
+                if (rc.Width > 0 && rc.Height > 0)
+                {
+                    using (LinearGradientBrush brush = new LinearGradientBrush(rc, startColor, endColor, (LinearGradientMode)fillDir))
+                        gr.FillRectangle(brush, rc);
+                }
+                return true;
+            }
+
             NativeGradient.TriVertex[]  tvt = new NativeGradient.TriVertex[2];
 
             tvt[0] = new NativeGradient.TriVertex(rc.X, rc.Y, startColor);

@@ -435,7 +435,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 			dropDownList.SetSelection(dropDownList.ScrollOffset(), false, SelectionType.Unknown);
 			base.Invalidate();
 			dropDownList.Rows().Clear();
-			dropDownList.ati();
+			dropDownList.Redraw();
 			// The drop-down size depends on the item count, so it is recomputed last.
 			dropDownList.Size = GetDropDownSize();
 		}
@@ -473,7 +473,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
 					if (IsExpanded)
 					{
-						dropDownList.ati();
+						dropDownList.Redraw();
 					}
 
 					if (dataManager == null & items != null)
@@ -615,11 +615,11 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 				fontInList = value;
 			}
 			//Up
-			TextRowItem2 textItem = normalRows.GetLayout().awn(0) as TextRowItem2;
+			TextRowItem2 textItem = normalRows.GetLayout().GetItem(0) as TextRowItem2;
 			if ((textItem != null))
 				textItem.SetFont(fontInList);
 			//down
-			textItem = selectedRows.GetLayout().awn(0) as TextRowItem2;
+			textItem = selectedRows.GetLayout().GetItem(0) as TextRowItem2;
 			if ((textItem != null))
 				textItem.SetFont(fontInList);
 			Invalidate();
@@ -778,8 +778,8 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		    }
 		};
 
-		// Only keyboard selection in the list commits the row and closes the list. Other selection
-		// kinds are ignored here.
+		// Only a tap on a row commits it and closes the list. Arrow keys only move the cursor; Enter
+		// commits through the list's Scrolled event (OnListScrolled).
 		dropDownList.AddSelectionChanged(new SelectedIndexChangedEventHandler((sender, args) =>
 		{
 		    if (args.Selection == SelectionType.KeyPress)
@@ -794,8 +794,8 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		dropDownList.AddRefreshed(new System.EventHandler(OnListRefreshed));
 		dropDownList.AllRowsCount(0);
 
-		normalRows = dropDownList.RowStyles2().rp(0);
-		selectedRows = dropDownList.RowStyles2().rp(1);
+		normalRows = dropDownList.RowStyles2().GetRow(0);
+		selectedRows = dropDownList.RowStyles2().GetRow(1);
 	}
 
 	private void OnListRefreshed(object sender, System.EventArgs e)
@@ -1530,8 +1530,8 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
 		// The row styles edited on this control are copied back into the list every time it opens,
 		// so changes made while the list was closed take effect.
-		dropDownList.RowStyles2().rq(0, normalRows);
-		dropDownList.RowStyles2().rq(1, selectedRows);
+		dropDownList.RowStyles2().SetRow(0, normalRows);
+		dropDownList.RowStyles2().SetRow(1, selectedRows);
 
 		if ((dropDownList.Parent == null))
 		{

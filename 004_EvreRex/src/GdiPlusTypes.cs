@@ -1,0 +1,130 @@
+using System;
+using System.Runtime.InteropServices;
+
+// Value types of the GDI+ flat API used by GdiPlusNative, DeviceGraphics, NativePen and the brushes.
+// Shared source: 006_ToolBar links this file.
+
+/// <summary>
+/// Status returned by every GDI+ flat-API call (GpStatus).
+/// </summary>
+internal enum GdiStatus
+{
+	Ok = 0,
+	GenericError = 1,
+	InvalidParameter = 2,
+	OutOfMemory = 3,
+	ObjectBusy = 4,
+	InsufficientBuffer = 5,
+	NotImplemented = 6,
+	Win32Error = 7,
+	WrongState = 8,
+	Aborted = 9,
+	FileNotFound = 10,
+	ValueOverflow = 11,
+	AccessDenied = 12,
+	UnknownImageFormat = 13,
+	FontFamilyNotFound = 14,
+	FontStyleNotFound = 15,
+	NotTrueTypeFont = 16,
+	UnsupportedGdiplusVersion = 17,
+	GdiplusNotInitialized = 18,
+	PropertyNotFound = 19,
+	PropertyNotSupported = 20
+}
+
+[StructLayout(LayoutKind.Sequential)]
+internal sealed class GdiplusStartupInput
+{
+	public int GdiplusVersion = 1;
+	public IntPtr DebugEventCallback;
+	public bool SuppressBackgroundThread;
+	public bool SuppressExternalCodecs;
+}
+
+internal struct NativePointF
+{
+	public float X;
+	public float Y;
+
+	public NativePointF(float x, float y)
+	{
+		X = x;
+		Y = y;
+	}
+}
+
+/// <summary>
+/// Smoothing mode handed to GdipSetSmoothingMode; each name stands for a GDI+ SmoothingMode value.
+/// </summary>
+internal enum DrawMode
+{
+	None = 3,
+	AntiAlias = 4,
+	TopToBottom = 2,
+	TopDiagonal = 4,
+	LeftTopDirect = 2,
+	AntialiasClearType = 4
+}
+
+/// <summary>
+/// Orientation of a colour-stop fill: both run from the first stop at the top to the last at the bottom.
+/// </summary>
+internal enum FrameStyle
+{
+	Vertical = 0,
+	Raw = 1
+}
+
+/// <summary>
+/// Which corners of a frame are rounded: Raised the left ones, Sunken the right ones, Beveled the
+/// top ones, Rounded all four.
+/// </summary>
+internal enum FrameKind
+{
+	Raised = 0,
+	Sunken = 1,
+	Beveled = 2,
+	Rounded = 3
+}
+
+internal enum MyPenAlignment { Center = 0, Inset = 1 }
+
+internal enum PenMode { Center = 0, Inset = 1 }
+
+internal enum CapType { Flat = 0, Square = 1, Round = 2, Triangle = 3, NoAnchor = 0x10, SquareAnchor = 0x11, RoundAnchor = 0x12, DiamondAnchor = 0x13, ArrowAnchor = 0x14, Custom = 0xff }
+
+internal enum LineCapStyle { Flat = 0, Square = 1, Round = 2, Triangle = 3 }
+
+internal enum MyDashStyle { Solid = 0, Dash = 1, Dot = 2, DashDot = 3, DashDotDot = 4, Custom = 5 }
+
+internal enum MyDashCap { Flat = 0, Round = 2, Triangle = 3 }
+
+internal enum MyLineJoin { Miter = 0, Bevel = 1, Round = 2, MiterClipped = 3 }
+
+internal enum BrushType { SolidColor = 0, HatchFill = 1, TextureFill = 2, PathGradient = 3, LinearGradient = 4 }
+
+/// <summary>
+/// Native solid-fill brush handle; converts to and from the generic brush handle.
+/// </summary>
+internal struct SolidFillHandle
+{
+	private IntPtr handle;
+
+	public static explicit operator NativeHandle2(SolidFillHandle value)
+	{
+		return new NativeHandle2 { Handle = value.handle };
+	}
+
+	public static explicit operator SolidFillHandle(NativeHandle2 value)
+	{
+		return new SolidFillHandle { handle = value.Handle };
+	}
+}
+
+/// <summary>
+/// Native custom line cap handle.
+/// </summary>
+internal struct CapHandleRef
+{
+	private IntPtr handle;
+}
