@@ -51,7 +51,7 @@ namespace EvreRex.iMenu
             InitializeComponent();
             InitializeControl();
             _pages = new iMenuPages();
-            _pages.AddItemsChangedHandler(new iMenuItem.ItemChangedHandler(iMenu_ItemsChanged));
+            _pages.AddItemsChangedHandler(new iMenuItem.ItemEventHandler(iMenu_ItemsChanged));
             _pages.PropertyChanged += ((sender, args) =>
             {
                 // When a removal leaves the active index past the end, it is moved to the last
@@ -1069,7 +1069,7 @@ namespace EvreRex.iMenu
             Color pixelColor1 = Color.White;
 
             Bitmap originalImage = iMenuImage.ImageInDesigner;
-            NativeImage attachmentImage = iMenuImage.__GetImageAttachedToCMenuTImage();
+            NativeImage attachmentImage = iMenuImage.GetImageData();
 
             bool getCImageFromFile = false;
             //Image load
@@ -1503,7 +1503,7 @@ namespace EvreRex.iMenu
             // frames outside paint events.
             _graph = CreateGraphics();
             // Margins get the DPI scale before the first Margins instance is made.
-            Margins.StaticSetDPIScaleFactor(GetDeviceDpis());
+            Margins.SetScaleFactor(GetDeviceDpis());
             _textMargins = new Margins(0, 0, 0, 0);
             TextAlignment = defaultAlignment;
         }

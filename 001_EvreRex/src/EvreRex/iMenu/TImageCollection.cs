@@ -1,4 +1,4 @@
-namespace EvreRex.ToolBar
+namespace EvreRex.iMenu
 {
     /// <summary>
     /// Keeps toolbar images, forwards each item's change events to its own listeners, and disposes
