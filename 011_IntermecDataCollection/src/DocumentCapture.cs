@@ -427,6 +427,7 @@ namespace Intermec.DataCollection
         {
             int hResult = -1;
             FormsCtrl = new Control();
+            FormsCtrl.CreateControl();
             CalledDispose = false;
 
             //Check the number of instance, only one instane is allowed
@@ -796,7 +797,7 @@ namespace Intermec.DataCollection
             hResult = RetrieveAttribute((int)CaptureAttributeID.VIEWFINDER_RECT, ref OutputString);
             if (hResult != 0)
             {
-                DocCapResult = DOCCAP_COM_FAIL_SET_COORDINATE;
+                DocCapResult = DOCCAP_COM_FAIL_GET_VIEWFINDER;
             }
             return OutputString;
         }
@@ -1672,14 +1673,14 @@ namespace Intermec.DataCollection
                     // and one leading backslash is added. For example, "Docs\\\\" becomes
                     // "\\Docs". An empty string is sent unchanged.
                     string tempvalue = value.Trim();
-                    tempvalue.Trim();
+                    tempvalue = tempvalue.Trim();
                     //Remove all the '\' at the end of the string.
                     if (tempvalue.Length > 0)
                     {
                         while (tempvalue.EndsWith("\\"))
                         {
                             tempvalue = tempvalue.Remove((tempvalue.Length - 1), 1);
-                            tempvalue.Trim();
+                            tempvalue = tempvalue.Trim();
                         }
 
                         //Append a '\' at the beginning if there is no '\' at the beginning.

@@ -329,6 +329,7 @@ namespace Intermec.DataCollection
 		{
 			// Need this forms control to invoke callback functions 
 			FormsCtrl = new Control();
+			FormsCtrl.CreateControl();
 
 			int hr;
 			int retHandle = 0;

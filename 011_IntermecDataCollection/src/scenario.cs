@@ -1244,11 +1244,11 @@ namespace Intermec.DataCollection
 
             set
             {
-                //To set image quality by DCT
-                SetScenarioImageQuality(Index, value);
-
                 //Take care of image conditioning property while this call is made
                 TestValues(value, 0, 100, "QualitySetting");
+
+                //To set image quality by DCT
+                SetScenarioImageQuality(Index, value);
                 if (SigCapImageConditioningStatus.SigCapImageConditioningSupported)
                 {
                     ICOutputCompressionQualityDataSet = value;
