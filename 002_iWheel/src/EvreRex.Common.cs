@@ -37,8 +37,9 @@ internal static class GdiBlitter
     private static extern bool BeeAlphaBlend3(IntPtr hDSTDC, IntPtr hBmp, int dstX, int dstY, byte alpha);
 
     /// <summary>
-    /// Desktop path: selects an HBITMAP of bmp into a memory DC and blends it at (x, y) with one
-    /// constant alpha over the whole bitmap.
+    /// Desktop Windows path (gdi32; TryAlphaBlend now blends managed instead): selects an HBITMAP
+    /// of bmp into a memory DC and blends it at (x, y) with one constant alpha over the whole
+    /// bitmap.
     /// </summary>
     public static void DrawAlphaBitmap(System.Drawing.Graphics g, System.Drawing.Bitmap bmp, int x, int y, byte alpha)
     {
@@ -114,7 +115,15 @@ internal static class GdiBlitter
         }
         else
         {
-            DrawAlphaBitmap(g, bmp, x, y, alpha);
+            // Off Windows CE the blend is drawn managed through a colour matrix, since gdi32's
+            // AlphaBlend and memory DCs are missing outside Windows.
+            System.Drawing.Imaging.ColorMatrix matrix = new System.Drawing.Imaging.ColorMatrix();
+            matrix.Matrix33 = alpha / 255f;
+            using (System.Drawing.Imaging.ImageAttributes attributes = new System.Drawing.Imaging.ImageAttributes())
+            {
+                attributes.SetColorMatrix(matrix);
+                g.DrawImage(bmp, new System.Drawing.Rectangle(x, y, bmp.Width, bmp.Height), 0, 0, bmp.Width, bmp.Height, System.Drawing.GraphicsUnit.Pixel, attributes);
+            }
         }
         return GdiBlitter.GdiFallbackUsed;
     }
@@ -221,5 +230,25 @@ internal static class GdiBlitter
         // The fill comes last and covers the inner halves of the outlines drawn before it.
         g.FillPolygon(brush, pts);
         brush.Dispose();
+    }
+}
+
+/// <summary>
+/// BLENDFUNCTION of AlphaBlend: a constant alpha over the whole source when AlphaFormat is 0.
+/// </summary>
+[System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential)]
+internal struct BlendFunction
+{
+    public byte BlendOp;
+    public byte BlendFlags;
+    public byte SourceConstantAlpha;
+    public byte AlphaFormat;
+
+    public BlendFunction(byte op, byte flags, byte alpha, byte format)
+    {
+        BlendOp = op;
+        BlendFlags = flags;
+        SourceConstantAlpha = alpha;
+        AlphaFormat = format;
     }
 }

@@ -505,7 +505,7 @@ Partial Class BinReceipt
         Me.TLabel6.Text = "Received Date"
         'iwReceivedDate
         Me.iwReceivedDate.BackColor = System.Drawing.Color.FromArgb(CType(CType(201, Byte), Integer), CType(CType(220, Byte), Integer), CType(CType(233, Byte), Integer))
-        Me.iwReceivedDate.CursorOpacity = 153
+        Me.iwReceivedDate.CursorOpacity = 60
         TextCylinder1.ContinuousList = True
         TextCylinder1.Name = "Month"
         TextCylinder1.SelectedIndex = 11
@@ -599,7 +599,7 @@ Partial Class BinReceipt
         Me.TLabel7.Text = "Harvest Date"
         'iwHarvestDate
         Me.iwHarvestDate.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.iwHarvestDate.CursorOpacity = 153
+        Me.iwHarvestDate.CursorOpacity = 60
         TextCylinder3.ContinuousList = True
         TextCylinder3.Name = "Month"
         TextCylinder3.SelectedIndex = 11
@@ -1784,7 +1784,7 @@ Partial Class BinReceipt
         Me.TLabel21.Text = "Received Date"
         'IWheel1
         Me.IWheel1.BackColor = System.Drawing.Color.FromArgb(CType(CType(201, Byte), Integer), CType(CType(220, Byte), Integer), CType(CType(233, Byte), Integer))
-        Me.IWheel1.CursorOpacity = 153
+        Me.IWheel1.CursorOpacity = 60
         TextCylinder5.ContinuousList = True
         TextCylinder5.Name = "Month"
         TextCylinder5.SelectedIndex = 11
@@ -1948,7 +1948,7 @@ Partial Class BinReceipt
         'IWheel2
         Me.IWheel2.Anchor = System.Windows.Forms.AnchorStyles.Left
         Me.IWheel2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.IWheel2.CursorOpacity = 153
+        Me.IWheel2.CursorOpacity = 60
         TextCylinder7.ContinuousList = True
         TextCylinder7.Name = "Month"
         TextCylinder7.SelectedIndex = 11

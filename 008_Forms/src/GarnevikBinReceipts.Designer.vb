@@ -400,7 +400,7 @@ Partial Class GarnevikBinReceipts
         'iwReceivedDate
         '
         Me.iwReceivedDate.BackColor = System.Drawing.Color.FromArgb(CType(CType(201, Byte), Integer), CType(CType(220, Byte), Integer), CType(CType(233, Byte), Integer))
-        Me.iwReceivedDate.CursorOpacity = 153
+        Me.iwReceivedDate.CursorOpacity = 60
         TextCylinder1.ContinuousList = True
         TextCylinder1.Name = "Month"
         TextCylinder1.SelectedIndex = 11
@@ -780,7 +780,7 @@ Partial Class GarnevikBinReceipts
         '
         Me.iwHarvestDate.Anchor = System.Windows.Forms.AnchorStyles.Left
         Me.iwHarvestDate.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.iwHarvestDate.CursorOpacity = 153
+        Me.iwHarvestDate.CursorOpacity = 60
         TextCylinder3.ContinuousList = True
         TextCylinder3.Name = "Month"
         TextCylinder3.SelectedIndex = 11

@@ -95,7 +95,7 @@ namespace EvreRex.iWheel
             {
                 if (c != null)
                 {
-                    c.RemoveParent();
+                    c.Detach();
                 }
             }
             base.OnClear();
@@ -112,7 +112,7 @@ namespace EvreRex.iWheel
             Cylinder c = value as Cylinder;
             if (c != null)
             {
-                c.SetParent(this);
+                c.Attach(this);
                 // Index comes from IndexOf, which returns the first match if the same cylinder was
                 // added twice.
                 CylindersChangedEventArgs e = new CylindersChangedEventArgs(CylinderChangeType.CylinderInserted, IndexOf(c));
@@ -126,7 +126,7 @@ namespace EvreRex.iWheel
             Cylinder c = value as Cylinder;
             if (c != null)
             {
-                c.RemoveParent();
+                c.Detach();
                 // Removal reports -1, so handlers do not learn which position was removed.
                 CylindersChangedEventArgs e = new CylindersChangedEventArgs(CylinderChangeType.OneCylinderRemoved, -1);
                 OnCylindersChanged(e);

@@ -47,6 +47,11 @@ namespace EvreRex.iWheel
         Pixels = 0,
 
         /// <summary>
+        /// Actual onscreen pixels (same as Pixels)
+        /// </summary>
+        DistancePixel = Pixels,
+
+        /// <summary>
         /// Percentage of available space
         /// </summary>
         Percentage = 1

@@ -32,8 +32,8 @@ namespace EvreRex.iWheel
 			_ignoreMouseEvents = false;
 			SizeF af = this.CurrentAutoScaleDimensions;
 			// Scale relative to 96 DPI, so cylinders at 192 DPI get a factor of 2.
-			Cylinder.Dimensions = (new SizeF(af.Width / 96f, this.CurrentAutoScaleDimensions.Height / 96f));
-			_cursorOpacity = 153;
+			Cylinder.unitSize = (new SizeF(af.Width / 96f, this.CurrentAutoScaleDimensions.Height / 96f));
+			_cursorOpacity = 60;
 			_visibleItems = ItemDefaults.DefaultVisibleItems;
 		}
 
@@ -259,7 +259,7 @@ namespace EvreRex.iWheel
 			_intCylinderMouseIsOver = GetCylinderIndexAt(ptPos);
 			if (_intCylinderMouseIsOver > -1)
 			{
-				_cylinders[_intCylinderMouseIsOver].OnMouseDown(e.X, e.Y);
+				_cylinders[_intCylinderMouseIsOver].StartSpin(e.X, e.Y);
 			}
 		}
 
@@ -278,7 +278,7 @@ namespace EvreRex.iWheel
 
 			if (_intCylinderMouseIsOver > -1)
 			{
-				_cylinders[_intCylinderMouseIsOver].OnMouseMove(e.X, e.Y);
+				_cylinders[_intCylinderMouseIsOver].ContinueSpin(e.X, e.Y);
 			}
 		}
 
@@ -296,7 +296,7 @@ namespace EvreRex.iWheel
 			base.OnMouseUp(e);
 			if (_intCylinderMouseIsOver > -1)
 			{
-				_cylinders[_intCylinderMouseIsOver].OnMouseUp(e.X, e.Y);
+				_cylinders[_intCylinderMouseIsOver].StopSpin(e.X, e.Y);
 			}
 		}
 		#endregion
@@ -522,7 +522,7 @@ namespace EvreRex.iWheel
 
 		protected virtual bool ShouldSerializeCursorOpacity()
 		{
-			return CursorOpacity != 153;
+			return CursorOpacity != 60;
 		}
 		#endregion
 

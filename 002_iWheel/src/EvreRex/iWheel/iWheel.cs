@@ -31,6 +31,8 @@ namespace EvreRex.iWheel
 		private string			m_Name				   = string.Empty;
 		private bool				mbIsDisposed		   = false;
 		private SpinEngine  m_VelocityManager;
+		private int				mSpinTick;
+		private float			mSpinRest;
 		private event IndexChangedEventHandler   mSelectedIndexChanged;
 
 		protected CylinderCollection	  Parent;
@@ -326,6 +328,27 @@ namespace EvreRex.iWheel
 		{
 			m_VelocityManager.EndSpin( x, y );
 		}
+		/// <summary>
+		/// Used by the wheel's spin thread: scrolls by the pixels due at nVelocity items per
+		/// second since the last call (a gap counts as 50 ms at most); the fraction left over
+		/// is carried to the next call.
+		/// </summary>
+		internal void SpinUpDown( int nVelocity )
+		{
+			int tick = Environment.TickCount;
+			float pixels = mSpinRest + nVelocity * GetHeight() * Math.Min( ( uint ) ( tick - mSpinTick ), 50u ) / 1000f;
+			mSpinTick = tick;
+			mSpinRest = pixels - ( int ) pixels;
+			Scroll( ( int ) pixels );
+		}
+		/// <summary>
+		/// Ends a spin of the wheel's spin thread on the given item, centred.
+		/// </summary>
+		internal void LandAtRow( int nRow )
+		{
+			mSpinRest = 0;
+			SelectedIndex = nRow;
+		}
 		#endregion
 		#region Public methods
 		public void Dispose()
@@ -595,7 +618,7 @@ namespace EvreRex.iWheel
 				CreateScratchBitmap( bgsize );
 				CreateScratchPanBitmap( bgsize );
 				g.DrawImage( mScratchItemImage, aRect.X, aRect.Y );
-				ShadowRenderer.Paint( g, mScratchPanBitmap, 150, aRect.X, aRect.Y );
+				GdiBlitter.TryAlphaBlend( g, mScratchPanBitmap, 150, aRect.X, aRect.Y );
 			}
 			else
 			{
@@ -605,7 +628,7 @@ namespace EvreRex.iWheel
                     using (Graphics grfx = Graphics.FromImage(mScratchItemImage))
 					{
 						CreateScratchPanBitmap( bgsize );
-						ShadowRenderer.Paint( grfx, mScratchPanBitmap, 150, 0, 0 );
+						GdiBlitter.TryAlphaBlend( grfx, mScratchPanBitmap, 150, 0, 0 );
 					}
 				}
 				g.DrawImage( mScratchItemImage, aRect.X, aRect.Y );
@@ -792,11 +815,11 @@ namespace EvreRex.iWheel
 					g.Clear( BackColor );
 					// With highlight width 2 and unit size 1, the edge lines fall at x = 1 and x =
 					// Width-1.
-					g.DrawLine( PenFactory.GetHighlightPen( Color.Gray, GetHighlightWidth() ),
+					g.DrawLine( BrushFactory.GetPenWithLineWitdh( Color.Gray, GetHighlightWidth() ),
 						( int ) ( ( GetHighlightWidth() - 1 ) / 2 ) + 1, 0,
 						( int ) ( ( GetHighlightWidth() - 1 ) / 2 ) + 1, size.Height - 1 );
 
-					g.DrawLine( PenFactory.GetHighlightPen( Color.Black, GetHighlightWidth() ),
+					g.DrawLine( BrushFactory.GetPenWithLineWitdh( Color.Black, GetHighlightWidth() ),
 						size.Width - ( int ) ( ( GetHighlightWidth() + 1 ) / 2 ), 0,
 						size.Width - ( int ) ( ( GetHighlightWidth() + 1 ) / 2 ), size.Height - 1 );
 				}

@@ -364,9 +364,9 @@ namespace EvreRex.MessageBox
       Bitmap backgroundBmp = ScreenCapture.GetDesktopImage(this.Handle, this.ClientRectangle);
       content.Background = backgroundBmp;
       
-      // This is true only when Tag is a Form, including a null Tag, which fails the cast on the
-      // next line. A parent control that is not a Form leaves TopMost unchanged.
-      if (modalMessageBox.Tag == modalMessageBox.Tag as Form)
+      // A parent that is a Form passes on its TopMost; a parent control that is not a Form, or
+      // none, leaves TopMost unchanged.
+      if (modalMessageBox.Tag is Form)
       {
         Form parentForm = (Form)modalMessageBox.Tag;
 

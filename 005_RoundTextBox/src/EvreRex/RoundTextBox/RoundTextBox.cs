@@ -33,7 +33,7 @@ namespace EvreRex.RoundTextBox
         private Color borderColor;  //Border Color 
         private BorderRenderer rndRect;
         private string shadowText = "";
-        private string text;
+        private string text = string.Empty;
         private Color shadowTextColor = Color.Gray;
         CaretState caret;
         /// <summary>
@@ -331,8 +331,8 @@ namespace EvreRex.RoundTextBox
             this.BackColor = DeafultBackgroundColor;
             base.Width = (int)(160f * this.oDeviceScale.Width);
             base.Height = (int)(23f * this.oDeviceScale.Height);
-            // Assigned after Width and Height so that SetCaret and SetTextOffset, reached through
-            // Select, see the final size.
+            // The field already holds the empty string (the resizes above reach SetCaret, which
+            // reads it), so this assignment leaves the text, selection and caret as they are.
             this.Text = string.Empty;
             // Must run after the size is set, because the text area is a fixed fraction of Width
             // and Height.
