@@ -29,6 +29,10 @@ Partial Public Module Common
                     End If
                 End If
                 If Not objAccessLocalData.ExecuteNonQuery(szSQL, szErrorMessage) Then Return False
+                'A material group brings its produce, which the start takes as CurrentProduceID.
+                If tbl.TableName = "MaterialGroup" AndAlso tbl.Columns.Contains("ProduceID") Then
+                    If Not ExecuteWithParameters(szDatabaseConnectionString, "UPDATE MaterialGroup SET ProduceID = @p0 WHERE MaterialGroupID = @p1", szErrorMessage, dr("ProduceID"), dr(tbl.Columns(0).ColumnName)) Then Return False
+                End If
                 RaiseEvent EventHasOccurred(EventType.MasterdataProgress, EventResult.Success, "")
             Next dr
             Return True

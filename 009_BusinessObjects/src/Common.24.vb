@@ -181,13 +181,13 @@ Start:
                 For Each i As Object In arBins
                     szSQL = "DELETE FROM Bin WHERE BinNumber ='" & Replace(i.ToString, "'", "''") & "'"
                     If Not objAccessMyData.ExecuteNonQuery(szSQL, szErrorMessage) Then
-                        htReport.Add(dataRowReceiptMaster("ReceiptID"), "Mobile RF Error :" & szErrorMessage)
+                        htReport(dataRowReceiptMaster("ReceiptID")) = htReport(dataRowReceiptMaster("ReceiptID")) & vbCrLf & "Mobile RF Error :" & szErrorMessage
                     End If
                 Next
                 If arBins.Length = datBin.Rows.Count Then
                     szSQL = "DELETE FROM Receipt WHERE ReceiptID =" & dataRowReceiptMaster("ReceiptID")
                     If Not objAccessMyData.ExecuteNonQuery(szSQL, szErrorMessage) Then
-                        htReport.Add(dataRowReceiptMaster("ReceiptID"), "Mobile RF Error :" & szErrorMessage)
+                        htReport(dataRowReceiptMaster("ReceiptID")) = htReport(dataRowReceiptMaster("ReceiptID")) & vbCrLf & "Mobile RF Error :" & szErrorMessage
                     End If
                 End If
 

@@ -71,7 +71,7 @@ Partial Public Module Common
                 sql = "SELECT RowID FROM Row WHERE Description ='" & Replace(objLocation.Row, "'", "''") & "' AND RoomID =" & objLocation.RoomID
                 If Not objAccessMyData.ExecuteScalar(sql, Nothing, nID, szErrorMessage) Then
                     If szErrorMessage.Length = 0 Then
-                        szErrorMessage = "Row " & objLocation.Room & " does not exist."
+                        szErrorMessage = "Row " & objLocation.Row & " does not exist."
                     End If
                     Return False
                 End If

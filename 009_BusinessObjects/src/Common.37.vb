@@ -42,7 +42,7 @@ Partial Public Module Common
                 Case System.IO.Directory.Exists("\")
                     Dim di As New IO.DirectoryInfo("\")
                     If Not System.IO.Directory.Exists("\TelroVikMobile") Then
-                        di.CreateSubdirectory(APP_NAME)
+                        IO.Directory.CreateDirectory(di.FullName & APP_NAME)
                     End If
                     szPath = "\TelroVikMobile\"
 

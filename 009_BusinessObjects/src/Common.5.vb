@@ -16,7 +16,7 @@ Partial Public Module Common
         Dim objTable As DataTable
 
         Try
-            Windows.Forms.Cursor.Current = Cursors.Default
+            Windows.Forms.Cursor.Current = Cursors.WaitCursor
             If szReport IsNot Nothing Then szReport = "Masterdata returned from TelroVik :" & vbCrLf & vbCrLf
             If gobjRFConnection.IsConnected Then
                 db.Columns.Add("Value")
@@ -121,6 +121,7 @@ Partial Public Module Common
             End If
 
             'Then update the MasterdataVErsion Table with the new Version Hash.
+            If Not ExecuteWithParameters(gobjSettings.DatabaseConnectionString, "INSERT INTO SystemSetting (Description,Value) SELECT @p0,'' WHERE NOT EXISTS (SELECT 1 FROM SystemSetting WHERE Description = @p0)", szErrorMessage, nType.ToString & "MasterdataVersion") Then Return False
             If Not objAccessLocalData.ExecuteNonQuery("UPDATE SystemSetting SET Value = '" & Replace(szMasterDataVersion, "'", "''") & "' WHERE Description ='" & nType.ToString & "MasterdataVersion'", szErrorMessage) Then Return False
             Return True
 
@@ -128,7 +129,7 @@ Partial Public Module Common
             szErrorMessage = "CheckForMasterdataAndDownload:" & ex.Message
         Finally
             RaiseEvent EventHasOccurred(EventType.MasterdataProgress, EventResult.Success, "Stop")
-            Windows.Forms.Cursor.Current = Cursors.WaitCursor
+            Windows.Forms.Cursor.Current = Cursors.Default
         End Try
 
     End Function

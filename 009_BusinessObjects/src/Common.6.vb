@@ -138,6 +138,7 @@ Partial Public Module Common
             End With
 
             'Update the settings value in the SystemSetting table to the retrieved setting value.
+            If Not ExecuteWithParameters(gobjSettings.DatabaseConnectionString, "INSERT INTO SystemSetting (Description,Value) SELECT @p0,'' WHERE NOT EXISTS (SELECT 1 FROM SystemSetting WHERE Description = @p0)", szErrorMessage, "GlobalSettings") Then Return False
             If Not objAccessLocalData.ExecuteNonQuery("UPDATE SystemSetting SET Value = '" & Replace(szHash, "'", "''") & "' WHERE Description ='GlobalSettings'", szErrorMessage) Then Return False
             If bAlertUserToSETTINGSChange Then
                 MsgBox("Global Settings have changed", MsgBoxStyle.Information, "Global settings have changed.")

@@ -27,6 +27,25 @@ Partial Public Module Common
         eDisplay = 0
         eEmail = 1
         eUpdate = 2
+        'The kinds the Forms pass: a message to acknowledge, or (Question, Confirmation, YesNo) a Yes/No question.
+        [Error] = 3
+        Warning = 4
+        WarningMsg = 5
+        Critical = 6
+        Information = 7
+        Info = 8
+        OK = 9
+        Err = 10
+        [Stop] = 11
+        ErrorMsg = 12
+        Question = 13
+        Confirmation = 14
+        YesNo = 15
+        eInformation = 16
+        eError = 17
+        Success = 18
+        SystemError = 19
+        Access = 20
     End Enum
 
     Public Function GetMasterdata(ByRef dat As DataTable, ByVal szDatabaseConnectionString As String, ByRef szErrorMessage As String, Optional ByVal szSQLCustom As String = "") As Boolean
@@ -103,7 +122,7 @@ Partial Public Module Common
         Try
             objPing = New ICMPPing
             szPopulateDocketNumbers = Split(gobjTelroVikWeb.Url, "/")
-            Dim ipHostInformation As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(szPopulateDocketNumbers(2))
+            Dim ipHostInformation As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(Split(szPopulateDocketNumbers(2), ":")(0))
 
             szData &= "* Network Diagnostics" & vbCrLf
             szData &= "Device Name : " & Net.Dns.GetHostName & vbCrLf
@@ -158,6 +177,8 @@ Partial Public Module Common
 
         Try
             Windows.Forms.Cursor.Current = Cursors.Default
+            'A warning that asks (BinReceipt's deletes) is answered Yes/No; any other is acknowledged.
+            If eErrorType = ErrorType.Warning AndAlso szMessage.TrimEnd.EndsWith("?") Then eErrorType = ErrorType.Question
             Select Case eErrorType
                 Case ErrorType.eDisplay
                     nResult = MessageBoxModal.Show(ctrl, szMessage, szTitle, CType(1, EvreRex.MessageBox.MessageBoxButtons))
@@ -170,13 +191,16 @@ Partial Public Module Common
                     Else
                         szResult = "No"
                     End If
-                Case ErrorType.eUpdate
+                Case ErrorType.eUpdate, ErrorType.Question, ErrorType.Confirmation, ErrorType.YesNo
                     nResult = MessageBoxModal.Show(ctrl, szMessage, szTitle, CType(3, EvreRex.MessageBox.MessageBoxButtons))
                     If nResult = 0 Then
                         szResult = "Yes"
                     Else
                         szResult = "No"
                     End If
+                Case Else
+                    nResult = MessageBoxModal.Show(ctrl, szMessage, szTitle, CType(1, EvreRex.MessageBox.MessageBoxButtons))
+                    szResult = "Ok"
             End Select
             Return szResult
         Catch ex As Exception

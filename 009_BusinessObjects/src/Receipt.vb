@@ -245,7 +245,7 @@ Public Class Receipt
         End Try
     End Function
 
-    Public Function OpenReceipt(ByVal szDocketNumber As String, ByVal nReceiptID As Integer, ByRef szErrorMessage As String) As Boolean
+    Public Function OpenReceipt(Optional ByVal szDocketNumber As String = Nothing, Optional ByVal nReceiptID As Integer = 0, Optional ByRef szErrorMessage As String = "") As Boolean
         Dim objDataAccess As AccessMyData = Nothing
         Dim szSQL As String = String.Empty
 
@@ -362,7 +362,7 @@ Public Class Receipt
                             "','" & Me.ReceivedDate.ToString("dd/MM/yyyy hh:mm:ss tt") & _
                             "','" & Me.ExpectedQuantity & _
                             "','" & IIf(Me.LastLoad = True, 1, 0) & _
-                            "','" & Me.ProblemLoad & _
+                            "','" & IIf(Me.ProblemLoad = True, 1, 0) & _
                             "'," & Me.TempMin & _
                             "," & Me.TempMax & _
                             "," & Me.TempAvg & _

@@ -90,7 +90,7 @@ Public Class Settings
             Return mbUpdateMasterdata
         End Get
         Set(ByVal value As Boolean)
-            mbUpdateMasterdata = True
+            mbUpdateMasterdata = value
         End Set
     End Property
 

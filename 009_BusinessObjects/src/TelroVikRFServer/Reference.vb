@@ -486,6 +486,18 @@ Namespace TelroVikRFServer
         PrintOnline
         
         ConditionCheckingFreshTouch
+        
+        SiteMasterdata
+        
+        SiteLocations
+        
+        ClearOnly
+        
+        SiteMD
+        
+        GrowerMD
+        
+        RoomMD
     End Enum
     
     ''' <summary>
