@@ -29,6 +29,13 @@ internal sealed class DeviceGraphics : IDisposable
 		}
 	}
 
+	public DrawMode GetDrawMode()
+	{
+		DrawMode mode;
+		GdiPlusNative.GdipGetSmoothingMode(graphics, out mode);
+		return mode;
+	}
+
 	public GdiStatus SetDrawMode(DrawMode mode)
 	{
 		return GdiPlusNative.GdipSetSmoothingMode(graphics, mode);
@@ -173,8 +180,8 @@ internal sealed class DeviceGraphics : IDisposable
 		GdiPlusNative.GdipCreatePath(0, out path);
 		Corner(path, r.X, r.Y, d, 180, left || top);
 		Corner(path, r.Right - d, r.Y, d, 270, right || top);
-		Corner(path, r.Right - d, r.Bottom - d, d, 0, right || kind == FrameKind.Rounded);
-		Corner(path, r.X, r.Bottom - d, d, 90, left || kind == FrameKind.Rounded);
+		Corner(path, r.Right - d, r.Bottom - d, d, 0, right || kind == FrameKind.Rounded || kind == FrameKind.Etched);
+		Corner(path, r.X, r.Bottom - d, d, 90, left || kind == FrameKind.Rounded || kind == FrameKind.Etched);
 		GdiPlusNative.GdipClosePathFigure(path);
 		return path;
 	}

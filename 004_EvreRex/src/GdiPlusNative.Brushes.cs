@@ -95,13 +95,6 @@ internal struct df
 /// <summary>
 /// A native path: ik is its handle, NativePath the same path as a custom-cap argument.
 /// </summary>
-internal sealed class CapBase
-{
-	internal IntPtr ik;
-
-	internal NullableHandle NativePath;
-}
-
 internal struct NativeRectF
 {
 	public float X;
@@ -111,8 +104,6 @@ internal struct NativeRectF
 }
 
 internal enum GradientMode { Horizontal = 0, Vertical = 1, ForwardDiagonal = 2, BackwardDiagonal = 3 }
-
-internal enum WrapMode { Tile = 0, TileFlipX = 1, TileFlipY = 2, TileFlipXY = 3, Clamp = 4 }
 
 internal enum ColorAdjustType { Default = 0, Bitmap = 1, Brush = 2, Pen = 3, Text = 4 }
 

@@ -60,6 +60,7 @@ internal static partial class GdiPlusNative
 	// Graphics, paths and the colour-stop brush used by DeviceGraphics
 	[DllImport(Lib)] internal static extern GdiStatus GdipCreateFromHDC(IntPtr hdc, out IntPtr graphics);
 	[DllImport(Lib)] internal static extern GdiStatus GdipDeleteGraphics(IntPtr graphics);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetSmoothingMode(IntPtr graphics, out DrawMode mode);
 	[DllImport(Lib)] internal static extern GdiStatus GdipSetSmoothingMode(IntPtr graphics, DrawMode mode);
 	[DllImport(Lib)] internal static extern GdiStatus GdipCreatePath(int fillMode, out IntPtr path);
 	[DllImport(Lib)] internal static extern GdiStatus GdipDeletePath(IntPtr path);

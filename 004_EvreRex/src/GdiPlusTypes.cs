@@ -84,7 +84,8 @@ internal enum FrameKind
 	Raised = 0,
 	Sunken = 1,
 	Beveled = 2,
-	Rounded = 3
+	Rounded = 3,
+	Etched = 4
 }
 
 internal enum MyPenAlignment { Center = 0, Inset = 1 }
@@ -128,3 +129,12 @@ internal struct CapHandleRef
 {
 	private IntPtr handle;
 }
+
+internal sealed class CapBase
+{
+	internal IntPtr ik;
+
+	internal NullableHandle NativePath;
+}
+
+internal enum WrapMode { Tile = 0, TileFlipX = 1, TileFlipY = 2, TileFlipXY = 3, Clamp = 4 }

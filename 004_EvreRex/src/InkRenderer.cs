@@ -2,7 +2,7 @@ using System;
 using System.Drawing;
 using System.Drawing.Drawing2D;
 #if EVREREX_TOOLBAR
-using InkColor = EvreRex.ToolBar.InkColor;
+using InkColor = EvreRex.WaitingBar.InkColor;
 #else
 using InkColor = EvreRex.ComboBox.InkColor;
 #endif
@@ -18,7 +18,7 @@ internal static class InkRenderer
 	/// <summary>
 	/// Which corners are rounded: the left ones, the right ones, the top ones, or all four.
 	/// </summary>
-	internal enum RenderMode { Raised, Sunken, Beveled, Rounded }
+	internal enum RenderMode { Raised, Sunken, Beveled, Rounded, Etched }
 
 	public static void DrawFrame(Graphics g, Rectangle rect, int radius, RenderMode mode, InkColor ink, Color border, float width, FrameStyle style)
 	{
@@ -133,8 +133,8 @@ internal static class InkRenderer
 		GraphicsPath path = new GraphicsPath();
 		Corner(path, r.X, r.Y, d, 180, left || top);
 		Corner(path, r.Right - d, r.Y, d, 270, right || top);
-		Corner(path, r.Right - d, r.Bottom - d, d, 0, right);
-		Corner(path, r.X, r.Bottom - d, d, 90, left);
+		Corner(path, r.Right - d, r.Bottom - d, d, 0, right || mode == RenderMode.Etched);
+		Corner(path, r.X, r.Bottom - d, d, 90, left || mode == RenderMode.Etched);
 		path.CloseFigure();
 		return path;
 	}

@@ -18,19 +18,19 @@ internal sealed partial class GradientRenderer {
     /// native success flag.
     /// </summary>
     public static bool FillGradientNative(Graphics graphics, Rectangle bounds, Color startColor, Color endColor, GradientOrientation orientation) {
-        NativeGdi.NativeGradientVertex[] vertices = new NativeGdi.NativeGradientVertex[2];
-        vertices[0] = new NativeGdi.NativeGradientVertex(bounds.X, bounds.Y, startColor);
-        vertices[1] = new NativeGdi.NativeGradientVertex(bounds.Right, bounds.Bottom, endColor);
-        NativeGdi.NativeGradientTriangle[] meshes;
+        GdiGradient.ColorVertex[] vertices = new GdiGradient.ColorVertex[2];
+        vertices[0] = new GdiGradient.ColorVertex(bounds.X, bounds.Y, startColor);
+        vertices[1] = new GdiGradient.ColorVertex(bounds.Right, bounds.Bottom, endColor);
+        GdiGradient.GradientTriangle[] meshes;
         IntPtr hdc;
         bool result;
-        NativeGdi.NativeGradientTriangle[] mesh = new NativeGdi.NativeGradientTriangle[1];
-        mesh[0] = new NativeGdi.NativeGradientTriangle(0u, 1u);
+        GdiGradient.GradientTriangle[] mesh = new GdiGradient.GradientTriangle[1];
+        mesh[0] = new GdiGradient.GradientTriangle(0u, 1u);
         meshes = mesh;
         // The device context must be released after the native call, or later drawing on this
         // Graphics fails; this release does not run if the call throws.
         hdc = graphics.GetHdc();
-        result = NativeGdi.kh(hdc, vertices, (uint)vertices.Length, meshes, (uint)meshes.Length, (uint)orientation);
+        result = GdiGradient.GradientFill(hdc, vertices, (uint)vertices.Length, meshes, (uint)meshes.Length, (uint)orientation);
         graphics.ReleaseHdc(hdc);
         return result;
     }

@@ -18,7 +18,7 @@ internal sealed class ShapeRenderer : IDisposable {
         }
         // The token is static, so only the first instance starts GDI+; later instances reuse it.
         if (gdiPlusToken == IntPtr.Zero) {
-            GdiPlusHost.en(out gdiPlusToken, new GdiPlusStartupInput(), out startupOutput);
+            GdiPlusHost.en(out gdiPlusToken, new GdiplusStartupInput(), out startupOutput);
         }
     }
     internal static bool forceManaged = false;
@@ -87,7 +87,7 @@ internal sealed class ShapeRenderer : IDisposable {
     /// </summary>
     public void FillGradientRectangleInk(Graphics graphics, Rectangle bounds, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
         if (forceManaged || GdiPlusHost.ek) {
-            InkRenderHelper.ams(graphics, bounds, fill, borderColor, borderWidth, direction);
+            InkRenderer.DrawInkBorder(graphics, bounds, fill, borderColor, borderWidth, (FrameStyle)direction);
             return;
         }
         FillGradientCircleNative(graphics, bounds, fill, borderColor, borderWidth, direction);
@@ -108,14 +108,14 @@ internal sealed class ShapeRenderer : IDisposable {
             }
         } else {
             IntPtr hdc = graphics.GetHdc();
-            using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
+            using (DeviceGraphics nativeGraphics = DeviceGraphics.FromHdc((NativePointer)hdc)) {
                 NativePointF[] nativePoints = new NativePointF[points.Length];
                 for (int index = 0; index < points.Length; index++) {
                     nativePoints[index] = new NativePointF((float)points[index].X, (float)points[index].Y);
                 }
-                nativeGraphics.tb(smoothingMode);
-                using (NativeSolidBrush brush = new NativeSolidBrush(color)) {
-                    nativeGraphics.qy(brush, nativePoints);
+                nativeGraphics.SetDrawMode((DrawMode)smoothingMode);
+                using (SolidFillBrush brush = new SolidFillBrush(color)) {
+                    nativeGraphics.FillPolygon(brush, nativePoints);
                 }
             }
             graphics.ReleaseHdc(hdc);
@@ -177,27 +177,27 @@ internal sealed class ShapeRenderer : IDisposable {
     /// both use position 50, so with both present two stops share the midpoint. Color4 is always
     /// the end stop.
     /// </summary>
-    private GradientDefinition CreateGradient(InkColor fill, GradientFillDirection direction) {
-        GradientDefinition gradient = new GradientDefinition();
-        gradient.cw = direction;
-        gradient.cx(new GradientStop(0, fill.Color1));
+    private ColorStopCollection CreateGradient(InkColor fill, GradientFillDirection direction) {
+        ColorStopCollection gradient = new ColorStopCollection();
+        gradient.WrapMode = (FrameStyle)direction;
+        gradient.AddStop(new ColorStop(0, fill.Color1));
         Color secondColor = fill.Color2;
         if (!secondColor.Equals((object)Color.Empty)) {
-            gradient.cx(new GradientStop(50, fill.Color2));
+            gradient.AddStop(new ColorStop(50, fill.Color2));
         }
         if (!fill.Color3.Equals((object)Color.Empty)) {
-            gradient.cx(new GradientStop(50, fill.Color3));
+            gradient.AddStop(new ColorStop(50, fill.Color3));
         }
-        gradient.cx(new GradientStop(100, fill.Color4));
+        gradient.AddStop(new ColorStop(100, fill.Color4));
         return gradient;
     }
     private void DrawLineNative(Graphics graphics, Color color, float x1, float y1, float x2, float y2, float width) {
         EnsureGdiPlus();
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
-            nativeGraphics.tb(smoothingMode);
+        using (DeviceGraphics nativeGraphics = DeviceGraphics.FromHdc((NativePointer)hdc)) {
+            nativeGraphics.SetDrawMode((DrawMode)smoothingMode);
             using (NativePen pen = new NativePen(color, width)) {
-                nativeGraphics.pk(pen, new NativePoint((int)x1, (int)y1), new NativePoint((int)x2, (int)y2));
+                nativeGraphics.DrawLine(pen, new IntPoint((int)x1, (int)y1), new IntPoint((int)x2, (int)y2));
             }
         }
         graphics.ReleaseHdc(hdc);
@@ -207,14 +207,14 @@ internal sealed class ShapeRenderer : IDisposable {
         NativePointF[] nativePoints = new NativePointF[points.Length];
         int index;
         for (index = 0; index < points.Length; index++) {
-            nativePoints[index].apo = points[index].X;
-            nativePoints[index].app = points[index].Y;
+            nativePoints[index].X = points[index].X;
+            nativePoints[index].Y = points[index].Y;
         }
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
-            nativeGraphics.tb(smoothingMode);
+        using (DeviceGraphics nativeGraphics = DeviceGraphics.FromHdc((NativePointer)hdc)) {
+            nativeGraphics.SetDrawMode((DrawMode)smoothingMode);
             using (NativePen pen = new NativePen(color, width)) {
-                nativeGraphics.pp(pen, nativePoints);
+                nativeGraphics.DrawLines(pen, nativePoints);
             }
         }
         graphics.ReleaseHdc(hdc);
@@ -232,34 +232,34 @@ internal sealed class ShapeRenderer : IDisposable {
         EnsureGdiPlus();
         RectangleF boundsF = (RectangleF)bounds;
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
+        using (DeviceGraphics nativeGraphics = new DeviceGraphics((NativePointer)hdc)) {
             // Saves the current smoothing mode so it can be restored before the context is
             // released; the fill itself is drawn with default smoothing.
-            SmoothingMode previousMode = nativeGraphics.sr();
-            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
-            GradientDefinition gradient = CreateGradient(fill, direction);
+            SmoothingMode previousMode = (SmoothingMode)nativeGraphics.GetDrawMode();
+            nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeDefault);
+            ColorStopCollection gradient = CreateGradient(fill, direction);
             float cornerRadius = radius;
             if (radius > bounds.Width / 2) {
                 cornerRadius = (float)(bounds.Width / 2);
             }
-            nativeGraphics.rn(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, RoundedShapeKind.LeftCorners, cornerRadius);
+            nativeGraphics.FillFrame(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, FrameKind.Raised, cornerRadius);
             NativePen pen;
             // A Transparent border skips the outline completely. On Windows CE only, the outline
             // is antialiased while the fill is not.
             if (!Color.Transparent.Equals((object)borderColor)) {
                 if (Environment.OSVersion.Platform == PlatformID.WinCE) {
-                    nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                    nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeAntiAlias);
                 }
                 pen = new NativePen(borderColor, borderWidth);
                 try {
-                    nativeGraphics.qi(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, RoundedShapeKind.LeftCorners, cornerRadius);
+                    nativeGraphics.DrawFrame(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, FrameKind.Raised, cornerRadius);
                 } finally {
                     if (pen != null) {
                         ((IDisposable)pen).Dispose();
                     }
                 }
             }
-            nativeGraphics.tb(previousMode);
+            nativeGraphics.SetDrawMode((DrawMode)previousMode);
         }
         graphics.ReleaseHdc(hdc);
     }
@@ -267,43 +267,43 @@ internal sealed class ShapeRenderer : IDisposable {
     /// The radius is truncated to int for the managed helper, so 4.7 draws as 4.
     /// </summary>
     private void FillGradientRoundedManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        InkRenderHelper.InkRoundStyle style = InkRenderHelper.InkRoundStyle.LeftCorners;
-        InkRenderHelper.ami(graphics, bounds, (int)radius, style, fill, borderColor, borderWidth, direction);
+        InkRenderer.RenderMode style = InkRenderer.RenderMode.Raised;
+        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, fill, borderColor, borderWidth, (FrameStyle)direction);
     }
     private void FillGradientRoundedLargeNative(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
         EnsureGdiPlus();
         RectangleF boundsF = (RectangleF)bounds;
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
-            SmoothingMode previousMode = nativeGraphics.sr();
-            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
-            GradientDefinition gradient = CreateGradient(fill, direction);
+        using (DeviceGraphics nativeGraphics = new DeviceGraphics((NativePointer)hdc)) {
+            SmoothingMode previousMode = (SmoothingMode)nativeGraphics.GetDrawMode();
+            nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeDefault);
+            ColorStopCollection gradient = CreateGradient(fill, direction);
             float cornerRadius = radius;
             if (radius > bounds.Width / 2) {
                 cornerRadius = (float)(bounds.Width / 2);
             }
-            nativeGraphics.rn(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, RoundedShapeKind.RightCorners, cornerRadius);
+            nativeGraphics.FillFrame(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, FrameKind.Sunken, cornerRadius);
             NativePen pen;
             if (!Color.Transparent.Equals((object)borderColor)) {
                 if (Environment.OSVersion.Platform == PlatformID.WinCE) {
-                    nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                    nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeAntiAlias);
                 }
                 pen = new NativePen(borderColor, borderWidth);
                 try {
-                    nativeGraphics.qi(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, RoundedShapeKind.RightCorners, cornerRadius);
+                    nativeGraphics.DrawFrame(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, FrameKind.Sunken, cornerRadius);
                 } finally {
                     if (pen != null) {
                         ((IDisposable)pen).Dispose();
                     }
                 }
             }
-            nativeGraphics.tb(previousMode);
+            nativeGraphics.SetDrawMode((DrawMode)previousMode);
         }
         graphics.ReleaseHdc(hdc);
     }
     private void FillGradientRoundedLargeManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        InkRenderHelper.InkRoundStyle style = InkRenderHelper.InkRoundStyle.RightCorners;
-        InkRenderHelper.ami(graphics, bounds, (int)radius, style, fill, borderColor, borderWidth, direction);
+        InkRenderer.RenderMode style = InkRenderer.RenderMode.Sunken;
+        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, fill, borderColor, borderWidth, (FrameStyle)direction);
     }
     /// <summary>
     /// Bottom-corner variant. Unlike the others, the radius is not capped here, and the managed
@@ -313,32 +313,32 @@ internal sealed class ShapeRenderer : IDisposable {
         EnsureGdiPlus();
         RectangleF boundsF = (RectangleF)bounds;
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
-            SmoothingMode previousMode = nativeGraphics.sr();
-            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
-            GradientDefinition gradient = CreateGradient(fill, direction);
-            nativeGraphics.rn(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, RoundedShapeKind.BottomCorners, radius);
+        using (DeviceGraphics nativeGraphics = new DeviceGraphics((NativePointer)hdc)) {
+            SmoothingMode previousMode = (SmoothingMode)nativeGraphics.GetDrawMode();
+            nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeDefault);
+            ColorStopCollection gradient = CreateGradient(fill, direction);
+            nativeGraphics.FillFrame(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, FrameKind.Etched, radius);
             NativePen pen;
             if (!Color.Transparent.Equals((object)borderColor)) {
                 if (Environment.OSVersion.Platform == PlatformID.WinCE) {
-                    nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                    nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeAntiAlias);
                 }
                 pen = new NativePen(borderColor, borderWidth);
                 try {
-                    nativeGraphics.qi(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, RoundedShapeKind.BottomCorners, radius);
+                    nativeGraphics.DrawFrame(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, FrameKind.Etched, radius);
                 } finally {
                     if (pen != null) {
                         ((IDisposable)pen).Dispose();
                     }
                 }
             }
-            nativeGraphics.tb(previousMode);
+            nativeGraphics.SetDrawMode((DrawMode)previousMode);
         }
         graphics.ReleaseHdc(hdc);
     }
     private void FillGradientRoundedBoxManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        InkRenderHelper.InkRoundStyle style = InkRenderHelper.InkRoundStyle.BottomCorners;
-        InkRenderHelper.ami(graphics, bounds, (int)radius, style, fill, borderColor, 1f, direction);
+        InkRenderer.RenderMode style = InkRenderer.RenderMode.Etched;
+        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, fill, borderColor, 1f, (FrameStyle)direction);
     }
     /// <summary>
     /// Top-corner variant. The radius is capped at half the height instead of the width, e.g.
@@ -348,36 +348,36 @@ internal sealed class ShapeRenderer : IDisposable {
         EnsureGdiPlus();
         RectangleF boundsF = (RectangleF)bounds;
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
-            SmoothingMode previousMode = nativeGraphics.sr();
-            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
-            GradientDefinition gradient = CreateGradient(fill, direction);
+        using (DeviceGraphics nativeGraphics = new DeviceGraphics((NativePointer)hdc)) {
+            SmoothingMode previousMode = (SmoothingMode)nativeGraphics.GetDrawMode();
+            nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeDefault);
+            ColorStopCollection gradient = CreateGradient(fill, direction);
             float cornerRadius = radius;
             if (radius > bounds.Height / 2) {
                 cornerRadius = (float)(bounds.Height / 2);
             }
-            nativeGraphics.rn(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, RoundedShapeKind.TopCorners, cornerRadius);
+            nativeGraphics.FillFrame(gradient, bounds.X, bounds.Y, bounds.Width, bounds.Height, FrameKind.Beveled, cornerRadius);
             NativePen pen;
             if (!Color.Transparent.Equals((object)borderColor)) {
                 if (Environment.OSVersion.Platform == PlatformID.WinCE) {
-                    nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                    nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeAntiAlias);
                 }
                 pen = new NativePen(borderColor, borderWidth);
                 try {
-                    nativeGraphics.qi(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, RoundedShapeKind.TopCorners, cornerRadius);
+                    nativeGraphics.DrawFrame(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, FrameKind.Beveled, cornerRadius);
                 } finally {
                     if (pen != null) {
                         ((IDisposable)pen).Dispose();
                     }
                 }
             }
-            nativeGraphics.tb(previousMode);
+            nativeGraphics.SetDrawMode((DrawMode)previousMode);
         }
         graphics.ReleaseHdc(hdc);
     }
     private void FillGradientCapsuleManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        InkRenderHelper.InkRoundStyle style = InkRenderHelper.InkRoundStyle.TopCorners;
-        InkRenderHelper.ami(graphics, bounds, (int)radius, style, fill, borderColor, 1f, direction);
+        InkRenderer.RenderMode style = InkRenderer.RenderMode.Beveled;
+        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, fill, borderColor, 1f, (FrameStyle)direction);
     }
     /// <summary>
     /// Lazily starts GDI+ before native drawing in case ShutdownGdiPlus or disposal cleared the
@@ -388,7 +388,7 @@ internal sealed class ShapeRenderer : IDisposable {
             return;
         }
         if (gdiPlusToken == IntPtr.Zero) {
-            GdiPlusHost.en(out gdiPlusToken, new GdiPlusStartupInput(), out startupOutput);
+            GdiPlusHost.en(out gdiPlusToken, new GdiplusStartupInput(), out startupOutput);
         }
     }
     /// <summary>
@@ -399,53 +399,53 @@ internal sealed class ShapeRenderer : IDisposable {
         EnsureGdiPlus();
         RectangleF boundsF = (RectangleF)bounds;
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
-            SmoothingMode previousMode = nativeGraphics.sr();
-            nativeGraphics.tb(SmoothingMode.SmoothingModeDefault);
-            GradientDefinition gradient = CreateGradient(fill, direction);
-            nativeGraphics.rl(gradient, boundsF, radius);
+        using (DeviceGraphics nativeGraphics = new DeviceGraphics((NativePointer)hdc)) {
+            SmoothingMode previousMode = (SmoothingMode)nativeGraphics.GetDrawMode();
+            nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeDefault);
+            ColorStopCollection gradient = CreateGradient(fill, direction);
+            nativeGraphics.FillRoundedRectangle(gradient, boundsF, radius);
             if (Environment.OSVersion.Platform == PlatformID.WinCE) {
-                nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+                nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeAntiAlias);
             }
             NativePen pen;
             if (!Color.Transparent.Equals((object)borderColor)) {
                 pen = new NativePen(borderColor, borderWidth);
                 try {
-                    nativeGraphics.qh(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, radius);
+                    nativeGraphics.DrawRoundedRectangle(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, radius);
                 } finally {
                     if (pen != null) {
                         ((IDisposable)pen).Dispose();
                     }
                 }
             }
-            nativeGraphics.tb(previousMode);
+            nativeGraphics.SetDrawMode((DrawMode)previousMode);
         }
         graphics.ReleaseHdc(hdc);
     }
     private void FillGradientRectangleManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        InkRenderHelper.amh(graphics, bounds, (int)radius, fill, borderColor, borderWidth, direction);
+        InkRenderer.DrawFlatFrame(graphics, bounds, (int)radius, fill, borderColor, borderWidth, (FrameStyle)direction);
     }
     private void DrawRoundedRectangleNative(Graphics graphics, Rectangle bounds, float radius, Color color, float width) {
         EnsureGdiPlus();
         RectangleF boundsF = (RectangleF)bounds;
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = new NativeGraphics((NativeDeviceContext)hdc)) {
-            nativeGraphics.tb(smoothingMode);
+        using (DeviceGraphics nativeGraphics = new DeviceGraphics((NativePointer)hdc)) {
+            nativeGraphics.SetDrawMode((DrawMode)smoothingMode);
             using (NativePen pen = new NativePen(color, width)) {
-                nativeGraphics.qh(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, radius);
+                nativeGraphics.DrawRoundedRectangle(pen, boundsF.X, boundsF.Y, boundsF.Width, boundsF.Height, radius);
             }
         }
         graphics.ReleaseHdc(hdc);
     }
     private void DrawRoundedRectangleManaged(Graphics graphics, Rectangle bounds, float radius, Color color, float width) {
-        InkRenderHelper.ame(graphics, bounds, (int)radius, color, width);
+        InkRenderer.DrawOutline(graphics, bounds, (int)radius, color, width);
     }
     private void DrawEllipseNative(Graphics graphics, Color color, Rectangle bounds, float width) {
         EnsureGdiPlus();
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
+        using (DeviceGraphics nativeGraphics = DeviceGraphics.FromHdc((NativePointer)hdc)) {
             using (NativePen pen = new NativePen(color, width)) {
-                nativeGraphics.ot(pen, bounds.X, bounds.Y, bounds.Width, bounds.Height);
+                nativeGraphics.DrawEllipse(pen, bounds.X, bounds.Y, bounds.Width, bounds.Height);
             }
         }
         graphics.ReleaseHdc(hdc);
@@ -453,9 +453,9 @@ internal sealed class ShapeRenderer : IDisposable {
     private void FillEllipseNative(Graphics graphics, Color color, Rectangle bounds) {
         EnsureGdiPlus();
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
-            using (NativeSolidBrush brush = new NativeSolidBrush(color)) {
-                nativeGraphics.qq(brush, bounds.X, bounds.Y, bounds.Width, bounds.Height);
+        using (DeviceGraphics nativeGraphics = DeviceGraphics.FromHdc((NativePointer)hdc)) {
+            using (SolidFillBrush brush = new SolidFillBrush(color)) {
+                nativeGraphics.FillEllipse(brush, bounds.X, bounds.Y, bounds.Width, bounds.Height);
             }
         }
         graphics.ReleaseHdc(hdc);
@@ -467,13 +467,13 @@ internal sealed class ShapeRenderer : IDisposable {
     private void DrawCircleNative(Graphics graphics, Color color, Rectangle bounds, float width) {
         EnsureGdiPlus();
         IntPtr hdc = graphics.GetHdc();
-        using (NativeGraphics nativeGraphics = NativeGraphics.ry((NativeDeviceContext)hdc)) {
-            nativeGraphics.tb(SmoothingMode.SmoothingModeAntiAlias);
+        using (DeviceGraphics nativeGraphics = DeviceGraphics.FromHdc((NativePointer)hdc)) {
+            nativeGraphics.SetDrawMode((DrawMode)SmoothingMode.SmoothingModeAntiAlias);
             using (NativePen pen = new NativePen(color, width)) {
                 if (bounds.Height <= bounds.Width) {
-                    nativeGraphics.ov(pen, bounds.X, bounds.Y, bounds.Height);
+                    nativeGraphics.DrawCircle(pen, bounds.X, bounds.Y, bounds.Height);
                 } else {
-                    nativeGraphics.ov(pen, bounds.X, bounds.Y, bounds.Width);
+                    nativeGraphics.DrawCircle(pen, bounds.X, bounds.Y, bounds.Width);
                 }
             }
         }

@@ -6,10 +6,9 @@ Public Class About
     Private mbFormIsLoading As Boolean = False
     Private WithEvents mtmr As Timer
     ''' <summary>
-    ''' Release notes are read from "Release Notes.txt" in the folder of the calling assembly's code
-    ''' base.
+    ''' Release notes are read from "Release Notes.txt" in the program's folder.
     ''' </summary>
-    Dim szPath As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly.GetName.CodeBase) & "\Release Notes.txt"
+    Dim szPath As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "Release Notes.txt")
 
     Public Sub OpenForm(ByRef tmr As Timer)
         Dim sFormName As String = String.Empty

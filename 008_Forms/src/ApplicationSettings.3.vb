@@ -344,9 +344,12 @@ Partial Class ApplicationSettings
             cmbSite.DataSource = lstSites
 
             With BusinessObjects.Common.gobjSettings
-                WebserviceServer = "http://" & Split(.WebserviceAddress, "/")(2) & "/"
-                WebserviceFolder = Split(.WebserviceAddress, "/")(3) & "/"
-                WebserviceFile = Split(.WebserviceAddress, "/")(4)
+                ' An address without server, folder and file leaves the three boxes empty.
+                If UBound(Split(.WebserviceAddress, "/")) >= 4 Then
+                    WebserviceServer = "http://" & Split(.WebserviceAddress, "/")(2) & "/"
+                    WebserviceFolder = Split(.WebserviceAddress, "/")(3) & "/"
+                    WebserviceFile = Split(.WebserviceAddress, "/")(4)
+                End If
 
                 LocationMode = .LocationMode
                 SaveOn = .SaveOn

@@ -50,6 +50,8 @@ Partial Public Class ApplicationSettings
             .BinTransferTransferSiteDefault = -1
             If Not .SaveSettings() Then
                 strErrorMsg = "Cannot save Settings File."
+                Cursor.Current = Cursors.Default
+                Common.DisplayMessageBox(Common.ErrorType.Error, Me, "Masterdata Error", strErrorMsg, Common.gobjRFConnection.IsConnected)
                 Exit Sub
             End If
         End With
@@ -134,6 +136,8 @@ Partial Public Class ApplicationSettings
 
             If Not .SaveSettings() Then
                 strErrorMsg = "Cannot save Settings File."
+                Cursor.Current = Cursors.Default
+                Common.DisplayMessageBox(Common.ErrorType.Error, Me, "Masterdata Error", strErrorMsg, Common.gobjRFConnection.IsConnected)
                 Exit Sub
             End If
         End With
@@ -146,6 +150,8 @@ Partial Public Class ApplicationSettings
     End Sub
 
     Private Sub chkTimeSync_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkTimeSync.CheckStateChanged
+        If mbFormIsLoading Then Exit Sub
+
         mbIsDirty = True
         Common.gobjSettings.TimeSync = Me.TimeSync
         btnSave.Text = "Save & Close"

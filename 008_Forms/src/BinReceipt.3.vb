@@ -83,6 +83,7 @@ Partial Public Class BinReceipt
             Try
                 Return New Date(Now.Year, iwReceivedDate.Cylinders(0).SelectedIndex + 1, iwReceivedDate.Cylinders(1).SelectedIndex + 1)
             Catch ex As Exception
+                Return New Date(Now.Year, Now.Month, Now.Day)
             End Try
         End Get
     End Property

@@ -64,7 +64,7 @@ Partial Public Class BinReceipt
                         Me.txtErrorDisplay.Text &= "* " & sz & vbCrLf & vbCrLf
                     Next
 
-                Case pnlOld.Name = "pnlErrorDisplays" And pnlNew.Name = "pnlBatchedLoad"
+                Case pnlOld.Name = "pnlErrorDisplay" And pnlNew.Name = "pnlBatchedLoads"
                     mszError = String.Empty
                     tlBatchedLoads.Items = BatchedLoads(gobjSettings.DatabaseConnectionString, False)
                     If tlBatchedLoads.Items.GetLength(0) > 0 Then
@@ -101,7 +101,7 @@ Partial Public Class BinReceipt
                             ' The selected room and row are remembered in settings. Both combos
                             ' need a valid selected index, or the lookup throws into the outer
                             ' Catch.
-                            .BinReceiptStickyRoomID = Me.lstLocationRoom.Item(Me.cmbRoom.SelectedItemIndex).ID
+                            .BinReceiptStickyRoomID = Me.lstSiteFilteredRooms.Item(Me.cmbRoom.SelectedItemIndex).ID
                             .BinReceiptStickyRowID = Me.lstLocationRow.Item(Me.cmbRow.SelectedItemIndex).ID
                             If Not .SaveSettings Then
                                 szError = "Error saving Room and Row ID's"

@@ -128,7 +128,7 @@ Partial Public Class BinReceipt
     End Sub
 
     ''' <summary>
-    ''' Same first-word match as SetTruckCompany, applied to the unfiltered room list.
+    ''' Same first-word match as SetTruckCompany, applied to the site's room list that cmbRoom shows.
     ''' </summary>
     Private Sub SetRoom(ByVal szValue As String)
 
@@ -138,17 +138,17 @@ Partial Public Class BinReceipt
 
         mbFormIsLoading = True
 
-        For nCount As Integer = 0 To lstLocationRoom.Count - 1
+        For nCount As Integer = 0 To lstSiteFilteredRooms.Count - 1
 
             sMessage = "No Rooms found to match scanned Room " & Mid(szValue, 1, Len(szValue) - 1)
             cmbRoom.SelectedItemIndex = nCount
 
 
-            If InStr(lstLocationRoom(nCount).Description, " ") > 0 Then
+            If InStr(lstSiteFilteredRooms(nCount).Description, " ") > 0 Then
 
-                sFirstWordinDescription = Mid(lstLocationRoom(nCount).Description, 1, InStr(lstLocationRoom(nCount).Description, " ") - 1)
+                sFirstWordinDescription = Mid(lstSiteFilteredRooms(nCount).Description, 1, InStr(lstSiteFilteredRooms(nCount).Description, " ") - 1)
             Else
-                sFirstWordinDescription = lstLocationRoom(nCount).Description
+                sFirstWordinDescription = lstSiteFilteredRooms(nCount).Description
             End If
 
             If sFirstWordinDescription = szValue Then
@@ -336,7 +336,7 @@ Partial Public Class BinReceipt
 
                     ' Zero, negative or blank temperatures are never written to the bin.
                     If mdcTemperature > 0 Then
-                        If Not UpdateBinTemperature(szBinNumber, CStr(mdcTemperature), gobjSettings.DatabaseConnectionString, szErrorMessage) Then
+                        If Not Common.UpdateBinTemperature(szBinNumber, CStr(mdcTemperature), gobjSettings.DatabaseConnectionString, szErrorMessage) Then
                             Return False
                         End If
                     End If

@@ -31,12 +31,12 @@ Partial Public Class BinReceipt
             dt.Columns.Add("RowID", Type.GetType("System.String"))
             dt.Columns.Add("Description", Type.GetType("System.String"))
 
-            ' The room ID is read from lstLocationRoom at the combo's selected index. That
-            ' list must stay in the same order as cmbRoom, and a room must be selected.
+            ' The room ID is read from lstSiteFilteredRooms, the list cmbRoom is bound to, at the
+            ' combo's selected index.
             szSQL = "SELECT Row.RowID, Row.Description " & _
                     "FROM Row " & _
                     "LEFT OUTER JOIN Room ON Row.RoomID = Room.RoomID " & _
-                    "WHERE Room.RoomID =" & lstLocationRoom(cmbRoom.SelectedItemIndex).ID
+                    "WHERE Room.RoomID =" & lstSiteFilteredRooms(cmbRoom.SelectedItemIndex).ID
 
             If Not GetMasterdata(dt, gobjSettings.DatabaseConnectionString, szErrorMessage, szSQL) Then
 
@@ -53,6 +53,7 @@ Partial Public Class BinReceipt
                 locationRow = New ComboBoxItem()
                 locationRow.ID = dtRow("RowID")
                 locationRow.Description = MeasureString(cmbRow, dtRow("Description"))
+                locationRow.RoomID = lstSiteFilteredRooms(cmbRoom.SelectedItemIndex).ID
 
                 lstLocationRow.Add(locationRow)
             Next
@@ -137,7 +138,7 @@ Partial Public Class BinReceipt
             For Each dtRow As DataRow In dt.Rows
                 prodArea = New ComboBoxItem()
                 prodArea.ID = dtRow("ProductionAreaID")
-                prodArea.Description = MeasureString(cmbRow, dtRow("Description"))
+                prodArea.Description = MeasureString(cmbPickBlock, dtRow("Description"))
 
                 lstProductionArea.Add(prodArea)
             Next

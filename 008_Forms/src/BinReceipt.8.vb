@@ -85,7 +85,7 @@ Partial Public Class BinReceipt
                     SwapPanels(Me.pnlBatchedLoads, Me.pnlErrorDisplay)
                 Else
                     UpdateBinDetails()
-                    tlBatchedLoads.Items = get_BatchedLoads(gobjSettings.DatabaseConnectionString, False)
+                    tlBatchedLoads.Items = BatchedLoads(gobjSettings.DatabaseConnectionString, False)
                     ' After a successful send, Edit, Delete and Back are disabled, leaving
                     ' Close as the only way out.
                     Me.btnEdit.Enabled = False
@@ -212,9 +212,12 @@ Partial Public Class BinReceipt
 
         For Each oRoom In lstLocationRow
             ci = New ComboBoxItem
-            ci.ID = oRoom.ID
-            ci.Description = oRoom.Description
-            lstSiteFilteredRows.Add(ci)
+            ' The "< None >" entry (ID -1) and the rows of the given room are kept.
+            If oRoom.ID = -1 OrElse oRoom.RoomID = nRoomID Then
+                ci.ID = oRoom.ID
+                ci.Description = oRoom.Description
+                lstSiteFilteredRows.Add(ci)
+            End If
         Next
 
         cmbRow.DataSource = lstSiteFilteredRows
@@ -355,7 +358,7 @@ Partial Public Class BinReceipt
                     Case "cmbTruckCompany"
                         Me.txtDocketNumber.Focus()
                         Me.txtDocketNumber.SelectAll()
-                    Case "cmbTargetLocation"
+                    Case "cmbSite"
                         Me.cmbTruckCompany.Focus()
                         Me.cmbTruckCompany.IsExpanded = True
                     Case "iwReceivedDate"
@@ -369,7 +372,7 @@ Partial Public Class BinReceipt
                     Case "cmbTruckCompany"
                         Me.cmbSite.Focus()
                         Me.cmbSite.IsExpanded = True
-                    Case "cmbTargetLocation"
+                    Case "cmbSite"
                         Me.iwReceivedDate.Focus()
                     Case "iwReceivedDate"
                         Me.txtExpectedQuantity.Focus()
@@ -445,7 +448,7 @@ Partial Public Class BinReceipt
 
     Private Sub btnCloseErrors_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCloseErrors.Click
         ResetAutoLogon()
-        Me.tlBatchedLoads.Items = get_BatchedLoads(gobjSettings.DatabaseConnectionString, True)
+        Me.tlBatchedLoads.Items = BatchedLoads(gobjSettings.DatabaseConnectionString, True)
         ' After the errors are closed, the loads are reloaded. The actions are re-enabled only
         ' if loads remain. With none left, Back turns into Close.
         If Me.tlBatchedLoads.Items.GetLength(0) > 0 Then

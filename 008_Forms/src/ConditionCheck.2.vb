@@ -166,6 +166,7 @@ Partial Public Class ConditionCheck
             ElseIf nCount = 0 Then
                 DisplayMessageBox(ErrorType.Critical, Me, "No Masterdata", "Condition Check Masterdata is required to use this functionality and must be downloaded from TelroVik. ", gobjRFConnection.IsConnected)
                 CloseForm()
+                Exit Sub
             End If
 
             LoadCombos()

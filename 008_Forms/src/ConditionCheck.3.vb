@@ -37,11 +37,11 @@ Partial Public Class ConditionCheck
             End If
 
             ' The source pallet must be processed before the donor, because the donor's
-            ' IsZILDatabase is compared against the IsFenlaria value set here.
+            ' IsZILDatabase is compared against the IsZespri value set here.
             Select Case nType
                 Case PalletType.Source
                     lblMaterialString1.Text = dsPalletTransfer.Tables("Pallet").Rows(0).Item("MaterialString")
-                    IsFenlaria = dsPalletTransfer.Tables("Pallet").Rows(0).Item("IsZILDatabase")
+                    IsZespri = dsPalletTransfer.Tables("Pallet").Rows(0).Item("IsZILDatabase")
                     ' The grid's table styles are built only on the first load. Later loads just
                     ' rebind the data source.
                     If grdSourcePalletLines.TableStyles.Count = 0 Then
@@ -53,8 +53,8 @@ Partial Public Class ConditionCheck
                     End If
                 Case Else
                     lblMaterialString4.Text = dsPalletTransfer.Tables("Pallet").Rows(0).Item("MaterialString")
-                    If dsPalletTransfer.Tables("Pallet").Rows(0).Item("IsZILDatabase") <> IsFenlaria Then
-                        szErrorMessage = "Database mismatch, Source Pallet is " & IIf(IsFenlaria = True, "ZIL", "NONZIL") & ", Donor Pallet is " & IIf(dsPalletTransfer.Tables("Pallet").Rows(0).Item("IsZILDatabase"), "ZIL", "NONZIL")
+                    If dsPalletTransfer.Tables("Pallet").Rows(0).Item("IsZILDatabase") <> IsZespri Then
+                        szErrorMessage = "Database mismatch, Source Pallet is " & IIf(IsZespri = True, "ZIL", "NONZIL") & ", Donor Pallet is " & IIf(dsPalletTransfer.Tables("Pallet").Rows(0).Item("IsZILDatabase"), "ZIL", "NONZIL")
                         ProcessPallet = False
                         Exit Function
                     End If
@@ -301,13 +301,13 @@ Partial Public Class ConditionCheck
                 If nRecordCount = 0 Then
                     ' Single quotes are doubled for the SQL literal. MatArea gets the "*" prefix
                     ' that the send routine strips off again.
-                    strSQL = "INSERT INTO ConditionCheckHeader(ReferenceNumber, PalletNumber, Grower, PackRun, MatArea, IsFenlaria, MarketHold, SourceMaterialString) VALUES ('" & _
+                    strSQL = "INSERT INTO ConditionCheckHeader(ReferenceNumber, PalletNumber, Grower, PackRun, MatArea, IsZespri, MarketHold, SourceMaterialString) VALUES ('" & _
                                   Replace(txtReference.Text, "'", "''") & "', '" & Replace(SourcePallet, "'", "''") & "','" & Replace(SourceGrowerLine("grower").ToString, "'", "''") & "','" & Replace(SourceGrowerLine("packrun").ToString, "'", "''") & "','*" & Replace(SourceGrowerLine("maturityarea").ToString, "'", "''") & _
-                                  "'," & IIf(IsFenlaria, 1, 0) & ",'" & Replace(MarketHold, "'", "''") & "','" & Replace(lblMaterialString1.Text, "'", "''") & "')"
+                                  "'," & IIf(IsZespri, 1, 0) & ",'" & Replace(MarketHold, "'", "''") & "','" & Replace(lblMaterialString1.Text, "'", "''") & "')"
                 Else
                     strSQL = "UPDATE ConditionCheckHeader SET ReferenceNumber = '" & Replace(txtReference.Text, "'", "''") & _
                              "', PalletNumber ='" & Replace(SourcePallet, "'", "''") & "', Grower ='" & Replace(SourceGrowerLine("grower").ToString, "'", "''") & "', PackRun ='" & Replace(SourceGrowerLine("packrun").ToString, "'", "''") & "', MatArea ='*" & Replace(SourceGrowerLine("maturityarea").ToString, "'", "''") & _
-                              "', IsFenlaria =" & IIf(IsFenlaria, 1, 0) & ",MarketHold ='" & Replace(MarketHold, "'", "''") & "', SourceMaterialString ='" & Replace(lblMaterialString1.Text, "'", "''") & "'"
+                              "', IsZespri =" & IIf(IsZespri, 1, 0) & ",MarketHold ='" & Replace(MarketHold, "'", "''") & "', SourceMaterialString ='" & Replace(lblMaterialString1.Text, "'", "''") & "'"
                 End If
                 If Not oFD.ExecuteNonQuery(strSQL, szErrorMessage) Then
                     SaveSourcePalletInfo = False
@@ -468,11 +468,11 @@ Partial Public Class ConditionCheck
 
             With gobjSettings
                 ' The sticky default is stored separately for ZIL and non-ZIL pallets, keyed by
-                ' IsFenlaria from the source pallet.
-                If IsFenlaria Then
-                    .ConditionCheckingStickeySampleSizeFenlariaID = lstSampleSizes.Item(cmbSampleSize.SelectedItemIndex).ID
+                ' IsZespri from the source pallet.
+                If IsZespri Then
+                    .ConditionCheckingStickeySampleSizeZespriID = lstSampleSizes.Item(cmbSampleSize.SelectedItemIndex).ID
                 Else
-                    .ConditionCheckingStickeySampleSizeNonFenlariaID = lstSampleSizes.Item(cmbSampleSize.SelectedItemIndex).ID
+                    .ConditionCheckingStickeySampleSizeNonZespriID = lstSampleSizes.Item(cmbSampleSize.SelectedItemIndex).ID
                 End If
                 .SaveSettings()
             End With

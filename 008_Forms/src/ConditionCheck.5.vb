@@ -28,12 +28,12 @@ Partial Public Class ConditionCheck
 
 #Region " Private Member Variables "
 
-    Private lstSampleSizes As List(Of ComboBoxItem)
+    Private lstSampleSizes As New List(Of ComboBoxItem)
     Private mbFormIsLoading As Boolean
     Private mszCurrentSampleSize As String
     Private mbSourcePalletIsDirty As Boolean
     Private mbDonorPalletIsDirty As Boolean
-    Private mszLastDonorPallet As String
+    Private mszLastDonorPallet As String = ""
 #End Region
 
 #Region " Form Events "
@@ -169,6 +169,9 @@ Partial Public Class ConditionCheck
     Private Sub lstSummary_DrawItem(ByVal sender As Object, ByVal e As OpenNETCF.Windows.Forms.DrawItemEventArgs) Handles lstSummary.DrawItem
 
         Dim iColorCode As Integer = 0
+        ' The item font is kept local: setting the form's Font here would repaint the list from
+        ' inside its own DrawItem on the desktop.
+        Dim fntItem As System.Drawing.Font
 
         ' The first matching case wins, so order matters. A line containing both "Source" and
         ' "Fail" draws grey, not red.
@@ -200,23 +203,23 @@ Partial Public Class ConditionCheck
 
             Case 1
                 e.DrawBackground(Color.LightGray)
-                Me.Font = New System.Drawing.Font(Me.Font.Name, Me.Font.Size, System.Drawing.FontStyle.Bold)
+                fntItem = New System.Drawing.Font(Me.Font.Name, Me.Font.Size, System.Drawing.FontStyle.Bold)
 
             Case 2
                 e.DrawBackground(Color.LightGreen)
-                Me.Font = New System.Drawing.Font(Me.Font.Name, Me.Font.Size, System.Drawing.FontStyle.Bold)
+                fntItem = New System.Drawing.Font(Me.Font.Name, Me.Font.Size, System.Drawing.FontStyle.Bold)
 
             Case 3
                 e.DrawBackground(Color.Red)
-                Me.Font = New System.Drawing.Font(Me.Font.Name, Me.Font.Size, System.Drawing.FontStyle.Bold)
+                fntItem = New System.Drawing.Font(Me.Font.Name, Me.Font.Size, System.Drawing.FontStyle.Bold)
 
             Case Else
                 e.DrawBackground(Color.White)
-                Me.Font = New System.Drawing.Font(Me.Font.Name, Me.Font.Size, System.Drawing.FontStyle.Regular)
+                fntItem = New System.Drawing.Font(Me.Font.Name, Me.Font.Size, System.Drawing.FontStyle.Regular)
 
         End Select
 
-        e.Graphics.DrawString(lstSummary.Items(e.Index).ToString, Me.Font, New SolidBrush(Color.Black), e.Bounds.X + 2, e.Bounds.Y)
+        e.Graphics.DrawString(lstSummary.Items(e.Index).ToString, fntItem, New SolidBrush(Color.Black), e.Bounds.X + 2, e.Bounds.Y)
 
     End Sub
 

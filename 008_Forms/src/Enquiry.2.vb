@@ -14,7 +14,7 @@ Partial Public Class Enquiry
         pnlItemData.Size = New Size(642, 476)
         lblPalletHeader.Size = New Size(642, 42)
         Dim ctl As Control
-        For Each ctl In TPanelVista2.Controls
+        For Each ctl In New ArrayList(TPanelVista2.Controls)
             TPanelVista2.Controls.Remove(ctl)
             pnlItemData.Controls.Add(ctl)
         Next
@@ -48,7 +48,7 @@ Partial Public Class Enquiry
         btnNext1.Location = New Point(328, 370)
         btnNext1.Size = btnClose1.Size
         pnlLineData.Size = pnlItemData.Size
-        For Each ctl In TPanelVista1.Controls
+        For Each ctl In New ArrayList(TPanelVista1.Controls)
             TPanelVista1.Controls.Remove(ctl)
             pnlLineData.Controls.Add(ctl)
         Next
@@ -189,12 +189,6 @@ Partial Public Class Enquiry
 
 #Region "Display Data"
 
-    Dim DataSet As DataSet
-
-    ''' <summary>
-    ''' Keeps the last resolved item code between scans.
-    ''' </summary>
-    Private Item As String
     Private Sub DisplayData()
 
         Dim tblLines As DataTable = New DataTable("Lines")

@@ -75,7 +75,7 @@ Partial Public Class GarnevikBinReceipts
                         Exit Function
                     End If
                     'We havent got this Bin Lot yet lets see if a Yard with this Number is on the Handheld
-                    If (mobjReceipt.OpenReceipt(, nCurrentReceiptID, szErrorMessage) = False) Then
+                    If (mobjReceipt.OpenReceipt(Nothing, nCurrentReceiptID, szErrorMessage) = False) Then
                         If (szErrorMessage.Length <= 0) Then
                             mszAddThisBin = txtScannedBin.Text
                             Common.DisplayMessageBox(BusinessObjects.Common.ErrorType.Error, Me, "New Docket", "Please enter new Docket Details for Yard " & szCurrentBinLot, BusinessObjects.Common.gobjRFConnection.IsConnected)
@@ -136,7 +136,7 @@ Partial Public Class GarnevikBinReceipts
             'We need to recheck that wr haven't swapped Yards
             If mobjReceipt.ReceiptID <> nCurrentReceiptID Then
                 mobjReceipt = New BusinessObjects.Receipt(Common.gobjSettings.DatabaseConnectionString) 'Create the Receipt Object
-                If mobjReceipt.OpenReceipt(, nCurrentReceiptID, szErrorMessage) = False Then
+                If mobjReceipt.OpenReceipt(Nothing, nCurrentReceiptID, szErrorMessage) = False Then
                     Common.DisplayMessageBox(BusinessObjects.Common.ErrorType.Error, Me, "Cannot Open Receipt", szErrorMessage, BusinessObjects.Common.gobjRFConnection.IsConnected)
                 Else
                     If (PopulateReceiptPanel(szErrorMessage) = False) Then
@@ -712,7 +712,8 @@ Partial Public Class GarnevikBinReceipts
                 Next
 
                 nCount = 0
-                For Each oLocation As ComboBoxItem In lstTargetLocation
+                ' Looked up in the site's list that cmbTargetLocation is bound to.
+                For Each oLocation As ComboBoxItem In DirectCast(cmbTargetLocation.DataSource, List(Of ComboBoxItem))
                     If (oLocation.ID = mobjReceipt.TargetLocationID) Then
                         cmbTargetLocation.SelectedItemIndex = nCount
                         Exit For

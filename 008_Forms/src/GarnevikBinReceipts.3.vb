@@ -19,7 +19,7 @@ Partial Public Class GarnevikBinReceipts
     Private mbFormIsLoading As Boolean
     Private mobjReceipt As Receipt
     Private mbIsDirty As Boolean
-    Private mszAddThisBin As String
+    Private mszAddThisBin As String = ""
     Private mnSelectedMasterdataType As Masterdata
     ''' <summary>
     ''' Docket number of the load whose bins were last shown in the bins grid.
@@ -97,10 +97,10 @@ Partial Public Class GarnevikBinReceipts
     End Sub
 
     ''' <summary>
-    ''' One handler for six buttons, dispatched on the control's Name, so renaming a button breaks
+    ''' One handler for nine buttons, dispatched on the control's Name, so renaming a button breaks
     ''' its case here.
     ''' </summary>
-    Private Sub btnBack2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNew3.Click, btnDelete.Click, btnEdit.Click, btnBack2.Click, btnBack3.Click, btnNew.Click
+    Private Sub btnBack2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNew3.Click, btnDelete.Click, btnEdit.Click, btnBack2.Click, btnBack3.Click, btnNew.Click, btnViewBins.Click, btnDeleteBin.Click, TVistaButton2.Click
 
         Dim szMessage As String = String.Empty
         Dim szDeletedDocketNumber As String = String.Empty
@@ -239,6 +239,47 @@ Partial Public Class GarnevikBinReceipts
                     Cursor.Current = Cursors.Default
 
                     Exit Sub
+
+                Case "btnViewBins"
+
+                    If CurrentlySelectedBatchedLoad.Length > 0 Then
+                        DisplayBinsForALoad(CurrentlySelectedBatchedLoad)
+                        btnDeleteBin.Enabled = CType(grdLoadOfBins.DataSource, DataTable).Rows.Count > 0
+                    End If
+
+                Case "TVistaButton2" 'Close on pnlViewBins
+
+                    pnlViewBins.Location = New Point(984, 0)
+
+                Case "btnDeleteBin"
+
+                    If grdLoadOfBins.CurrentRowIndex = -1 Then Exit Sub
+
+                    If DisplayMessageBox(Common.ErrorType.Confirmation, btnDeleteBin, "Delete Bin", "Are you sure you wish to delete this Bin?", gobjRFConnection.IsConnected) = "Yes" Then
+
+                        szDeletedDocketNumber = CType(grdLoadOfBins.DataSource, DataTable).Rows(grdLoadOfBins.CurrentRowIndex).Item("BinNumber")
+
+                        If Not DeleteBin(szDeletedDocketNumber, gobjSettings.DatabaseConnectionString, szMessage) Then
+                            DisplayMessageBox(Common.ErrorType.Warning, btnDeleteBin, "Delete Bin", szMessage, gobjRFConnection.IsConnected)
+                            Exit Sub
+                        End If
+
+                        ' The load being edited holds its bins in memory as well.
+                        If Not mobjReceipt Is Nothing Then
+                            For Each binItem As Bin In mobjReceipt.Bins
+                                If binItem.BinNumber = szDeletedDocketNumber Then
+                                    mobjReceipt.Bins.Remove(binItem)
+                                    Exit For
+                                End If
+                            Next
+                        End If
+
+                        ' The bins of the shown load and the load counts are read again.
+                        DisplayBinsForALoad(mszReceiptDeleteBins)
+                        tlBatchedLoads.Items = Common.GarnevikBatchedLoads(gobjSettings.DatabaseConnectionString, False)
+                        btnDeleteBin.Enabled = CType(grdLoadOfBins.DataSource, DataTable).Rows.Count > 0
+
+                    End If
 
                 Case "btnSend"
 
@@ -563,6 +604,76 @@ Partial Public Class GarnevikBinReceipts
 
     End Sub
 
+    ''' <summary>
+    ''' Takes the row picked in datMasterdata into the combo the pick list was opened for, and
+    ''' returns to the panel underneath, with the scan handlers that PopulateSelectableMasterdata
+    ''' removed attached again.
+    ''' </summary>
+    Private Sub btnMasterdataSelect_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMasterdataSelect.Click
+
+        Dim cmb As RoundComboBox = cmbTruckCompany
+        Dim nID As Integer = -1
+        Dim nCount As Integer = 0
+
+        ResetAutoLogon()
+
+        Try
+
+            Select Case mnSelectedMasterdataType
+                Case Masterdata.TargetLocation
+                    cmb = cmbTargetLocation
+                Case Masterdata.PickGang
+                    cmb = cmbPickGang
+                Case Masterdata.BinType
+                    cmb = cmbBinType
+            End Select
+
+            If datMasterdata.CurrentRowIndex > -1 Then
+                nID = CInt(CType(datMasterdata.DataSource, DataTable).Rows(datMasterdata.CurrentRowIndex).Item("ID"))
+            End If
+
+            ' The ID is looked up in the list the combo is bound to. With no row picked, the combo
+            ' stays on "< SELECT >".
+            mbFormIsLoading = True
+            For Each objItem As ComboBoxItem In CType(cmb.DataSource, List(Of ComboBoxItem))
+                If objItem.ID = nID Then
+                    cmb.SelectedItemIndex = nCount
+                    If DocketNumber.Length > 0 Then mbIsDirty = True
+                    Exit For
+                End If
+                nCount += 1
+            Next
+            mbFormIsLoading = False
+
+            pnlSelectMasterdata.Location = New Point(738, 0)
+            If cmb.Parent Is pnlEnvelope Then
+                pnlEnvelope.Location = New Point(0, 0)
+                Me.Menu = New MainMenu()
+            End If
+
+            If Not gobjScanner1 Is Nothing Then
+                AddHandler gobjScanner1.OnScan, AddressOf ScannerHasFired
+            End If
+            If Not gobjScanner2 Is Nothing Then
+                AddHandler gobjScanner2.OnScan, AddressOf ScannerHasFired
+            End If
+
+        Catch ex As Exception
+
+            mbFormIsLoading = False
+            DisplayMessageBox(Common.ErrorType.Error, Me, "Masterdata Selection Error", ex.Message, gobjRFConnection.IsConnected)
+
+        End Try
+
+    End Sub
+
+    Private Sub btnCloseErrors_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCloseErrors.Click
+
+        ' SwapPanels reloads the batched loads as the error panel gives way to them.
+        SwapPanels(pnlErrorDisplay, pnlBatchedLoads)
+
+    End Sub
+
 #Region "Date - IWheel Validation Code"
 
     Private Sub iwReceivedDate_CylinderSpinningComplete(ByVal sender As Object, ByVal e As EvreRex.iWheel.CylinderSpinningCompleteEventArgs) Handles iwReceivedDate.CylinderSpinningComplete
@@ -657,7 +768,7 @@ Partial Public Class GarnevikBinReceipts
             'to the application. But if the current receipt number does start with a D, then ignoring the first character and then calculating the 
             'Mod11 check digit..
 
-            If szDocketNumber.StartsWith("D") Then szDocketNumber = Mid(szDocketNumber, 2, szDocketNumber.Length - 2)
+            If szDocketNumber.StartsWith("D") Then szDocketNumber = Mid(szDocketNumber, 2, szDocketNumber.Length - 1)
 
             szCheckDigit = CalculateCheckDigit(szDocketNumber)
 

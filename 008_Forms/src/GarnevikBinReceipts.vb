@@ -211,7 +211,7 @@ Partial Class GarnevikBinReceipts
             Select Case True
                 Case pnlOld Is Nothing
                 Case pnlOld.Name = "pnlEnvelope"
-                    ' A clean envelope is not validated or saved again. The target location index
+                    ' A clean envelope is not validated or saved again. The target location ID
                     ' is remembered only after a successful save.
                     If mbIsDirty Then
                         If Not FormIsValid(pnlOld, szErrorMessage) Then
@@ -224,7 +224,7 @@ Partial Class GarnevikBinReceipts
                             Exit Function
                         End If
                         With Common.gobjSettings
-                            .BinReceiptTargetLocationDefault = cmbTargetLocation.SelectedItemIndex
+                            .BinReceiptTargetLocationDefault = Room.ID
                         End With
                         mbIsDirty = False
                     End If
@@ -269,9 +269,9 @@ Partial Class GarnevikBinReceipts
                             .Text = .Text & "* " & szError & vbCrLf & vbCrLf
                         End With
                     Next
-                Case pnlOld.Name = "pnlErrorDisplays" And pnlNew.Name = "pnlBatchedLoad"
+                Case pnlOld.Name = "pnlErrorDisplay" And pnlNew.Name = "pnlBatchedLoads"
                     mszError = String.Empty
-                    tlBatchedLoads.Items = Common.BatchedLoads(Common.gobjSettings.DatabaseConnectionString, False)
+                    tlBatchedLoads.Items = Common.GarnevikBatchedLoads(Common.gobjSettings.DatabaseConnectionString, False)
                     If tlBatchedLoads.Items.GetLength(0) > 0 Then
                         btnSend.Enabled = True
                         btnEdit.Enabled = True
@@ -407,10 +407,9 @@ Partial Class GarnevikBinReceipts
         Dim szDescription As String = String.Empty
         mbFormIsLoading = True
         Dim nTruckIndex, nPickIndex As Integer
-        ' The configured prefix is compared with the literals "T" and "P". Any other prefix value
-        ' searches nothing and shows an empty message.
+        ' The caller passes the configured truck company or pick gang prefix.
         Select Case szType
-            Case "T"
+            Case Common.gobjSettings.BinReceiptTruckCompanyPrefix
                 ' The message drops the last character of the scanned value, so "123X" shows as
                 ' "123".
                 szMessage = "No Truck Companies found to match scanned Truck Company " & Mid(szValue, 1, Len(szValue) - 1)
@@ -430,7 +429,7 @@ Partial Class GarnevikBinReceipts
                         Exit For
                     End If
                 Next
-            Case "P"
+            Case Common.gobjSettings.BinReceiptPickGangPrefix
                 For nPickIndex = 0 To lstPickGang.Count - 1
                     szMessage = "No Pick Gangs found to match scanned Pick Gang " & Mid(szValue, 1, Len(szValue) - 1)
                     cmbPickGang.SelectedItemIndex = nPickIndex

@@ -131,10 +131,8 @@ Public Class InternalBinTransfer
                 obj.ID = CInt(drScanCount.Item(szTableName & "ID"))
                 obj.Description = Common.MeasureString(cmbTo, CStr(drScanCount.Item("Description")))
 
-                ' The current site is matched on the text returned by Common.MeasureString against
-                ' the label text, not on SiteID. A description that differs after measuring will
-                ' stay in the list.
-                If obj.Description <> lblCurrentSite.Text Then
+                ' The current site is left out, matched on its SiteID.
+                If obj.ID <> gobjSettings.CurrentSiteID Then
                     lstSiteTo.Add(obj)
                 End If
             Next drScanCount
@@ -286,7 +284,8 @@ Public Class InternalBinTransfer
         Try
             Cursor.Current = Cursors.WaitCursor
             ' The header row is built at send time, so it carries the destination selected when
-            ' Send is pressed.
+            ' Send is pressed. A header left by a failed attempt is dropped first.
+            mdatHeader.Rows.Clear()
             drSendHeader = mdatHeader.NewRow
             drSendHeader.Item("SourceSiteID") = SiteFrom
             drSendHeader.Item("DestinationSiteID") = SiteTo

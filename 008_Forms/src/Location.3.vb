@@ -527,11 +527,13 @@ Partial Public Class Location
                     ' eBatchedSiteLocations.
                     mlSelectedIndex = 0
                     If gobjScanner1 IsNot Nothing Then
-                        ' Every arrival at eScan adds one OnScan handler per scanner. Only the
-                        ' eView branch and CloseForm remove them, one each.
+                        ' Removed first, so that coming back to eScan from another screen never
+                        ' adds a second OnScan handler per scanner.
+                        RemoveHandler gobjScanner1.OnScan, AddressOf ScannerHasFired
                         AddHandler gobjScanner1.OnScan, AddressOf ScannerHasFired
                     End If
                     If gobjScanner2 IsNot Nothing Then
+                        RemoveHandler gobjScanner2.OnScan, AddressOf ScannerHasFired
                         AddHandler gobjScanner2.OnScan, AddressOf ScannerHasFired
                     End If
                     Menu = New MainMenu

@@ -27,4 +27,28 @@ Public Class myDataGridColumnStyle : Inherits DataGridColumnStyle
         End Try
 
     End Sub
+
+    ' The desktop DataGridColumnStyle also asks for these; a cell is painted by the Paint above.
+    Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer)
+        Paint(g, bounds, source, rowNum, False)
+    End Sub
+    Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal alignToRight As Boolean)
+        Paint(g, bounds, source, rowNum, Brushes.White, Brushes.Black, alignToRight)
+    End Sub
+    Protected Overrides Sub Abort(ByVal rowNum As Integer)
+    End Sub
+    Protected Overrides Function Commit(ByVal dataSource As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer) As Boolean
+        Return True
+    End Function
+    Protected Overrides Sub Edit(ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal bounds As System.Drawing.Rectangle, ByVal [readOnly] As Boolean, ByVal displayText As String, ByVal cellIsVisible As Boolean)
+    End Sub
+    Protected Overrides Function GetMinimumHeight() As Integer
+        Return GetPreferredHeight(Nothing, Nothing)
+    End Function
+    Protected Overrides Function GetPreferredHeight(ByVal g As System.Drawing.Graphics, ByVal value As Object) As Integer
+        Return 16
+    End Function
+    Protected Overrides Function GetPreferredSize(ByVal g As System.Drawing.Graphics, ByVal value As Object) As System.Drawing.Size
+        Return New System.Drawing.Size(Width, GetPreferredHeight(g, value))
+    End Function
 End Class

@@ -209,6 +209,25 @@ namespace CSharpTests.TransparentControls
 		}
 
 		[Fact]
+		public void Label_TakesTheFocusSoTheBoxLeftValidates()
+		{
+			TextBox box = new TextBox();
+			box.Bounds = new Rectangle(0, 0, 100, 20);
+			TLabel label = new TLabel();
+			label.Bounds = new Rectangle(0, 30, 100, 20);
+			int validated = 0;
+			box.Validated += delegate { validated++; };
+			using (Form form = ShowForm(new Size(200, 100), box, label))
+			{
+				box.Focus();
+				Application.DoEvents();
+				Assert.True(label.Focus());
+				Application.DoEvents();
+				Assert.Equal(1, validated);
+			}
+		}
+
+		[Fact]
 		public void Panel_ShowsAndHidesItsChildrenAsAUnit()
 		{
 			TPanelVista panel = new TPanelVista();

@@ -14,7 +14,9 @@ namespace EvreRex.TransparentControls
 		{
 			this.SetStyle(ControlStyles.UserPaint | ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer
 				| ControlStyles.ResizeRedraw | ControlStyles.SupportsTransparentBackColor, true);
-			this.SetStyle(ControlStyles.Selectable, false);
+			// A label can take the focus (the screens move it onto a label so that the box left
+			// behind validates), but tabbing passes it by.
+			this.TabStop = false;
 		}
 
 		private byte backColorOpacity = 255;

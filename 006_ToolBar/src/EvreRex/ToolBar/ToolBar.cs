@@ -327,13 +327,13 @@ namespace EvreRex.ToolBar
             _images = new TImageCollection();
             // -------------------
             _backgroundInkColorTargeted = new InkColor();
-            _backgroundInkColorTargeted.SetFrom(
+            _backgroundInkColorTargeted.SetAllColors(
                 WindowsXPLightGrey,
                 WindowsXPDarkGrey,
                 WindowsXP2KGrey,
                 WindowsXP2KBlack);
             _backgroundInkColorFocused = new InkColor();
-            _backgroundInkColorFocused.SetFrom(
+            _backgroundInkColorFocused.SetAllColors(
                 WindowsXPLightGrey,
                 WindowsXPDarkGrey,
                 WindowsXP2KGrey,

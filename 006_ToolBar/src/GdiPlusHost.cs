@@ -1,0 +1,38 @@
+using System;
+using System.Runtime.InteropServices;
+
+/// <summary>
+/// Starts and stops GDI+ for ShapeRenderer. ek is set once the library cannot be found, so
+/// drawing falls back to System.Drawing.
+/// </summary>
+internal static class GdiPlusHost {
+    internal static bool ek;
+
+    [DllImport("gdiplus", EntryPoint = "GdiplusStartup")]
+    private static extern GdiStatus GdiplusStartup(out IntPtr token, GdiplusStartupInput input, out GdiPlusStartupOutput output);
+
+    [DllImport("gdiplus", EntryPoint = "GdiplusShutdown")]
+    private static extern void GdiplusShutdown(IntPtr token);
+
+    internal static GdiStatus en(out IntPtr token, GdiplusStartupInput input, out GdiPlusStartupOutput output) {
+        try {
+            return GdiplusStartup(out token, input, out output);
+        } catch (MissingMethodException) {
+            ek = true;
+            token = IntPtr.Zero;
+            output = default(GdiPlusStartupOutput);
+            return GdiStatus.FileNotFound;
+        }
+    }
+
+    internal static void eo(IntPtr token) {
+        if (ek) {
+            return;
+        }
+        try {
+            GdiplusShutdown(token);
+        } catch (MissingMethodException) {
+            ek = true;
+        }
+    }
+}

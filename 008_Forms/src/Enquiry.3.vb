@@ -1,0 +1,11 @@
+Partial Public Class Enquiry
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
+End Class

@@ -1,0 +1,126 @@
+Imports System.Drawing
+Imports System.Linq
+Imports System.Windows.Forms
+Imports BusinessObjects
+
+''' <summary>
+''' Issue 16: Bin Receipt and Garnevik Bin Receipts, opened from the main menu, scans through the
+''' scanner stand-in, against the RF server stand-in.
+''' </summary>
+Public Class BinReceiptTests
+    Implements IClassFixture(Of RFServerFixture)
+
+    Private ReadOnly mobjServer As RFServerFixture
+
+    Public Sub New(objServer As RFServerFixture)
+        mobjServer = objServer
+    End Sub
+
+    Private Shared Function Count(szFrom As String) As Integer
+        Dim nCount As Integer, szError As String = ""
+        Assert.True(Common.GetRecordCount(nCount, "SELECT COUNT(*) FROM " & szFrom, Common.gobjSettings.DatabaseConnectionString, szError), szError)
+        Return nCount
+    End Function
+
+    ''' <summary>What the stand-in holds of a docket: it answers a second receipt of it with its bin count.</summary>
+    Private Shared Function ServerAnswerFor(szDocket As String) As String
+        Dim szError As String = ""
+        Dim ds As New DataSet("Data")
+        ds.Tables.Add("Receipt").Columns.AddRange({New DataColumn("DocketNumber"), New DataColumn("SiteID")})
+        ds.Tables("Receipt").Rows.Add(szDocket, Common.gobjSettings.CurrentSiteID)
+        Common.gobjTelroVikWeb.ReceiptBins(szError, ds, Common.gobjSettings.CurrentAppUserID, False, 1)
+        Return szError
+    End Function
+
+    <Fact>
+    Public Sub ReceiptWithThreeBinsIsSavedListedAndSent()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.BinReceipt = d.Open(Of Forms.BinReceipt)("btnBinReceipt")
+            d.Scan("D00012345")
+            ScreenDriver.Tap(frm, "btnNext1")
+            d.Scan("RCSB")
+            For Each szBin In {"1000000019", "1000000020", "1000000032", "1000000044"}
+                d.Scan(szBin)
+            Next
+            Assert.Equal(4, Count("Bin WHERE RoomID = 12"))
+
+            ' bin details: the fourth bin is tapped and deleted
+            ScreenDriver.Tap(frm, "btnNext2")
+            Dim tlBins As Control = ScreenDriver.Find(Of Control)(frm, "tlCurerentBins")
+            Dim szDeleted As String = CStr(CType(CType(tlBins, Object).DataSource, DataTable).Rows(3)(0))
+            ScreenDriver.TapAt(tlBins.Controls(0).Controls(0), 30, 3 * 20 + 10)
+            ScreenDriver.Tap(frm, "btnDeleteBin")
+            Assert.Equal(3, CType(CType(tlBins, Object).DataSource, DataTable).Rows.Count)
+            Assert.Equal(0, Count("Bin WHERE BinNumber = '" & szDeleted & "'"))
+
+            ' comments, then the batched loads
+            ScreenDriver.Tap(frm, "btnNext4")
+            ScreenDriver.Tap(frm, "btnNext5")
+            Dim szLoads As String() = CType(ScreenDriver.Find(Of Control)(frm, "tlBatchedLoads"), Object).Items
+            Assert.Single(szLoads)
+            Assert.Contains("12345 on ", szLoads(0))
+            Assert.Contains("|3 of ", szLoads(0))
+
+            ScreenDriver.Tap(frm, "btnSend")
+            Assert.StartsWith("**Docket 12345 has already been received with 3 bins", ServerAnswerFor("12345"))
+            Assert.Equal(0, Count("Bin"))
+            Assert.Equal(0, Count("Receipt"))
+            Assert.Equal({"Incorrect No. Of Bins Scanned: You have scanned 4 which is below the Expected number on the Load of 32", "Delete Bin: Are you sure you wish to delete this Bin?"}, d.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GarnevikChecksTheBinDigitAndAsksForADocketPerYard()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Common.gobjSettings.EnforceMod11CheckDigitCheckForBinReceipts = True
+            Dim frm As Forms.GarnevikBinReceipts = d.Open(Of Forms.GarnevikBinReceipts)("btnGarnevikBinReceipts")
+
+            ' a typed docket with a wrong check digit is corrected, then taken
+            ScreenDriver.Type(frm, "txtDocketNumber", "D12345")
+            Assert.Equal("Bad Docket Number: Docket Number 12345 does not have the correct check Mod11 digit." & vbNewLine & "Docket Number should be 12348", d.Messages.Single())
+            Assert.Equal("12348", ScreenDriver.Find(Of Control)(frm, "txtDocketNumber").Text)
+            ScreenDriver.Type(frm, "txtDocketNumber", "12348")
+
+            ' the truck company from the masterdata pick list that "< SELECT >" opens
+            Dim cmbTruck As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbTruckCompany")
+            cmbTruck.SelectedItemIndex = 0
+            Dim grdPick As DataGrid = ScreenDriver.Find(Of DataGrid)(frm, "datMasterdata")
+            Assert.Equal(Point.Empty, grdPick.Parent.Location)
+            grdPick.CurrentRowIndex = 1
+            ScreenDriver.Tap(frm, "btnMasterdataSelect")
+            Assert.Equal("Eastern F", cmbTruck.Items(cmbTruck.SelectedItemIndex))
+            Assert.Equal(Point.Empty, ScreenDriver.Find(Of Control)(frm, "pnlEnvelope").Location)
+            ScreenDriver.Tap(frm, "btnNext1")
+            d.Messages.Clear()
+            ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbBinType").SelectedItemIndex = 1
+            d.Scan("1000000018")
+            Assert.Equal("Bin Exists: Please enter a valid bin number.  Bin Number failed check digit routine.", d.Messages.Single())
+            d.Scan("1000000019")
+            Assert.Equal(1, Count("Bin WHERE BinNumber = '1000000019'"))
+
+            ' a bin of another yard asks for its own docket, then is taken on it
+            d.Scan("2000000015")
+            Assert.Equal("New Docket: Please enter new Docket Details for Yard 2000", d.Messages.Last())
+            Assert.Equal(Point.Empty, ScreenDriver.Find(Of Control)(frm, "pnlEnvelope").Location)
+            d.Scan("D00022342")
+            ScreenDriver.Tap(frm, "btnNext1")
+            Assert.Equal(1, Count("Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE BinNumber = '2000000015' AND DocketNumber = '22342' AND TruckingCompanyID = 2"))
+
+            ' batched loads: the first load's bins are viewed and its bin deleted
+            ScreenDriver.Tap(frm, "btnNext2")
+            Dim tlLoads As Control = ScreenDriver.Find(Of Control)(frm, "tlBatchedLoads")
+            Assert.Equal(2, CType(CType(tlLoads, Object).Items, String()).Length)
+            ScreenDriver.TapAt(tlLoads.Controls(0).Controls(0), 60, 10)
+            ScreenDriver.Tap(frm, "btnViewBins")
+            Dim grdBins As DataGrid = ScreenDriver.Find(Of DataGrid)(frm, "grdLoadOfBins")
+            Assert.Equal(Point.Empty, grdBins.Parent.Location)
+            Assert.Equal("1000000019", CStr(CType(grdBins.DataSource, DataTable).Rows.Cast(Of DataRow).Single()(0)))
+            ScreenDriver.Tap(frm, "btnDeleteBin")
+            Assert.Equal(0, CType(grdBins.DataSource, DataTable).Rows.Count)
+            Assert.Equal(0, Count("Bin WHERE BinNumber = '1000000019'"))
+            ScreenDriver.Tap(frm, "TVistaButton2")
+            Assert.NotEqual(Point.Empty, grdBins.Parent.Location)
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,81 @@
+Imports System.Drawing
+Imports System.Linq
+Imports System.Windows.Forms
+Imports BusinessObjects
+
+''' <summary>
+''' Issue 17: Condition Check and Enquiry, opened from the main menu, scans through the scanner
+''' stand-in, against the RF server stand-in.
+''' </summary>
+Public Class ConditionCheckTests
+    Implements IClassFixture(Of RFServerFixture)
+
+    Private ReadOnly mobjServer As RFServerFixture
+
+    Public Sub New(objServer As RFServerFixture)
+        mobjServer = objServer
+    End Sub
+
+    <Fact>
+    Public Sub CheckWithTwoDefectsAndADonorIsPassedAndSent()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
+            d.Scan("9999999999")
+            Assert.Equal("Source Pallet Error: Pallet 9999999999 is unknown.", d.Messages.Single())
+
+            ' source pallet, its first grower line
+            d.Scan("9000000011")
+            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REF1"
+            ScreenDriver.Tap(frm, "btnNext1")
+
+            ' two defects of the 30 fruit sample
+            Dim cmbDefect As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbDefect")
+            For Each nDefect In {0, 1}
+                cmbDefect.SelectedItemIndex = nDefect
+                ScreenDriver.Find(Of Control)(frm, "txtDefectQuantity").Text = "2"
+                ScreenDriver.Tap(frm, "btnAddDefect")
+            Next
+            ScreenDriver.Tap(frm, "btnNext2")
+
+            ' donor pallet and QC pin; a QC-pin-prefixed scan is no donor
+            d.Scan(Common.gobjSettings.CCQCPinPrefix & "1")
+            Assert.Equal("", ScreenDriver.Find(Of Control)(frm, "txtDonorPallet").Text)
+            d.Scan("P0000044")
+            ScreenDriver.Find(Of Control)(frm, "txtQCPin").Text = "1"
+            ScreenDriver.Tap(frm, "btnNext3")
+
+            ' summary: the owner-drawn list holds the check, Pass, then Send
+            Dim lstSummary As ListBox = ScreenDriver.Find(Of ListBox)(frm, "lstSummary")
+            ScreenDriver.Tap(frm, "btnPass")
+            Assert.Contains("Condition Check Result - Pass", lstSummary.Items(0).ToString())
+            Assert.Contains("Defects : 2", lstSummary.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+            d.Answers.Enqueue(0)
+            d.Answers.Enqueue(1)
+            ScreenDriver.Tap(frm, "btnSend")
+            Assert.Equal("Successful CCK Send: Condition check REF1 for pallet 9000000011 pack run PR1001 saved: Pass, 4 defects.", d.Messages(1))
+
+            Dim nCount As Integer, szError As String = ""
+            For Each szTable In {"ConditionCheckHeader", "ConditionCheckDefect"}
+                Assert.True(Common.GetRecordCount(nCount, "SELECT COUNT(*) FROM " & szTable, Common.gobjSettings.DatabaseConnectionString, szError), szError)
+                Assert.Equal(0, nCount)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnquiryShowsPackDetailsAndGrowerLines()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.Enquiry = d.Open(Of Forms.Enquiry)("btnEnquiry")
+            d.Scan("9000000011")
+            Assert.Empty(d.Messages)
+            Assert.Equal("Pallet Status :Available", ScreenDriver.Find(Of Control)(frm, "lblPalletHeader").Text)
+            Assert.Equal("RWA-3-A", ScreenDriver.Find(Of Control)(frm, "lblLocation").Text)
+            Dim dtLines As DataTable = CType(ScreenDriver.Find(Of DataGrid)(frm, "grdLines").DataSource, DataTable)
+            Assert.Equal({"PR1001", "PR1002"}, dtLines.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("PackRun"))))
+
+            d.Scan("9999999999")
+            Assert.Equal("Enquiry Error: Pallet 9999999999 is unknown.", d.Messages.Single())
+        End Using
+    End Sub
+
+End Class
