@@ -15,9 +15,12 @@ internal static class ScreenCapture
         if (window != null)
             origin = window.PointToScreen(origin);
         Bitmap bitmap = new Bitmap(Math.Max(rect.Width, 1), Math.Max(rect.Height, 1));
+        // Only the part of rect that lies on the screen can be copied.
+        Rectangle visible = Rectangle.Intersect(new Rectangle(origin, bitmap.Size), Screen.PrimaryScreen.Bounds);
         using (Graphics g = Graphics.FromImage(bitmap))
         {
-            g.CopyFromScreen(origin, Point.Empty, bitmap.Size);
+            if (!visible.IsEmpty)
+                g.CopyFromScreen(visible.Location, new Point(visible.X - origin.X, visible.Y - origin.Y), visible.Size);
         }
         return bitmap;
     }
