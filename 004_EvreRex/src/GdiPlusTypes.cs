@@ -4,34 +4,6 @@ using System.Runtime.InteropServices;
 // Value types of the GDI+ flat API used by GdiPlusNative, DeviceGraphics, NativePen and the brushes.
 // Shared source: 006_ToolBar links this file.
 
-/// <summary>
-/// Status returned by every GDI+ flat-API call (GpStatus).
-/// </summary>
-internal enum GdiStatus
-{
-	Ok = 0,
-	GenericError = 1,
-	InvalidParameter = 2,
-	OutOfMemory = 3,
-	ObjectBusy = 4,
-	InsufficientBuffer = 5,
-	NotImplemented = 6,
-	Win32Error = 7,
-	WrongState = 8,
-	Aborted = 9,
-	FileNotFound = 10,
-	ValueOverflow = 11,
-	AccessDenied = 12,
-	UnknownImageFormat = 13,
-	FontFamilyNotFound = 14,
-	FontStyleNotFound = 15,
-	NotTrueTypeFont = 16,
-	UnsupportedGdiplusVersion = 17,
-	GdiplusNotInitialized = 18,
-	PropertyNotFound = 19,
-	PropertyNotSupported = 20
-}
-
 [StructLayout(LayoutKind.Sequential)]
 internal sealed class GdiplusStartupInput
 {

@@ -1,1 +1,2 @@
 [assembly: System.Runtime.CompilerServices.InternalsVisibleTo("EvreRex.ToolBar")]
+[assembly: System.Runtime.CompilerServices.InternalsVisibleTo("EvreRex.ComboBox")]
