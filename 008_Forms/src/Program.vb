@@ -39,6 +39,7 @@ Public Module Program
 
         If gobjSettings.WebserviceAddress.Length = 0 Then
             Dim frmWebservice As New Webservice
+            FillScreen(frmWebservice)
             frmWebservice.OpenForm()
             Return frmWebservice.Successful
         End If
@@ -47,5 +48,15 @@ Public Module Program
         gobjTelroVikWeb.Url = gobjSettings.WebserviceAddress
         Return True
     End Function
+
+    ''' <summary>
+    ''' The screens open maximized, as on the device; where no window manager applies that (Xvfb),
+    ''' they are placed over the whole screen here.
+    ''' </summary>
+    Friend Sub FillScreen(ByVal frm As Form)
+        frm.StartPosition = FormStartPosition.Manual
+        frm.Location = New Point(0, 0)
+        frm.ClientSize = Screen.PrimaryScreen.Bounds.Size
+    End Sub
 
 End Module

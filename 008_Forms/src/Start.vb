@@ -35,16 +35,6 @@ Partial Public Class Start
         Me.Show()
     End Sub
 
-    ''' <summary>
-    ''' The screens open maximized, as on the device; where no window manager applies that (Xvfb),
-    ''' they are placed over the whole screen here.
-    ''' </summary>
-    Private Shared Sub FillScreen(ByVal frm As Form)
-        frm.StartPosition = FormStartPosition.Manual
-        frm.Location = New Point(0, 0)
-        frm.ClientSize = Screen.PrimaryScreen.Bounds.Size
-    End Sub
-
     Private Sub Start_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
         RemoveHandler Common.EventHasOccurred, AddressOf Common_EventHasOccurred
         UnSetupAutoRF()
@@ -277,6 +267,7 @@ Partial Public Class Start
         If sender IsNot mfrmScreen Then Exit Sub
         RemoveHandler mfrmScreen.FormClosed, AddressOf Screen_FormClosed
         mfrmScreen = Nothing
+        UnSetupScanner()
         If mtmrScreen IsNot Nothing Then
             RemoveHandler mtmrScreen.Tick, AddressOf AutoLogout_Tick
             mtmrScreen.Dispose()

@@ -107,20 +107,22 @@ Public Class DeviceJobTests
     <Fact>
     Public Sub SetupScannerDeliversEachScannerTypesReadsToOnScan()
         Dim szFeed As String = Path.Combine(mszFolder, "scanner.feed")
+        Dim szFeedBefore As String = Environment.GetEnvironmentVariable("TELROVIK_SCANNER_FEED")
+        Dim szPortBefore As String = Environment.GetEnvironmentVariable("TELROVIK_PORT_COM1")
         File.WriteAllText(szFeed, "")
         Environment.SetEnvironmentVariable("TELROVIK_SCANNER_FEED", szFeed)
         Dim objFeed As Action(Of String) = Sub(szLine) File.AppendAllText(szFeed, szLine & vbLf)
-
-        Common.gobjSettings.Scanner1Type = CStr(Common.ScanDevice.None)
-        Assert.True(SetupScanner())
-        Assert.Null(Common.gobjScanner1)
-        Assert.Equal("1000000019", ScanThrough(CStr(Common.ScanDevice.SymbolSeries), objFeed, "1000000019"))
-        Assert.Equal("1000000020", ScanThrough(CStr(Common.ScanDevice.IntermecSeries), objFeed, "1000000020"))
 
         ' the serial scanner reads COM1:, here one end of a pseudo terminal pair
         Dim szPort As String = Path.Combine(mszFolder, "com1"), szOther As String = Path.Combine(mszFolder, "scanner")
         Dim objSocat As Process = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & szPort & " pty,raw,echo=0,link=" & szOther) With {.UseShellExecute = False})
         Try
+            Common.gobjSettings.Scanner1Type = CStr(Common.ScanDevice.None)
+            Assert.True(SetupScanner())
+            Assert.Null(Common.gobjScanner1)
+            Assert.Equal("1000000019", ScanThrough(CStr(Common.ScanDevice.SymbolSeries), objFeed, "1000000019"))
+            Assert.Equal("1000000020", ScanThrough(CStr(Common.ScanDevice.IntermecSeries), objFeed, "1000000020"))
+
             For i As Integer = 1 To 50
                 If File.Exists(szPort) AndAlso File.Exists(szOther) Then Exit For
                 Thread.Sleep(100)
@@ -137,6 +139,8 @@ Public Class DeviceJobTests
         Finally
             objSocat.Kill()
             objSocat.WaitForExit()
+            Environment.SetEnvironmentVariable("TELROVIK_SCANNER_FEED", szFeedBefore)
+            Environment.SetEnvironmentVariable("TELROVIK_PORT_COM1", szPortBefore)
         End Try
     End Sub
 

@@ -91,7 +91,7 @@ Public Class StartTests
                 Dim frmScreen As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType() Is objScreen.Item2)
                 Assert.True(frmScreen IsNot Nothing AndAlso frmScreen.Visible, objScreen.Item2.Name & " did not open: " & String.Join(" | ", objUi.Messages))
                 If objScreen.Item3 IsNot Nothing Then Assert.Equal(objScreen.Item3, Ui.TopPage(frmScreen))
-                frmScreen.Close()
+                Ui.CloseScreen(frmScreen)
                 Ui.Pump(100)
             Next
             Assert.Empty(objUi.Messages)

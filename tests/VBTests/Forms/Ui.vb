@@ -35,6 +35,12 @@ Public Class Ui
         Pump(200)
     End Sub
 
+    ''' <summary>Closes a screen as its close button does (its CloseForm lets go of the scanner and events), else Close.</summary>
+    Public Shared Sub CloseScreen(ByVal frm As Form)
+        Dim objClose As MethodInfo = frm.GetType().GetMethod("CloseForm", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+        If objClose Is Nothing Then frm.Close() Else objClose.Invoke(frm, Nothing)
+    End Sub
+
     Public Shared Sub Pump(ByVal nMilliseconds As Integer)
         Dim dtEnd As Date = Date.Now.AddMilliseconds(nMilliseconds)
         Do
@@ -73,9 +79,11 @@ Public Class Ui
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mtmr.Dispose()
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+            CloseScreen(frm)
             frm.Dispose()
         Next
+        Common.UnSetupScanner()
     End Sub
 
 End Class

@@ -78,4 +78,22 @@ Public Class ConditionCheckTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EnquiryOpenedAgainAfterAnAutoLogoutTakesScans()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Common.gobjSettings.AutoLogout = True
+            d.Open(Of Forms.Enquiry)("btnEnquiry")
+            ' the screen's auto-logout timer ticks: the screen closes, back to the log in
+            Dim tmr As Timer = CType(GetType(Forms.Start).GetField("mtmrScreen", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d.Start), Timer)
+            GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tmr, {EventArgs.Empty})
+            Ui.Pump(300)
+            ScreenDriver.Find(Of Control)(d.Start, "txtPassword").Text = "kiwi1"
+            ScreenDriver.Tap(d.Start, "btnLogin")
+            ScreenDriver.Tap(d.Start, "btnFruitClassNext")
+            Dim frm As Forms.Enquiry = d.Open(Of Forms.Enquiry)("btnEnquiry")
+            d.Scan("9000000011")
+            Assert.Equal("Pallet Status :Available", ScreenDriver.Find(Of Control)(frm, "lblPalletHeader").Text)
+        End Using
+    End Sub
+
 End Class

@@ -120,6 +120,7 @@ Public Class LocationSettingsTests
             tmr.Start()
             frm.OpenForm()
             tmr.Dispose()
+            frm.Dispose()
             Assert.True(frm.Successful)
             Assert.Equal(2, nStep)
             Assert.Single(d.Messages)

@@ -15,6 +15,8 @@ Public Class ScreenDriver
     Implements IDisposable
 
     Private ReadOnly mszFeed As String
+    Private ReadOnly mszFeedBefore As String = Environment.GetEnvironmentVariable("TELROVIK_SCANNER_FEED")
+    Private ReadOnly mobjContextBefore As SynchronizationContext = SynchronizationContext.Current
     Private WithEvents mtmrAnswer As New System.Windows.Forms.Timer With {.Interval = 50}
 
     ''' <summary>"Title: text" of each message box shown, in order.</summary>
@@ -108,12 +110,14 @@ Public Class ScreenDriver
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each frm As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
-            If Not TypeOf frm Is EvreRex.MessageBox.MessageBoxModal Then frm.Close()
+            If Not TypeOf frm Is EvreRex.MessageBox.MessageBoxModal Then Ui.CloseScreen(frm)
         Next
         Ui.Pump(100)
         mtmrAnswer.Dispose()
         RemoveHandler Application.ThreadException, AddressOf ThreadException
         Common.UnSetupScanner()
+        Environment.SetEnvironmentVariable("TELROVIK_SCANNER_FEED", mszFeedBefore)
+        SynchronizationContext.SetSynchronizationContext(mobjContextBefore)
     End Sub
 
 End Class
