@@ -222,18 +222,20 @@ namespace OpenNETCF.IO.Serial
                 DataReceived();
         }
 
-        // Waits up to 200 ms for bytes from the character device: 0 when none came, -1 when it is gone.
+        // Waits up to 200 ms for bytes from the character device: 0 when none came or the wait was
+        // interrupted (Mono's collector does that), -1 when it is gone.
         private int ReadDevice(byte[] chunk)
         {
             PollFd[] fds = { new PollFd { fd = device, events = POLLIN } };
             int ready = poll(fds, 1, 200);
-            if (ready == 0) return 0;
+            if (ready == 0 || (ready < 0 && Marshal.GetLastWin32Error() == EINTR)) return 0;
             if (ready < 0 || (fds[0].revents & POLLIN) == 0) return -1;
             return (int)read(device, chunk, (IntPtr)chunk.Length);
         }
 
         private const int O_RDONLY = 0, O_NOCTTY = 0x100;
         private const short POLLIN = 1;
+        private const int EINTR = 4;
 
         [StructLayout(LayoutKind.Sequential)]
         private struct PollFd
@@ -249,7 +251,7 @@ namespace OpenNETCF.IO.Serial
         [DllImport("libc")]
         private static extern int close(int fd);
 
-        [DllImport("libc")]
+        [DllImport("libc", SetLastError = true)]
         private static extern int poll([In, Out] PollFd[] fds, uint count, int timeout);
 
         [DllImport("libc")]

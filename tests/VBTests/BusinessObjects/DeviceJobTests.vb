@@ -134,7 +134,15 @@ Public Class DeviceJobTests
                                                          objScanner.Write(ab, 0, ab.Length)
                                                          objScanner.Flush()
                                                      End Sub
-                Assert.Equal("1000000032" & vbCr, ScanThrough(CStr(Common.ScanDevice.Serial1), objSerial, "1000000032"))
+                ' a collection between two scans (as after database work) must not end the port's reading
+                Dim objTwoScans As Action(Of String) = Sub(szLine)
+                                                           objSerial("1000000031")
+                                                           Thread.Sleep(300)
+                                                           GC.Collect()
+                                                           GC.WaitForPendingFinalizers()
+                                                           objSerial(szLine)
+                                                       End Sub
+                Assert.Equal("1000000031" & vbCr & "1000000032" & vbCr, ScanThrough(CStr(Common.ScanDevice.Serial1), objTwoScans, "1000000032"))
             End Using
         Finally
             objSocat.Kill()
