@@ -5,8 +5,7 @@ using System.Runtime.InteropServices;
 /// <summary>
 /// GDI+ flat-API declarations (libgdiplus on Mono exports them all): pens, solid brushes, custom caps
 /// and the graphics, path and line-brush calls that DeviceGraphics draws with.
-/// Shared source: 006_ToolBar links this file; the brush calls only the unused brush classes make
-/// are in GdiPlusNative.Brushes.cs.
+/// The brush calls only the unused brush classes make are in GdiPlusNative.Brushes.cs.
 /// </summary>
 internal static partial class GdiPlusNative
 {

@@ -2,7 +2,6 @@ using System;
 using System.Runtime.InteropServices;
 
 // Value types of the GDI+ flat API used by GdiPlusNative, DeviceGraphics, NativePen and the brushes.
-// Shared source: 006_ToolBar links this file.
 
 [StructLayout(LayoutKind.Sequential)]
 internal sealed class GdiplusStartupInput

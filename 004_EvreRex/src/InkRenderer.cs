@@ -1,17 +1,12 @@
 using System;
 using System.Drawing;
 using System.Drawing.Drawing2D;
-#if EVREREX_TOOLBAR
-using InkColor = EvreRex.WaitingBar.InkColor;
-#else
 using InkColor = EvreRex.ComboBox.InkColor;
-#endif
 
 /// <summary>
 /// Managed System.Drawing counterpart of DeviceGraphics, used when native GDI+ drawing is off:
 /// rounded frames filled with the four InkColor stops (0, 49, 50, 100; an empty Color2 or Color3 is
-/// left out) and their outlines. Shared source: 006_ToolBar links this file with EVREREX_TOOLBAR
-/// defined.
+/// left out) and their outlines. 006_ToolBar draws with it too.
 /// </summary>
 internal static class InkRenderer
 {

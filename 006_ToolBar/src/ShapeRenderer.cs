@@ -87,7 +87,7 @@ internal sealed class ShapeRenderer : IDisposable {
     /// </summary>
     public void FillGradientRectangleInk(Graphics graphics, Rectangle bounds, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
         if (forceManaged || GdiPlusHost.ek) {
-            InkRenderer.DrawInkBorder(graphics, bounds, fill, borderColor, borderWidth, (FrameStyle)direction);
+            InkRenderer.DrawInkBorder(graphics, bounds, RendererInk(fill), borderColor, borderWidth, (FrameStyle)direction);
             return;
         }
         FillGradientCircleNative(graphics, bounds, fill, borderColor, borderWidth, direction);
@@ -191,6 +191,17 @@ internal sealed class ShapeRenderer : IDisposable {
         gradient.AddStop(new ColorStop(100, fill.Color4));
         return gradient;
     }
+    /// <summary>
+    /// InkRenderer is 004's and takes 004's InkColor: the same four colours.
+    /// </summary>
+    private static EvreRex.ComboBox.InkColor RendererInk(InkColor fill) {
+        EvreRex.ComboBox.InkColor ink = new EvreRex.ComboBox.InkColor();
+        ink.Color1 = fill.Color1;
+        ink.Color2 = fill.Color2;
+        ink.Color3 = fill.Color3;
+        ink.Color4 = fill.Color4;
+        return ink;
+    }
     private void DrawLineNative(Graphics graphics, Color color, float x1, float y1, float x2, float y2, float width) {
         EnsureGdiPlus();
         IntPtr hdc = graphics.GetHdc();
@@ -268,7 +279,7 @@ internal sealed class ShapeRenderer : IDisposable {
     /// </summary>
     private void FillGradientRoundedManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
         InkRenderer.RenderMode style = InkRenderer.RenderMode.Raised;
-        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, fill, borderColor, borderWidth, (FrameStyle)direction);
+        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, RendererInk(fill), borderColor, borderWidth, (FrameStyle)direction);
     }
     private void FillGradientRoundedLargeNative(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
         EnsureGdiPlus();
@@ -303,7 +314,7 @@ internal sealed class ShapeRenderer : IDisposable {
     }
     private void FillGradientRoundedLargeManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
         InkRenderer.RenderMode style = InkRenderer.RenderMode.Sunken;
-        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, fill, borderColor, borderWidth, (FrameStyle)direction);
+        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, RendererInk(fill), borderColor, borderWidth, (FrameStyle)direction);
     }
     /// <summary>
     /// Bottom-corner variant. Unlike the others, the radius is not capped here, and the managed
@@ -338,7 +349,7 @@ internal sealed class ShapeRenderer : IDisposable {
     }
     private void FillGradientRoundedBoxManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
         InkRenderer.RenderMode style = InkRenderer.RenderMode.Etched;
-        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, fill, borderColor, 1f, (FrameStyle)direction);
+        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, RendererInk(fill), borderColor, 1f, (FrameStyle)direction);
     }
     /// <summary>
     /// Top-corner variant. The radius is capped at half the height instead of the width, e.g.
@@ -377,7 +388,7 @@ internal sealed class ShapeRenderer : IDisposable {
     }
     private void FillGradientCapsuleManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
         InkRenderer.RenderMode style = InkRenderer.RenderMode.Beveled;
-        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, fill, borderColor, 1f, (FrameStyle)direction);
+        InkRenderer.DrawFrame(graphics, bounds, (int)radius, style, RendererInk(fill), borderColor, 1f, (FrameStyle)direction);
     }
     /// <summary>
     /// Lazily starts GDI+ before native drawing in case ShutdownGdiPlus or disposal cleared the
@@ -423,7 +434,7 @@ internal sealed class ShapeRenderer : IDisposable {
         graphics.ReleaseHdc(hdc);
     }
     private void FillGradientRectangleManaged(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        InkRenderer.DrawFlatFrame(graphics, bounds, (int)radius, fill, borderColor, borderWidth, (FrameStyle)direction);
+        InkRenderer.DrawFlatFrame(graphics, bounds, (int)radius, RendererInk(fill), borderColor, borderWidth, (FrameStyle)direction);
     }
     private void DrawRoundedRectangleNative(Graphics graphics, Rectangle bounds, float radius, Color color, float width) {
         EnsureGdiPlus();

@@ -1,3 +1,5 @@
+extern alias iMenu;
+
 namespace EvreRex.ToolBar
 {
     /// <summary>
@@ -10,8 +12,8 @@ namespace EvreRex.ToolBar
         private string text;
         private Margins imageMargins;
         private Margins textMargins;
-        private Alignment imageAlignment;
-        private Alignment textAlignment;
+        private EvreRex.WaitingBar.Alignment imageAlignment;
+        private EvreRex.WaitingBar.Alignment textAlignment;
         private System.Drawing.Font font;
         private System.Drawing.Font fontSelected;
         private System.Drawing.Color foreColor;
@@ -21,15 +23,15 @@ namespace EvreRex.ToolBar
         private bool enabled;
         private int imageIndex;
         private System.ComponentModel.PropertyChangedEventHandler propertyChanged;
-        private Alignment defaultTextAlignment = Alignment.BottomCenter;
-        private Alignment defaultImageAlignment = Alignment.TopCenter;
+        private EvreRex.WaitingBar.Alignment defaultTextAlignment = EvreRex.WaitingBar.Alignment.BottomCenter;
+        private EvreRex.WaitingBar.Alignment defaultImageAlignment = EvreRex.WaitingBar.Alignment.TopCenter;
         private bool defaultStretchImage = true;
         private bool defaultEnabled = true;
         /// <summary>
         /// One font instance is shared as the default by Font and FontSelected and is also the
         /// reference for the ShouldSerialize checks.
         /// </summary>
-        private System.Drawing.Font defaultFont = new System.Drawing.Font(StringTable.jr(657347642), 9f, System.Drawing.FontStyle.Regular);
+        private System.Drawing.Font defaultFont = new System.Drawing.Font(iMenu::StringTable.jr(657347642), 9f, System.Drawing.FontStyle.Regular);
         private System.Drawing.Color defaultForeColor = System.Drawing.Color.Black;
         /// <summary>
         /// Setters are used for most fields so each default goes through the same path as a later
@@ -62,7 +64,7 @@ namespace EvreRex.ToolBar
             set
             {
                 enabled = value;
-                OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657347639)));
+                OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657347639)));
             }
         }
         public int ImageIndex
@@ -75,7 +77,7 @@ namespace EvreRex.ToolBar
             {
                 // This setter raises the same property name as Enabled, so listeners cannot tell
                 // the two apart by name.
-                imageIndex = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657347639)));
+                imageIndex = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657347639)));
             }
         }
         public int ImageSelectedIndex
@@ -86,7 +88,7 @@ namespace EvreRex.ToolBar
             }
             set
             {
-                imageSelectedIndex = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657347588)));
+                imageSelectedIndex = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657347588)));
             }
         }
         public bool StretchImage
@@ -97,7 +99,7 @@ namespace EvreRex.ToolBar
             }
             set
             {
-                stretchImage = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657347693)));
+                stretchImage = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657347693)));
             }
         }
         public Margins TextMargins
@@ -120,7 +122,7 @@ namespace EvreRex.ToolBar
                 {
                     textMargins.PropertyChanged += new System.ComponentModel.PropertyChangedEventHandler(OnMarginsChanged);
                 }
-                OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657347696)));
+                OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657347696)));
             }
         }
         /// <summary>
@@ -135,7 +137,7 @@ namespace EvreRex.ToolBar
             }
             textMargins = new Margins(3, 3, 3, 3);
             textMargins.PropertyChanged += new System.ComponentModel.PropertyChangedEventHandler(OnMarginsChanged);
-            OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657347696)));
+            OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657347696)));
         }
         public string Text
         {
@@ -145,10 +147,10 @@ namespace EvreRex.ToolBar
             }
             set
             {
-                text = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657347654)));
+                text = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657347654)));
             }
         }
-        public Alignment ImageAlignment
+        public EvreRex.WaitingBar.Alignment ImageAlignment
         {
             get
             {
@@ -156,7 +158,7 @@ namespace EvreRex.ToolBar
             }
             set
             {
-                imageAlignment = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657347677)));
+                imageAlignment = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657347677)));
             }
         }
         public Margins ImageMargins
@@ -176,7 +178,7 @@ namespace EvreRex.ToolBar
                 {
                     imageMargins.PropertyChanged += new System.ComponentModel.PropertyChangedEventHandler(OnMarginsChanged);
                 }
-                OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657348518)));
+                OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657348518)));
             }
         }
         protected virtual void ResetImageMargins()
@@ -187,9 +189,9 @@ namespace EvreRex.ToolBar
             }
             imageMargins = new Margins(3, 3, 3, 3);
             imageMargins.PropertyChanged += new System.ComponentModel.PropertyChangedEventHandler(OnMarginsChanged);
-            OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657348518)));
+            OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657348518)));
         }
-        public Alignment TextAlignment
+        public EvreRex.WaitingBar.Alignment TextAlignment
         {
             get
             {
@@ -197,7 +199,7 @@ namespace EvreRex.ToolBar
             }
             set
             {
-                textAlignment = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657348533)));
+                textAlignment = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657348533)));
             }
         }
         public System.Drawing.Font Font
@@ -213,7 +215,7 @@ namespace EvreRex.ToolBar
                 if (value != null)
                 {
                     font = value;
-                    OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657348505)));
+                    OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657348505)));
                 }
             }
         }
@@ -230,7 +232,7 @@ namespace EvreRex.ToolBar
                 if (value != null)
                 {
                     fontSelected = value;
-                    OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657348500)));
+                    OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657348500)));
                 }
             }
         }
@@ -242,7 +244,7 @@ namespace EvreRex.ToolBar
             }
             set
             {
-                foreColor = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657348603)));
+                foreColor = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657348603)));
             }
         }
         public System.Drawing.Color ForeColorSelected
@@ -253,7 +255,7 @@ namespace EvreRex.ToolBar
             }
             set
             {
-                foreColorSelected = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657348555)));
+                foreColorSelected = value; OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657348555)));
             }
         }
         /// <summary>
@@ -295,7 +297,7 @@ namespace EvreRex.ToolBar
         /// </summary>
         private void OnMarginsChanged(object sender, System.EventArgs args)
         {
-            OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(StringTable.jr(657348563)));
+            OnPropertyChanged(new System.ComponentModel.PropertyChangedEventArgs(iMenu::StringTable.jr(657348563)));
         }
         /// <summary>
         /// The ShouldSerialize methods tell the designer to store a property only when it differs

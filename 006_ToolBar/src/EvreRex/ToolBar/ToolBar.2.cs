@@ -1,3 +1,4 @@
+extern alias iMenu;
 using System;
 using System.Collections;
 using System.ComponentModel;
@@ -62,18 +63,18 @@ namespace EvreRex.ToolBar
       base.OnInsertComplete(index, value);
       // Listening is attached per insert, so a tool added twice raises each of its changes twice.
       this[index].PropertyChanged += new PropertyChangedEventHandler(OnToolPropertyChanged);
-      this.OnPropertyChanged(new PropertyChangedEventArgs(StringTable.jr(657347348)));
+      this.OnPropertyChanged(new PropertyChangedEventArgs(iMenu::StringTable.jr(657347348)));
     }
 
     protected override void OnRemoveComplete(int index, object value)
     {
       base.OnRemoveComplete(index, value);
-      this.OnPropertyChanged(new PropertyChangedEventArgs(StringTable.jr(657347430)));
+      this.OnPropertyChanged(new PropertyChangedEventArgs(iMenu::StringTable.jr(657347430)));
     }
 
     private void OnToolPropertyChanged(object sender, PropertyChangedEventArgs e)
     {
-      this.OnPropertyChanged(new PropertyChangedEventArgs(StringTable.jr(657347447))); 
+      this.OnPropertyChanged(new PropertyChangedEventArgs(iMenu::StringTable.jr(657347447))); 
     }
 
 
@@ -117,7 +118,7 @@ namespace EvreRex.ToolBar
     protected override void OnClearComplete()
     {
       base.OnClearComplete();
-      this.OnPropertyChanged(new PropertyChangedEventArgs(StringTable.jr(657347394)));
+      this.OnPropertyChanged(new PropertyChangedEventArgs(iMenu::StringTable.jr(657347394)));
     }
 
     protected override void OnRemove(int index, object value)
