@@ -157,6 +157,35 @@ namespace CSharpTests.TransparentControls
 			}
 		}
 
+		[Fact]
+		public void VistaButton_ShowsItsCaptionWholeBesideTheIcon()
+		{
+			// Start's buttons (icon at the left) and the designers' Next buttons (icon at the right).
+			int[][] buttons = { new[] { 240, 2 }, new[] { 73, 55 }, new[] { 112, 92 }, new[] { 115, 95 } };
+			int whole = 0;
+			foreach (int[] size in buttons)
+			{
+				TVistaButton button = new TVistaButton();
+				button.Bounds = new Rectangle(0, 0, size[0], 28);
+				button.Font = new Font("Tahoma", 9f, FontStyle.Bold);
+				button.Text = "Next";
+				button.ImageDesignerIcon = new Bitmap(16, 16);
+				button.IconPosition = new Point(size[1], 5);
+				using (Form form = ShowForm(new Size(240, 40), button))
+				using (Bitmap bmp = Render(button))
+				{
+					Rectangle text = InkBounds(bmp, Color.Black);
+					if (size[1] == 2)
+					{
+						whole = text.Width;
+						Assert.True(text.Left > 2 + 16, text.ToString());
+					}
+					else
+						Assert.True(text.Width == whole && text.Right <= size[1], text.ToString());
+				}
+			}
+		}
+
 		private static Rectangle InkBounds(Bitmap bmp, Color ink)
 		{
 			int left = bmp.Width, top = bmp.Height, right = -1, bottom = -1;

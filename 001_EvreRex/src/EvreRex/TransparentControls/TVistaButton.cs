@@ -11,8 +11,8 @@ namespace EvreRex.TransparentControls
 	/// <summary>
 	/// Rounded gradient button drawn over its parent: the gradient (normal, focused, pressed or
 	/// disabled) is laid over the parent with Opacity, the icon sits at IconPosition and the text
-	/// is centred between the icon and TextMarginRight. Click is raised by a tap that ends on the
-	/// button, by Enter and by Space.
+	/// is centred between the icon and TextMarginRight, or between the left edge and an icon in the
+	/// right half. Click is raised by a tap that ends on the button, by Enter and by Space.
 	/// </summary>
 	public class TVistaButton : Control
 	{
@@ -247,12 +247,17 @@ namespace EvreRex.TransparentControls
 
 			Bitmap icon = this.resxIcon != null ? this.resxIcon : this.imageDesignerIcon;
 			int textLeft = 0;
+			int textRight = this.Width - this.textMarginRight;
 			if (icon != null)
 			{
 				g.DrawImage(icon, this.iconPosition.X, this.iconPosition.Y, icon.Width, icon.Height);
-				textLeft = this.iconPosition.X + icon.Width;
+				// An icon in the right half (the Next buttons) has the text on its left.
+				if (this.iconPosition.X + icon.Width / 2 > this.Width / 2)
+					textRight = this.iconPosition.X;
+				else
+					textLeft = this.iconPosition.X + icon.Width;
 			}
-			Rectangle textRect = new Rectangle(textLeft, 0, this.Width - textLeft - this.textMarginRight, this.Height);
+			Rectangle textRect = new Rectangle(textLeft, 0, textRight - textLeft, this.Height);
 			using (StringFormat format = new StringFormat())
 			using (SolidBrush brush = new SolidBrush(this.Enabled ? this.ForeColor : SystemColors.GrayText))
 			{
