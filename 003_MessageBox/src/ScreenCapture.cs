@@ -6,14 +6,12 @@ internal static class ScreenCapture
 {
     /// <summary>
     /// Copies what the screen shows under rect (client coordinates of the window hwnd) into a new
-    /// bitmap.
+    /// bitmap. The window is the message box, which shows at (0,0), so its client coordinates are the
+    /// screen's; before it shows, its handle lies where Mono puts a new window.
     /// </summary>
     internal static Bitmap GetDesktopImage(IntPtr hwnd, Rectangle rect)
     {
         Point origin = rect.Location;
-        Control window = Control.FromHandle(hwnd);
-        if (window != null)
-            origin = window.PointToScreen(origin);
         Bitmap bitmap = new Bitmap(Math.Max(rect.Width, 1), Math.Max(rect.Height, 1));
         // Only the part of rect that lies on the screen can be copied.
         Rectangle visible = Rectangle.Intersect(new Rectangle(origin, bitmap.Size), Screen.PrimaryScreen.Bounds);

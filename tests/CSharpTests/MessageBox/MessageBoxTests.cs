@@ -154,6 +154,29 @@ namespace CSharpTests.MessageBox
 		}
 
 		[Fact]
+		public void Backdrop_is_the_screen_under_the_box()
+		{
+			OnUiThread(delegate
+			{
+				using (Form parent = ShowParent())
+				{
+					parent.Paint += (sender, e) => e.Graphics.FillRectangle(Brushes.Green, 0, 0, 20, 20);
+					parent.Refresh();
+					Application.DoEvents();
+					Color corner = Color.Empty;
+					WhenShown(panel =>
+					{
+						corner = ((Bitmap)panel.GetType().GetProperty("Background").GetValue(panel, null)).GetPixel(5, 5);
+						Keys(System.Windows.Forms.Keys.Enter)(panel);
+					});
+					// The box shows at (0,0), over the parent's green corner.
+					MessageBoxModal.Show(parent, "Bin 4711 is received.", "Bin");
+					Assert.Equal(Color.Green.ToArgb(), corner.ToArgb());
+				}
+			});
+		}
+
+		[Fact]
 		public void MessageBox_component_shows_its_settings_and_reports_the_button()
 		{
 			OnUiThread(delegate
