@@ -170,9 +170,14 @@ Partial Public Class ConditionCheck
             End If
 
             LoadCombos()
+            ' Shown and drawn before a saved check is loaded: its grids take a current row only
+            ' once they have their windows.
+            SwapPanels(Screens.Source)
+            Show()
+            Update()
 
             ' A False result with an empty message deletes the saved grower line files. A False
-            ' result with a message stops the form before it is shown.
+            ' result with a message stops the loading there.
             If Not LoadExistingConditionCheck(szErrorMessage) Then
                 If szErrorMessage.Length > 0 Then
                     DisplayMessageBox(ErrorType.Critical, Me, "LoadExistingConditionCheck Error", szErrorMessage, gobjRFConnection.IsConnected)
@@ -181,8 +186,6 @@ Partial Public Class ConditionCheck
                     RemoveGrowerLineXMLFiles()
                 End If
             End If
-            SwapPanels(Screens.Source)
-            Show()
 
         Catch ex As Exception
             DisplayMessageBox(ErrorType.Critical, Me, "OpenForm", ex.Message, gobjRFConnection.IsConnected)
@@ -248,7 +251,7 @@ Partial Public Class ConditionCheck
                 grdSourcePalletLines.DataSource = ds.Tables(0)
                 For Each dr As DataRow In CType(grdSourcePalletLines.DataSource, DataTable).Rows
                     If dt.Rows(0)("PackRun") = dr("PackRun") Then
-                        grdSourcePalletLines.Select(nGrowerLine)
+                        grdSourcePalletLines.CurrentRowIndex = nGrowerLine
                         Exit For
                     Else
                         nGrowerLine += 1
@@ -274,7 +277,7 @@ Partial Public Class ConditionCheck
                             ' Kept with mszLastDonorPallet so the last donor pallet and pack run
                             ' can be reused.
                             mszLastDonorPackRun = CStr(dr("PackRun"))
-                            grdDonorPalletLines.Select(nGrowerLine)
+                            grdDonorPalletLines.CurrentRowIndex = nGrowerLine
                             Exit For
                         Else
                             nGrowerLine += 1

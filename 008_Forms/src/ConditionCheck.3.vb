@@ -73,7 +73,7 @@ Partial Public Class ConditionCheck
                             Dim nRowIndex As Integer = 0
                             For Each oRow As DataRow In CType(grdDonorPalletLines.DataSource, DataTable).Rows
                                 If mszLastDonorPackRun = oRow.Item("PackRun") Then
-                                    grdDonorPalletLines.Select(nRowIndex)
+                                    grdDonorPalletLines.CurrentRowIndex = nRowIndex
                                     Exit For
                                 End If
                                 nRowIndex += 1

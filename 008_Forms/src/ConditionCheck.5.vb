@@ -84,10 +84,11 @@ Partial Public Class ConditionCheck
             ' Filling the controls during load raises this event, so the check is skipped until
             ' the load finishes.
             If mbFormIsLoading Then Exit Sub
-            If grdDefects.DataSource Is Nothing Then Exit Sub
-            ' With no defect rows there is nothing to check, and mszCurrentSampleSize is left
-            ' unchanged.
-            If CType(grdDefects.DataSource, DataTable).Rows.Count = 0 Then Exit Sub
+            ' With no defect rows there is nothing to check, and the new size is the one in force.
+            If grdDefects.DataSource Is Nothing OrElse CType(grdDefects.DataSource, DataTable).Rows.Count = 0 Then
+                mszCurrentSampleSize = CurrentSampleSize.ToString
+                Exit Sub
+            End If
 
 
             For Each dr As DataRow In CType(grdDefects.DataSource, DataTable).Rows

@@ -348,7 +348,7 @@ Partial Public Class GarnevikBinReceipts
 
                     'Check to see if yard code already exists for another load
                     For Each de As DictionaryEntry In CurrentBinLot
-                        If de.Value = szYardCode Then
+                        If de.Key <> mobjReceipt.ReceiptID AndAlso de.Value = szYardCode Then
                             bAlreadyOpenLoadForYard = True
                             Exit For
                         End If
@@ -357,8 +357,8 @@ Partial Public Class GarnevikBinReceipts
                     'Add or refuse to add to current lot dictionary....
                     If Not bAlreadyOpenLoadForYard Then
                         ' An empty yard code is not registered, so such a load does not block
-                        ' another.
-                        If szYardCode.Length > 0 Then
+                        ' another; a load already registered is not added twice.
+                        If szYardCode.Length > 0 AndAlso Not CurrentBinLot.ContainsKey(mobjReceipt.ReceiptID) Then
                             CurrentBinLot.Add(mobjReceipt.ReceiptID, szYardCode)
                         End If
                     Else

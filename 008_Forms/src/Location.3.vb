@@ -544,6 +544,15 @@ Partial Public Class Location
                     UpdateBatchedLocationCount()
                 Case Screens.ePalletInfo
                     mlSelectedIndex = 1
+                    ' eView removes the scan handlers, so they are added again here as on eScan.
+                    If gobjScanner1 IsNot Nothing Then
+                        RemoveHandler gobjScanner1.OnScan, AddressOf ScannerHasFired
+                        AddHandler gobjScanner1.OnScan, AddressOf ScannerHasFired
+                    End If
+                    If gobjScanner2 IsNot Nothing Then
+                        RemoveHandler gobjScanner2.OnScan, AddressOf ScannerHasFired
+                        AddHandler gobjScanner2.OnScan, AddressOf ScannerHasFired
+                    End If
                     Menu = New MainMenu
 
                     pnlPalletInfo.Location = New Point(0, 0)

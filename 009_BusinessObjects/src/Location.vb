@@ -118,14 +118,16 @@ Public Class Location
 
 #Region "Methods"
     ''' <summary>
-    ''' Adds this location as a row of the BatchedLocation table.
+    ''' Adds this location as a row of the BatchedLocation table, then raises LocationSaved.
     ''' </summary>
     Public Function SaveLocation(ByRef szErrorMessage As String) As Boolean
         Dim nAppUserID As Integer = -1
 
         If IsNumeric(User) Then nAppUserID = CInt(User)
-        Return ExecuteWithParameters(mszDatabaseConnection, "INSERT INTO BatchedLocation (Room,Row,Col,Hei,Item,AppUserID,DateTime,RoomID,RowID,DeviceName) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9)", szErrorMessage, _
-                                     Room, Row, Col, Hei, Item, nAppUserID, DateTime, RoomID, RowID, DeviceName)
+        If Not ExecuteWithParameters(mszDatabaseConnection, "INSERT INTO BatchedLocation (Room,Row,Col,Hei,Item,AppUserID,DateTime,RoomID,RowID,DeviceName) VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9)", szErrorMessage, _
+                                     Room, Row, Col, Hei, Item, nAppUserID, DateTime, RoomID, RowID, DeviceName) Then Return False
+        AnEventHasOccurred(EventType.LocationSaved, EventResult.Success, "")
+        Return True
     End Function
 
     ''' <summary>

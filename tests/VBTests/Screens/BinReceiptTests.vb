@@ -123,4 +123,25 @@ Public Class BinReceiptTests
         End Using
     End Sub
 
+    ''' <summary>Issue 23: Edit of a load scanned since the screen opened opens it and takes bins.</summary>
+    <Fact>
+    Public Sub GarnevikEditsALoadScannedInTheSession()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.GarnevikBinReceipts = d.Open(Of Forms.GarnevikBinReceipts)("btnGarnevikBinReceipts")
+            d.Scan("D00022342")
+            ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbTruckCompany").SelectedItemIndex = 1
+            ScreenDriver.Tap(frm, "btnNext1")
+            ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbBinType").SelectedItemIndex = 1
+            d.Scan("1000000019")
+            ScreenDriver.Tap(frm, "btnNext2")
+            ScreenDriver.TapAt(ScreenDriver.Find(Of Control)(frm, "tlBatchedLoads").Controls(0).Controls(0), 60, 10)
+            ScreenDriver.Tap(frm, "btnEdit")
+            Assert.Empty(d.Messages)
+            Assert.Equal(Point.Empty, ScreenDriver.Find(Of Control)(frm, "pnlEnvelope").Location)
+            ScreenDriver.Tap(frm, "btnNext1")
+            d.Scan("1000000020")
+            Assert.Equal(2, Count("Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE DocketNumber = '22342'"))
+        End Using
+    End Sub
+
 End Class

@@ -62,6 +62,68 @@ Public Class ConditionCheckTests
         End Using
     End Sub
 
+    ''' <summary>Next through defects and donor (QC pin 1) to the summary; its lines.</summary>
+    Private Shared Function Summary(frm As Forms.ConditionCheck) As String()
+        For Each szButton In {"btnNext1", "btnNext2"}
+            ScreenDriver.Tap(frm, szButton)
+        Next
+        ScreenDriver.Find(Of Control)(frm, "txtQCPin").Text = "1"
+        ScreenDriver.Tap(frm, "btnNext3")
+        Return ScreenDriver.Find(Of ListBox)(frm, "lstSummary").Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
+    End Function
+
+    ''' <summary>Issue 23: a reopened check keeps its grower lines, and so does "Use Last Donor Pallet".</summary>
+    <Fact>
+    Public Sub ResumedCheckAndLastDonorKeepTheSecondGrowerLine()
+        ' the second line (PR1002) of 9000000011, as source, then as donor
+        For Each szSource In {"9000000011", "P0000044"}
+            Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+                Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
+                d.Scan(szSource)
+                If szSource = "9000000011" Then ScreenDriver.Find(Of DataGrid)(frm, "grdSourcePalletLines").CurrentRowIndex = 1
+                ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REF23"
+                ScreenDriver.Tap(frm, "btnNext1")
+                ScreenDriver.Tap(frm, "btnNext2")
+                If szSource = "P0000044" Then
+                    d.Scan("9000000011")
+                    ScreenDriver.Find(Of DataGrid)(frm, "grdDonorPalletLines").CurrentRowIndex = 1
+                End If
+                ScreenDriver.Find(Of Control)(frm, "txtQCPin").Text = "1"
+                ScreenDriver.Tap(frm, "btnNext3")
+                Ui.CloseScreen(frm)
+
+                frm = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
+                Assert.Contains("PR1002", Summary(frm))
+                If szSource = "P0000044" Then
+                    ScreenDriver.Tap(frm, "btnBack4")
+                    ScreenDriver.Tap(frm, "btnUseLastDonorPallet")
+                    ScreenDriver.Tap(frm, "btnNext3")
+                    Assert.Contains("PR1002", ScreenDriver.Find(Of ListBox)(frm, "lstSummary").Items.Cast(Of Object).Select(Function(o) o.ToString()))
+                End If
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>Issue 23: a sample size refused for the defects goes back to the one in force.</summary>
+    <Fact>
+    Public Sub RefusedSampleSizeGoesBack()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
+            d.Scan("9000000011")
+            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REF23"
+            ScreenDriver.Tap(frm, "btnNext1")
+            ' 30 -> 60, 57 defects, then 30 again
+            Dim cmbSampleSize As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbSampleSize")
+            cmbSampleSize.SelectedItemIndex = Array.IndexOf(cmbSampleSize.Items, "60")
+            ScreenDriver.Find(Of Control)(frm, "txtDefectQuantity").Text = "57"
+            ScreenDriver.Tap(frm, "btnAddDefect")
+            cmbSampleSize.SelectedItemIndex = Array.IndexOf(cmbSampleSize.Items, "30")
+            Ui.Pump(200)
+            Assert.Equal("Sample Size Too Large: The Sample Size you have selected exceeds the current Defect count.", d.Messages.Last())
+            Assert.Equal("60", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub EnquiryShowsPackDetailsAndGrowerLines()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")

@@ -47,6 +47,32 @@ Public Class LocationSettingsTests
         End Using
     End Sub
 
+    ''' <summary>Issue 23: the scan page's batched count follows each saved location.</summary>
+    <Fact>
+    Public Sub BatchedCountFollowsEachSave()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.Location = d.Open(Of Forms.Location)("btnLocation")
+            For Each szScan In {"RCSA", "WRWA", "9000000022"}
+                d.Scan(szScan)
+            Next
+            Assert.Equal("1", ScreenDriver.Find(Of Control)(frm, "lblBatched").Text)
+        End Using
+    End Sub
+
+    ''' <summary>Issue 23: Pallet Information takes scans again after Next and Back.</summary>
+    <Fact>
+    Public Sub PalletInformationTakesScansAfterNextAndBack()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Common.gobjSettings.UsePalletInformationScreen = True
+            Dim frm As Forms.Location = d.Open(Of Forms.Location)("btnLocation")
+            For Each szButton In {"btnNext1", "btnNext2", "btnBack3"}
+                ScreenDriver.Tap(frm, szButton)
+            Next
+            d.Scan("9000000011")
+            Assert.Equal("CSA-RWA-3-A", ScreenDriver.Find(Of Control)(frm, "lblLocation").Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TwoBinsAreTransferredToTheChosenSite()
         Using d As New ScreenDriver(mobjServer, "supervisor", "orchard2")
