@@ -170,14 +170,12 @@ Partial Public Class ConditionCheck
             End If
 
             LoadCombos()
-            ' Shown and drawn before a saved check is loaded: its grids take a current row only
-            ' once they have their windows.
-            SwapPanels(Screens.Source)
-            Show()
-            Update()
+            ' The grids take a current row only once they have their windows.
+            grdSourcePalletLines.Handle.ToInt32()
+            grdDonorPalletLines.Handle.ToInt32()
 
             ' A False result with an empty message deletes the saved grower line files. A False
-            ' result with a message stops the loading there.
+            ' result with a message stops the form before it is shown.
             If Not LoadExistingConditionCheck(szErrorMessage) Then
                 If szErrorMessage.Length > 0 Then
                     DisplayMessageBox(ErrorType.Critical, Me, "LoadExistingConditionCheck Error", szErrorMessage, gobjRFConnection.IsConnected)
@@ -186,6 +184,8 @@ Partial Public Class ConditionCheck
                     RemoveGrowerLineXMLFiles()
                 End If
             End If
+            SwapPanels(Screens.Source)
+            Show()
 
         Catch ex As Exception
             DisplayMessageBox(ErrorType.Critical, Me, "OpenForm", ex.Message, gobjRFConnection.IsConnected)
