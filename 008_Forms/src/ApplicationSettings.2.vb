@@ -111,29 +111,27 @@ Partial Public Class ApplicationSettings
 
    Private Property UsePalletInformationScreen() As Boolean
       Get
-         ' CheckState is read as a Boolean. Unchecked gives False, and both Checked and
-         ' Indeterminate give True.
-         Return chkUsePalletInformationScreen.CheckState
+         Return chkUsePalletInformationScreen.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkUsePalletInformationScreen.CheckState = Value
+         chkUsePalletInformationScreen.Checked = Value
       End Set
    End Property
 
    Private Property BinReceiptsOverrideSite() As Boolean
       Get
-         Return chkBinReceiptOverrideSite.CheckState
+         Return chkBinReceiptOverrideSite.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkBinReceiptOverrideSite.CheckState = Value
+         chkBinReceiptOverrideSite.Checked = Value
       End Set
    End Property
    Private Property BinReceiptsUsePickBlock() As Boolean
       Get
-         Return chkBinReceiptsUsePickBlock.CheckState
+         Return chkBinReceiptsUsePickBlock.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkBinReceiptsUsePickBlock.CheckState = Value
+         chkBinReceiptsUsePickBlock.Checked = Value
       End Set
 
    End Property
@@ -230,50 +228,50 @@ Partial Public Class ApplicationSettings
    End Property
    Private Property RequiredRoom() As Boolean
       Get
-         Return chkRequiredRoom.CheckState
+         Return chkRequiredRoom.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkRequiredRoom.CheckState = Value
+         chkRequiredRoom.Checked = Value
       End Set
    End Property
    Private Property RequiredRow() As Boolean
       Get
-         Return chkRequiredRow.CheckState
+         Return chkRequiredRow.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkRequiredRow.CheckState = Value
+         chkRequiredRow.Checked = Value
       End Set
    End Property
    Private Property RequiredCol() As Boolean
       Get
-         Return chkRequiredCol.CheckState
+         Return chkRequiredCol.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkRequiredCol.CheckState = Value
+         chkRequiredCol.Checked = Value
       End Set
    End Property
    Private Property RequiredHei() As Boolean
       Get
-         Return chkRequiredHei.CheckState
+         Return chkRequiredHei.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkRequiredHei.CheckState = Value
+         chkRequiredHei.Checked = Value
       End Set
    End Property
    Private Property AutoRFSend() As Boolean
       Get
-         Return chkAutoRF.CheckState
+         Return chkAutoRF.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkAutoRF.CheckState = Value
+         chkAutoRF.Checked = Value
       End Set
    End Property
    Private Property NoBinLotValidation() As Boolean
       Get
-         Return chkNoBinLotValidation.CheckState
+         Return chkNoBinLotValidation.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkNoBinLotValidation.CheckState = Value
+         chkNoBinLotValidation.Checked = Value
       End Set
    End Property
 
@@ -318,10 +316,10 @@ Partial Public Class ApplicationSettings
    End Property
    Private Property BinReceiptExtraLogging() As Boolean
       Get
-         Return chkExtraLogging.CheckState
+         Return chkExtraLogging.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkExtraLogging.CheckState = Value
+         chkExtraLogging.Checked = Value
       End Set
    End Property
    Private Property CurrentSite() As Integer
@@ -361,44 +359,43 @@ Partial Public Class ApplicationSettings
 
    Private Property SingleYardPerDocket() As Boolean
       Get
-         Return chkSingleYardPerDocket.CheckState
+         Return chkSingleYardPerDocket.Checked
       End Get
       Set(ByVal Value As Boolean)
-         ' Unlike the other check box setters, this one assigns Checked rather than CheckState.
          chkSingleYardPerDocket.Checked = Value
       End Set
 
    End Property
    Private Property BinReceiptAutoMasterdataDownload() As Boolean
       Get
-         Return chkBinReceiptAutoDownload.CheckState
+         Return chkBinReceiptAutoDownload.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkBinReceiptAutoDownload.CheckState = Value
+         chkBinReceiptAutoDownload.Checked = Value
       End Set
    End Property
    Private Property AutoLogout() As Boolean
       Get
-         Return chkAutoLogout.CheckState
+         Return chkAutoLogout.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkAutoLogout.CheckState = Value
+         chkAutoLogout.Checked = Value
       End Set
    End Property
    Private Property SingleYardPerDocketMod11() As Boolean
       Get
-         Return chkSingleYardPerDocketMod11.CheckState
+         Return chkSingleYardPerDocketMod11.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkSingleYardPerDocketMod11.CheckState = Value
+         chkSingleYardPerDocketMod11.Checked = Value
       End Set
    End Property
    Private Property TimeSync() As Boolean
       Get
-         Return chkTimeSync.CheckState
+         Return chkTimeSync.Checked
       End Get
       Set(ByVal Value As Boolean)
-         chkTimeSync.CheckState = Value
+         chkTimeSync.Checked = Value
       End Set
    End Property
 

@@ -590,9 +590,9 @@ Partial Public Class ApplicationSettings
             objItem.Description = msDefault
             Me.lstBinTransferLoadoutSite.Add(objItem)
 
-            ' The loop walks the Masterdata enum values from TruckCompany up to 5. Every member
+            ' The loop walks the Masterdata enum values from TargetLocation up to 5. Every member
             ' handled in the Select below must fall in that range.
-            For intColumnLoopCounter As Masterdata = Masterdata.TruckCompany To CType(5, Masterdata)
+            For intColumnLoopCounter As Masterdata = Masterdata.TargetLocation To CType(5, Masterdata)
                 objData = New DataTable(intColumnLoopCounter.ToString)
                 ' TargetLocation reads from the Room table with an explicit query and uses RoomID.
                 ' The other tables are named after the enum member, with a "<Name>ID" column and
@@ -700,6 +700,14 @@ Partial Public Class ApplicationSettings
         gobjSettings.AutoLogoutTime = Me.AutoLogoutTime
         btnSave.Text = "Save & Close"
 
+    End Sub
+    Private Sub txtAutoRFFrequency_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAutoRFFrequency.Validated
+        If mbFormIsLoading Then
+            Exit Sub
+        End If
+        mbIsDirty = True
+        gobjSettings.AutoRFSendFrequency = Me.AutoRFSendFrequency
+        btnSave.Text = "Save & Close"
     End Sub
     Private Sub cmbBinTransferTruckCo_SelectedItemChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbBinTransferTruckCo.SelectedItemChanged
         If mbFormIsLoading Then

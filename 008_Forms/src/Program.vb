@@ -35,6 +35,14 @@ Public Module Program
         If Not DataAccess.AccessMyData.DoesDatabaseExist(szPath & DatabaseName, gobjSettings.DatabaseConnectionString, szErrorMessage) Then Return False
         If Not DataAccess.AccessMyData.CheckDatabaseStructure(gobjSettings.DatabaseConnectionString, szErrorMessage) Then Return False
 
+        'The admin password is kept in SystemSetting only; Settings holds it in memory.
+        Dim objAccessLocalData As New DataAccess.AccessMyData(gobjSettings.DatabaseConnectionString)
+        Dim db As New DataTable("Settings")
+        db.Columns.Add("Value")
+        If objAccessLocalData.OpenRecord("SELECT Value FROM SystemSetting WHERE Description ='AdminPassword'", db, szErrorMessage) Then gobjSettings.AdminPassword = db.Rows(0).Item("Value")
+        objAccessLocalData.Dispose()
+        If szErrorMessage.Length > 0 Then Return False
+
         gobjRFConnection = New Atomic.CF.Network
 
         If gobjSettings.WebserviceAddress.Length = 0 Then

@@ -16,7 +16,12 @@ Public Class RFServerFixture
     Public ReadOnly Property Url As String
 
     Public Sub New()
-        Dim objStart As New ProcessStartInfo("mono", """" & ServerExe() & """ 0")
+        Me.New(Nothing)
+    End Sub
+
+    ''' <summary>A server that serves the seed file szSeed instead of its own (Nothing: its own).</summary>
+    Friend Sub New(szSeed As String)
+        Dim objStart As New ProcessStartInfo("mono", """" & ServerExe() & """ 0" & If(szSeed Is Nothing, "", " """ & szSeed & """"))
         objStart.UseShellExecute = False
         objStart.RedirectStandardInput = True
         objStart.RedirectStandardOutput = True
@@ -28,7 +33,7 @@ Public Class RFServerFixture
         Url = szLine.Substring("listening on ".Length).Trim()
     End Sub
 
-    Private Shared Function ServerExe() As String
+    Friend Shared Function ServerExe() As String
         Dim szExe As String = Environment.GetEnvironmentVariable("TELROVIK_RFSERVER_EXE")
         If Not String.IsNullOrEmpty(szExe) Then Return szExe
         Dim objDir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)

@@ -26,9 +26,17 @@ Public Class ScreenDriver
     Public ReadOnly Folder As String
     Public ReadOnly Start As Forms.Start
 
-    Public Sub New(objServer As RFServerFixture, szUser As String, szPassword As String, Optional szSite As String = "Te Puke Coolstore")
+    ''' <param name="szFolder">The Folder of an earlier driver: the program starts again on it (its StartUp), as after a restart.</param>
+    Public Sub New(objServer As RFServerFixture, szUser As String, szPassword As String, Optional szSite As String = "Te Puke Coolstore", Optional szFolder As String = Nothing)
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        Folder = objServer.NewDevice()
+        If szFolder Is Nothing Then
+            Folder = objServer.NewDevice()
+            Common.gobjSettings.WebserviceAddress = objServer.Url
+        ElseIf Forms.Program.StartUp(szFolder & Path.DirectorySeparatorChar, "") Then
+            Folder = szFolder
+        Else
+            Throw New InvalidOperationException("The start failed on " & szFolder)
+        End If
         mszFeed = Path.Combine(Folder, "scanner.feed")
         File.WriteAllText(mszFeed, "")
         Environment.SetEnvironmentVariable("TELROVIK_SCANNER_FEED", mszFeed)
