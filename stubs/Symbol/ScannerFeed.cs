@@ -1,4 +1,4 @@
-// Part of the scanner device stand-ins (stubs/Symbol, stubs/Intermec; this file is compiled into both):
+// Part of the scanner device stand-ins (stubs/Symbol, and stubs/Intermec through its reference):
 // the scanner's reads come from a feed file, one barcode a line. The first scanner open in the
 // program reads the file named by TELROVIK_SCANNER_FEED, a second one open at the same time the file
 // named by TELROVIK_SCANNER2_FEED. Lines appended while the scanner reads are delivered, each through
