@@ -41,7 +41,7 @@ namespace EvreRex.TransparentControls
 					g.FillRectangle(brush, rect);
 					return;
 				}
-				using (GraphicsPath path = RoundedRectangle(rect, radius))
+				using (GraphicsPath path = ShapeRenderer.RoundedPath(rect, radius))
 				{
 					g.FillPath(brush, path);
 				}
@@ -53,23 +53,6 @@ namespace EvreRex.TransparentControls
 			colors[count] = Color.FromArgb(color.A * opacity / 255, color);
 			positions[count] = position;
 			count++;
-		}
-
-		internal static GraphicsPath RoundedRectangle(Rectangle rect, int radius)
-		{
-			int d = System.Math.Min(2 * radius, System.Math.Min(rect.Width, rect.Height));
-			GraphicsPath path = new GraphicsPath();
-			if (d <= 0)
-			{
-				path.AddRectangle(rect);
-				return path;
-			}
-			path.AddArc(rect.X, rect.Y, d, d, 180, 90);
-			path.AddArc(rect.Right - d, rect.Y, d, d, 270, 90);
-			path.AddArc(rect.Right - d, rect.Bottom - d, d, d, 0, 90);
-			path.AddArc(rect.X, rect.Bottom - d, d, d, 90, 90);
-			path.CloseFigure();
-			return path;
 		}
 	}
 }

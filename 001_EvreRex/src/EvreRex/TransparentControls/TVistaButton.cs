@@ -238,7 +238,7 @@ namespace EvreRex.TransparentControls
 			System.Drawing.Drawing2D.SmoothingMode smoothing = g.SmoothingMode;
 			g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias;
 			InkPainter.FillGradient(g, rect, ink, this.opacity, Radius);
-			using (System.Drawing.Drawing2D.GraphicsPath outline = InkPainter.RoundedRectangle(rect, Radius))
+			using (System.Drawing.Drawing2D.GraphicsPath outline = ShapeRenderer.RoundedPath(rect, Radius))
 			using (Pen pen = new Pen(Color.FromArgb(ink.Color1.A * this.opacity / 255, ink.Color1)))
 			{
 				g.DrawPath(pen, outline);

@@ -23,21 +23,8 @@ namespace EvreRex.RoundTextBox
             System.Drawing.Drawing2D.SmoothingMode old = g.SmoothingMode;
             g.SmoothingMode = this.m_mode == RenderMode.Mobile
                 ? System.Drawing.Drawing2D.SmoothingMode.None : System.Drawing.Drawing2D.SmoothingMode.AntiAlias;
-            using (GraphicsPath path = new GraphicsPath())
+            using (GraphicsPath path = ShapeRenderer.RoundedPath(rect, radius))
             {
-                int d = Math.Min(2 * radius, Math.Min(rect.Width, rect.Height));
-                if (d > 0)
-                {
-                    path.AddArc(rect.X, rect.Y, d, d, 180, 90);
-                    path.AddArc(rect.Right - d, rect.Y, d, d, 270, 90);
-                    path.AddArc(rect.Right - d, rect.Bottom - d, d, d, 0, 90);
-                    path.AddArc(rect.X, rect.Bottom - d, d, d, 90, 90);
-                    path.CloseFigure();
-                }
-                else
-                {
-                    path.AddRectangle(rect);
-                }
                 using (Brush brush = fill.CreateBrush(rect))
                 {
                     g.FillPath(brush, path);

@@ -75,7 +75,11 @@ namespace EvreRex.WaitingBar
                 g.SmoothingMode = (System.Drawing.Drawing2D.SmoothingMode)(int)this.m_smoothing;
         }
 
-        private static GraphicsPath RoundedPath(Rectangle rect, float radius)
+        /// <summary>
+        /// The outline of rect with corners of radius (a plain rectangle when there is none); 001's
+        /// transparent controls and 005's box draw their frames with it too.
+        /// </summary>
+        internal static GraphicsPath RoundedPath(Rectangle rect, float radius)
         {
             GraphicsPath path = new GraphicsPath();
             float d = Math.Min(2 * radius, Math.Min(rect.Width, rect.Height));
