@@ -705,9 +705,12 @@ Partial Public Class ApplicationSettings
         If mbFormIsLoading Then
             Exit Sub
         End If
-        mbIsDirty = True
-        gobjSettings.AutoRFSendFrequency = Me.AutoRFSendFrequency
-        btnSave.Text = "Save & Close"
+        ' A frequency that is not a number leaves the saved one as it is.
+        If IsNumeric(Me.AutoRFSendFrequency) Then
+            mbIsDirty = True
+            gobjSettings.AutoRFSendFrequency = Me.AutoRFSendFrequency
+            btnSave.Text = "Save & Close"
+        End If
     End Sub
     Private Sub cmbBinTransferTruckCo_SelectedItemChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbBinTransferTruckCo.SelectedItemChanged
         If mbFormIsLoading Then

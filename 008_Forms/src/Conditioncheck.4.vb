@@ -417,6 +417,9 @@ Partial Public Class ConditionCheck
             grdDonorPalletLines.DataSource = Nothing
             grdDonorPalletLines.Invalidate()
 
+            grdDefects.DataSource = Nothing
+            grdDefects.Invalidate()
+
             txtQCPin.Text = ""
 
             txtDefectQuantity.Text = ""

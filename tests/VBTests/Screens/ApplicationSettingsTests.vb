@@ -3,7 +3,7 @@ Imports BusinessObjects
 
 ''' <summary>
 ''' Issue 22: Application Settings opened from the main menu against the RF server stand-in: its
-''' tick boxes, page 4's Bin Type list, the Auto RF frequency, and the admin password after a restart.
+''' tick boxes, page 4's Bin Type list, the Auto RF frequency (issue 28: not a number is left), and the admin password after a restart.
 ''' </summary>
 Public Class ApplicationSettingsTests
     Implements IClassFixture(Of RFServerFixture)
@@ -45,11 +45,16 @@ Public Class ApplicationSettingsTests
     End Sub
 
     <Fact>
-    Public Sub AutoRFFrequencyTypedIsSaved()
+    Public Sub AutoRFFrequencyTypedIsSavedAndNotANumberIsLeft()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Common.gobjSettings.AutoRFSendFrequency = 30
             Dim frm As Forms.ApplicationSettings = d.Open(Of Forms.ApplicationSettings)("btnSettings")
             For Each szButton In {"btnNext1", "btnNext2", "btnNext3", "btnNext4"}
                 ScreenDriver.Tap(frm, szButton)
+            Next
+            For Each szText In {"abc", ""}
+                ScreenDriver.Type(frm, "txtAutoRFFrequency", szText)
+                Assert.Equal(30, Common.gobjSettings.AutoRFSendFrequency)
             Next
             ScreenDriver.Type(frm, "txtAutoRFFrequency", "45")
             ScreenDriver.Tap(frm, "btnSave")

@@ -104,9 +104,10 @@ Public Class ConditionCheckTests
         Next
     End Sub
 
-    ''' <summary>Issue 23: a sample size refused for the defects goes back to the one in force.</summary>
+    ''' <summary>Issue 23: a sample size refused for the defects goes back to the one in force.
+    ''' Issue 28: once that check is sent, New starts one with no defects and no refusal.</summary>
     <Fact>
-    Public Sub RefusedSampleSizeGoesBack()
+    Public Sub RefusedSampleSizeGoesBackAndANewCheckAfterTheSendIsNotRefused()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
             Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
             d.Scan("9000000011")
@@ -120,6 +121,23 @@ Public Class ConditionCheckTests
             cmbSampleSize.SelectedItemIndex = Array.IndexOf(cmbSampleSize.Items, "30")
             Ui.Pump(200)
             Assert.Equal("Sample Size Too Large: The Sample Size you have selected exceeds the current Defect count.", d.Messages.Last())
+            Assert.Equal("60", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
+
+            ScreenDriver.Tap(frm, "btnNext2")
+            d.Scan("P0000044")
+            ScreenDriver.Find(Of Control)(frm, "txtQCPin").Text = "1"
+            ScreenDriver.Tap(frm, "btnNext3")
+            ScreenDriver.Tap(frm, "btnFail")
+            d.Answers.Enqueue(0)
+            d.Answers.Enqueue(1)
+            ScreenDriver.Tap(frm, "btnSend")
+            ScreenDriver.Tap(frm, "btnBack4")
+            d.Scan("P0000044")
+            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REF28"
+            Dim nMessages As Integer = d.Messages.Count
+            ScreenDriver.Tap(frm, "btnNext1")
+            Assert.Equal(nMessages, d.Messages.Count)
+            ' no refusal; the size is the sticky one that Next saved for ZIL pallets
             Assert.Equal("60", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
         End Using
     End Sub
