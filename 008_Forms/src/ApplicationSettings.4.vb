@@ -490,7 +490,7 @@ Partial Public Class ApplicationSettings
             Cursor.Current = Cursors.Default
             Exit Sub
         End If
-        If Not ResetMasterdata(MasterDataType.ClearOnly, gobjSettings.DatabaseConnectionString, sError) Then
+        If Not ResetMasterdata(MasterDataType.BinReceipts, gobjSettings.DatabaseConnectionString, sError) Then
             DisplayMessageBox(ErrorType.Information, Me, "Masterdata Error", sError, gobjRFConnection.IsConnected)
             Cursor.Current = Cursors.Default
             Exit Sub

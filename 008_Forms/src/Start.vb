@@ -180,10 +180,15 @@ Partial Public Class Start
 #Region "Main menu"
 
     Private Sub ShowMenu()
-        lblCurrent.Text = gobjSettings.LastUserLogin & vbCrLf & gobjSettings.CurrentSiteDescription & vbCrLf & _
-                          lstFruitClasses(cmbFruitClass.SelectedItemIndex).Description
+        ShowCurrent()
         lblStatus.Text = String.Empty
         SwapPanels(pnlFruitClass, pnlMenu)
+    End Sub
+
+    ''' <summary>The user, site and fruit class the menu works for; Settings can change the site.</summary>
+    Private Sub ShowCurrent()
+        lblCurrent.Text = gobjSettings.LastUserLogin & vbCrLf & gobjSettings.CurrentSiteDescription & vbCrLf & _
+                          lstFruitClasses(cmbFruitClass.SelectedItemIndex).Description
     End Sub
 
     Private Sub btnBinReceipt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBinReceipt.Click
@@ -319,6 +324,7 @@ Partial Public Class Start
                 lblStatus.Text = "Masterdata: " & szData
                 lblStatus.Refresh()
             Case EventType.Settings_Saved
+                ShowCurrent()
                 If mtmrScreen IsNot Nothing Then ResetAutoLogout(mtmrScreen)
                 UnSetupAutoRF()
                 If gobjSettings.AutoRFSend Then SetupAutoRF()

@@ -15,14 +15,14 @@ using System.Xml.Serialization;
 
 namespace TelroVikRFServer
 {
-    /// <summary>Travels by member name. The first sixteen are the proxy's own (Reference.vb); the last six are the
+    /// <summary>Travels by member name. The first sixteen are the proxy's own (Reference.vb); the last five are the
     /// names the screens send (SiteMasterdata, SiteLocations) or use as local reset keys.</summary>
     [XmlType(Namespace = "http://tempuri.org/")]
     public enum MasterDataType
     {
         BinReceipts, BinTipping, Locations, Site, BinTransfer, ConditionChecking, EmptyBinTransfer, LoadoutValidation,
         BinLotsProductionAreas, Rework, HiCube, AppUsers, PalletValidation, ConditionCheckingLite, PrintOnline,
-        ConditionCheckingFreshTouch, SiteMasterdata, SiteLocations, ClearOnly, SiteMD, GrowerMD, RoomMD
+        ConditionCheckingFreshTouch, SiteMasterdata, SiteLocations, SiteMD, GrowerMD, RoomMD
     }
 
     [XmlType(Namespace = "http://tempuri.org/")]

@@ -491,8 +491,6 @@ Namespace TelroVikRFServer
         
         SiteLocations
         
-        ClearOnly
-        
         SiteMD
         
         GrowerMD

@@ -3,7 +3,8 @@ Imports BusinessObjects
 
 ''' <summary>
 ''' Issue 22: Application Settings opened from the main menu against the RF server stand-in: its
-''' tick boxes, page 4's Bin Type list, the Auto RF frequency (issue 28: not a number is left), and the admin password after a restart.
+''' tick boxes, page 4's Bin Type list, the Auto RF frequency (issue 28: not a number is left), the admin password after a restart, and
+''' Reset Bin Receipt Masterdata, which Bin Receipt downloads again.
 ''' </summary>
 Public Class ApplicationSettingsTests
     Implements IClassFixture(Of RFServerFixture)
@@ -84,6 +85,26 @@ Public Class ApplicationSettingsTests
         End Using
         File.Delete(szSeed)
     End Sub
+
+    <Fact>
+    Public Sub ResetBinReceiptMasterdataIsDownloadedAgainByBinReceipt()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            d.Open(Of Forms.BinReceipt)("btnBinReceipt").Close()
+            Dim frm As Forms.ApplicationSettings = d.Open(Of Forms.ApplicationSettings)("btnSettings")
+            ScreenDriver.Tap(frm, "btnNext1")
+            ScreenDriver.Tap(frm, "btnGetMasterdata")
+            Assert.Equal(0, PickGangCount())
+            Assert.True(d.Open(Of Forms.BinReceipt)("btnBinReceipt").Visible)
+            Assert.True(PickGangCount() > 0)
+            Assert.StartsWith("Get New Masterdata: ", d.Messages.Single())
+        End Using
+    End Sub
+
+    Private Shared Function PickGangCount() As Integer
+        Dim nCount As Integer, szError As String = ""
+        Assert.True(Common.GetRecordCount(nCount, "SELECT COUNT(*) FROM PickGang", Common.gobjSettings.DatabaseConnectionString, szError), szError)
+        Return nCount
+    End Function
 
     ''' <summary>Types szPassword into the next Enter Admin Password box and presses its OK.</summary>
     Private Shared Sub AnswerAdminPassword(szPassword As String)

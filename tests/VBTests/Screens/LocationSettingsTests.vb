@@ -105,14 +105,16 @@ Public Class LocationSettingsTests
     End Sub
 
     <Fact>
-    Public Sub ChangedSettingIsSavedAndReported()
-        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+    Public Sub ChangedSettingIsSavedAndReportedAndTheMenuShowsTheNewSite()
+        Using d As New ScreenDriver(mobjServer, "supervisor", "orchard2")
             Dim nSaved As Integer = 0
             Dim objSaved As Common.EventHasOccurredEventHandler = Sub(nType, nResult, szData) If nType = Common.EventType.Settings_Saved Then nSaved += 1
             AddHandler Common.EventHasOccurred, objSaved
             Try
                 Dim frm As Forms.ApplicationSettings = d.Open(Of Forms.ApplicationSettings)("btnSettings")
                 Assert.False(ScreenDriver.Find(Of CheckBox)(frm, "chkExtraLogging").Checked)
+                Dim cmbSite As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbSite")
+                cmbSite.SelectedItemIndex = Array.FindIndex(cmbSite.Items, Function(szSite) szSite.StartsWith("Katikati"))
                 ScreenDriver.Tap(frm, "btnNext1")
                 ScreenDriver.Tap(frm, "chkExtraLogging")
                 For Each szButton In {"btnNext2", "btnNext3", "btnNext4", "btnSave"}
@@ -125,6 +127,7 @@ Public Class LocationSettingsTests
             Dim szError As String = ""
             Dim objReloaded As New Settings(Path.Combine(d.Folder, Common.DeviceSettingsFileName), szError)
             Assert.True(objReloaded.BinReceiptExtraLogging)
+            Assert.Contains("Katikati Packhouse", ScreenDriver.Find(Of Control)(d.Start, "lblCurrent").Text)
         End Using
     End Sub
 
