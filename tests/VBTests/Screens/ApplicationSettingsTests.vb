@@ -93,18 +93,12 @@ Public Class ApplicationSettingsTests
             Dim frm As Forms.ApplicationSettings = d.Open(Of Forms.ApplicationSettings)("btnSettings")
             ScreenDriver.Tap(frm, "btnNext1")
             ScreenDriver.Tap(frm, "btnGetMasterdata")
-            Assert.Equal(0, PickGangCount())
+            Assert.Equal(0, ScreenDriver.Count("PickGang"))
             Assert.True(d.Open(Of Forms.BinReceipt)("btnBinReceipt").Visible)
-            Assert.True(PickGangCount() > 0)
+            Assert.True(ScreenDriver.Count("PickGang") > 0)
             Assert.StartsWith("Get New Masterdata: ", d.Messages.Single())
         End Using
     End Sub
-
-    Private Shared Function PickGangCount() As Integer
-        Dim nCount As Integer, szError As String = ""
-        Assert.True(Common.GetRecordCount(nCount, "SELECT COUNT(*) FROM PickGang", Common.gobjSettings.DatabaseConnectionString, szError), szError)
-        Return nCount
-    End Function
 
     ''' <summary>Types szPassword into the next Enter Admin Password box and presses its OK.</summary>
     Private Shared Sub AnswerAdminPassword(szPassword As String)

@@ -16,12 +16,6 @@ Public Class BinReceiptTests
         mobjServer = objServer
     End Sub
 
-    Private Shared Function Count(szFrom As String) As Integer
-        Dim nCount As Integer, szError As String = ""
-        Assert.True(Common.GetRecordCount(nCount, "SELECT COUNT(*) FROM " & szFrom, Common.gobjSettings.DatabaseConnectionString, szError), szError)
-        Return nCount
-    End Function
-
     ''' <summary>What the stand-in holds of a docket: it answers a second receipt of it with its bin count.</summary>
     Private Shared Function ServerAnswerFor(szDocket As String) As String
         Dim szError As String = ""
@@ -42,7 +36,7 @@ Public Class BinReceiptTests
             For Each szBin In {"1000000019", "1000000020", "1000000032", "1000000044"}
                 d.Scan(szBin)
             Next
-            Assert.Equal(4, Count("Bin WHERE RoomID = 12"))
+            Assert.Equal(4, ScreenDriver.Count("Bin WHERE RoomID = 12"))
 
             ' bin details: the fourth bin is tapped and deleted
             ScreenDriver.Tap(frm, "btnNext2")
@@ -51,7 +45,7 @@ Public Class BinReceiptTests
             ScreenDriver.TapAt(tlBins.Controls(0).Controls(0), 30, 3 * 20 + 10)
             ScreenDriver.Tap(frm, "btnDeleteBin")
             Assert.Equal(3, CType(CType(tlBins, Object).DataSource, DataTable).Rows.Count)
-            Assert.Equal(0, Count("Bin WHERE BinNumber = '" & szDeleted & "'"))
+            Assert.Equal(0, ScreenDriver.Count("Bin WHERE BinNumber = '" & szDeleted & "'"))
 
             ' comments, then the batched loads
             ScreenDriver.Tap(frm, "btnNext4")
@@ -63,8 +57,8 @@ Public Class BinReceiptTests
 
             ScreenDriver.Tap(frm, "btnSend")
             Assert.StartsWith("**Docket 12345 has already been received with 3 bins", ServerAnswerFor("12345"))
-            Assert.Equal(0, Count("Bin"))
-            Assert.Equal(0, Count("Receipt"))
+            Assert.Equal(0, ScreenDriver.Count("Bin"))
+            Assert.Equal(0, ScreenDriver.Count("Receipt"))
             Assert.Equal({"Incorrect No. Of Bins Scanned: You have scanned 4 which is below the Expected number on the Load of 32", "Delete Bin: Are you sure you wish to delete this Bin?"}, d.Messages)
         End Using
     End Sub
@@ -96,7 +90,7 @@ Public Class BinReceiptTests
             d.Scan("1000000018")
             Assert.Equal("Bin Exists: Please enter a valid bin number.  Bin Number failed check digit routine.", d.Messages.Single())
             d.Scan("1000000019")
-            Assert.Equal(1, Count("Bin WHERE BinNumber = '1000000019'"))
+            Assert.Equal(1, ScreenDriver.Count("Bin WHERE BinNumber = '1000000019'"))
 
             ' a bin of another yard asks for its own docket, then is taken on it
             d.Scan("2000000015")
@@ -104,7 +98,7 @@ Public Class BinReceiptTests
             Assert.Equal(Point.Empty, ScreenDriver.Find(Of Control)(frm, "pnlEnvelope").Location)
             d.Scan("D00022342")
             ScreenDriver.Tap(frm, "btnNext1")
-            Assert.Equal(1, Count("Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE BinNumber = '2000000015' AND DocketNumber = '22342' AND TruckingCompanyID = 2"))
+            Assert.Equal(1, ScreenDriver.Count("Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE BinNumber = '2000000015' AND DocketNumber = '22342' AND TruckingCompanyID = 2"))
 
             ' batched loads: the first load's bins are viewed and its bin deleted
             ScreenDriver.Tap(frm, "btnNext2")
@@ -117,7 +111,7 @@ Public Class BinReceiptTests
             Assert.Equal("1000000019", CStr(CType(grdBins.DataSource, DataTable).Rows.Cast(Of DataRow).Single()(0)))
             ScreenDriver.Tap(frm, "btnDeleteBin")
             Assert.Equal(0, CType(grdBins.DataSource, DataTable).Rows.Count)
-            Assert.Equal(0, Count("Bin WHERE BinNumber = '1000000019'"))
+            Assert.Equal(0, ScreenDriver.Count("Bin WHERE BinNumber = '1000000019'"))
             ScreenDriver.Tap(frm, "TVistaButton2")
             Assert.NotEqual(Point.Empty, grdBins.Parent.Location)
         End Using
@@ -140,7 +134,7 @@ Public Class BinReceiptTests
             Assert.Equal(Point.Empty, ScreenDriver.Find(Of Control)(frm, "pnlEnvelope").Location)
             ScreenDriver.Tap(frm, "btnNext1")
             d.Scan("1000000020")
-            Assert.Equal(2, Count("Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE DocketNumber = '22342'"))
+            Assert.Equal(2, ScreenDriver.Count("Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE DocketNumber = '22342'"))
         End Using
     End Sub
 

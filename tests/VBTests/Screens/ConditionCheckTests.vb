@@ -54,10 +54,8 @@ Public Class ConditionCheckTests
             ScreenDriver.Tap(frm, "btnSend")
             Assert.Equal("Successful CCK Send: Condition check REF1 for pallet 9000000011 pack run PR1001 saved: Pass, 4 defects.", d.Messages(1))
 
-            Dim nCount As Integer, szError As String = ""
             For Each szTable In {"ConditionCheckHeader", "ConditionCheckDefect"}
-                Assert.True(Common.GetRecordCount(nCount, "SELECT COUNT(*) FROM " & szTable, Common.gobjSettings.DatabaseConnectionString, szError), szError)
-                Assert.Equal(0, nCount)
+                Assert.Equal(0, ScreenDriver.Count(szTable))
             Next
         End Using
     End Sub

@@ -63,6 +63,13 @@ Public Class ScreenDriver
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
+    ''' <summary>The rows of the device's SQLite file after FROM (a table, with a WHERE if need be).</summary>
+    Public Shared Function Count(szFrom As String) As Integer
+        Dim nCount As Integer, szError As String = ""
+        Assert.True(Common.GetRecordCount(nCount, "SELECT COUNT(*) FROM " & szFrom, Common.gobjSettings.DatabaseConnectionString, szError), szError)
+        Return nCount
+    End Function
+
     Public Shared Function Find(Of T As Control)(frm As Control, szName As String) As T
         Return CType(frm.Controls.Find(szName, True).Single(), T)
     End Function
