@@ -141,7 +141,7 @@ namespace TelroVikRFServer
             {
                 // The device asks whether to add the bins to that load (then sends again with
                 // bAppendBinsToExistingLoad) or to give a new docket number.
-                errmsg = "**Docket " + szDocket + " has already been received with " + receipt.Bins.Count + " bins. Add these bins to that load?|" + receipt.ExpectedBins;
+                errmsg = "**Docket " + szDocket + " has already been received with " + receipt.Bins.Count + " bins. Add these bins to that load?|" + receipt.Bins.Count;
                 return accepted.ToArray();
             }
             if (tblBins == null || tblBins.Rows.Count == 0)

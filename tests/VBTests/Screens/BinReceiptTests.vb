@@ -56,7 +56,7 @@ Public Class BinReceiptTests
             Assert.Contains("|3 of ", szLoads(0))
 
             ScreenDriver.Tap(frm, "btnSend")
-            Assert.StartsWith("**Docket 12345 has already been received with 3 bins", ServerAnswerFor("12345"))
+            Assert.Equal("**Docket 12345 has already been received with 3 bins. Add these bins to that load?|3", ServerAnswerFor("12345"))
             Assert.Equal(0, ScreenDriver.Count("Bin"))
             Assert.Equal(0, ScreenDriver.Count("Receipt"))
             Assert.Equal({"Incorrect No. Of Bins Scanned: You have scanned 4 which is below the Expected number on the Load of 32", "Delete Bin: Are you sure you wish to delete this Bin?"}, d.Messages)
