@@ -49,6 +49,12 @@ Partial Public Module Common
             tableStyle.GridColumnStyles.Add(columnStyle)
         Next
 
+        ' The device's grid shows no caption, takes no edits and keeps its own row headers; the
+        ' desktop grid needs that said.
+        tableStyle.RowHeadersVisible = grd.RowHeadersVisible
+        grd.CaptionVisible = False
+        grd.ReadOnly = True
+
         ' Add the DataGridTableStyle element to the collection.
         grd.TableStyles.Add(tableStyle)
     End Sub

@@ -82,6 +82,8 @@ Public Class LocationSettingsTests
             For Each szBin In {"1000000019", "1000000020", "2000000015"}
                 d.Scan(szBin)
             Next
+            ' the grid only lists the scans: no bin can be typed into it
+            Assert.True(ScreenDriver.Find(Of DataGrid)(frm, "grd").ReadOnly)
             cmbTo.SelectedItemIndex = 1
             ScreenDriver.Tap(frm, "btnSend2")
             Assert.Equal("Send to TelroVik Error: Bin 2000000015 is not at site 1.", d.Messages.Last())
