@@ -258,6 +258,8 @@ Partial Public Class Start
         AddHandler frm.FormClosed, AddressOf Screen_FormClosed
         FillScreen(frm)
         If TypeOf frm Is Enquiry Then
+            ' Enquiry takes no timer, so nothing it does could restart one: it is not logged out.
+            mtmrScreen.Enabled = False
             objScreen.OpenForm()
         Else
             objScreen.OpenForm(mtmrScreen)

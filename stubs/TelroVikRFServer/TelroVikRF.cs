@@ -261,6 +261,8 @@ namespace TelroVikRFServer
             var values = new List<object>();
             foreach (var name in new[] { "Pack Type", "Packs", "Fruit Size", "Pack Label", "Protocol", "Pack Indicator", "Class", "Brand", "Variety", "Growing Method", "MarketHolds", "row", "position", "level", "OrderNumber", "PreloadStatus", "LoadoutPriority", "MaturityIndicator", "PalletStatus", "LocationRoom", "LocationRow" })
             {
+                // A pallet with no location comes without "row": Enquiry then shows "Packhouse".
+                if (name == "row" && string.IsNullOrEmpty(location.Row)) continue;
                 tbl.Columns.Add(name, typeof(string));
                 switch (name)
                 {

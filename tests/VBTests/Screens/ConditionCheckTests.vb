@@ -150,6 +150,9 @@ Public Class ConditionCheckTests
             Assert.Equal("RWA-3-A", ScreenDriver.Find(Of Control)(frm, "lblLocation").Text)
             Dim dtLines As DataTable = CType(ScreenDriver.Find(Of DataGrid)(frm, "grdLines").DataSource, DataTable)
             Assert.Equal({"PR1001", "PR1002"}, dtLines.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("PackRun"))))
+            ' a pallet with no location is in the packhouse
+            d.Scan("9000000022")
+            Assert.Equal("Packhouse", ScreenDriver.Find(Of Control)(frm, "lblLocation").Text)
 
             d.Scan("9999999999")
             Assert.Equal("Enquiry Error: Pallet 9999999999 is unknown.", d.Messages.Single())
@@ -157,18 +160,20 @@ Public Class ConditionCheckTests
     End Sub
 
     <Fact>
-    Public Sub EnquiryOpenedAgainAfterAnAutoLogoutTakesScans()
+    Public Sub EnquiryAfterAnAutoLogoutTakesScansAndIsNotLoggedOut()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
             Common.gobjSettings.AutoLogout = True
-            d.Open(Of Forms.Enquiry)("btnEnquiry")
+            Dim fiTimer As Reflection.FieldInfo = GetType(Forms.Start).GetField("mtmrScreen", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            d.Open(Of Forms.InternalBinTransfer)("btnInternalBinTransfer")
             ' the screen's auto-logout timer ticks: the screen closes, back to the log in
-            Dim tmr As Timer = CType(GetType(Forms.Start).GetField("mtmrScreen", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d.Start), Timer)
-            GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tmr, {EventArgs.Empty})
+            GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fiTimer.GetValue(d.Start), {EventArgs.Empty})
             Ui.Pump(300)
             ScreenDriver.Find(Of Control)(d.Start, "txtPassword").Text = "kiwi1"
             ScreenDriver.Tap(d.Start, "btnLogin")
             ScreenDriver.Tap(d.Start, "btnFruitClassNext")
             Dim frm As Forms.Enquiry = d.Open(Of Forms.Enquiry)("btnEnquiry")
+            ' Enquiry restarts no timer, so none runs while it is open
+            Assert.False(CType(fiTimer.GetValue(d.Start), Timer).Enabled)
             d.Scan("9000000011")
             Assert.Equal("Pallet Status :Available", ScreenDriver.Find(Of Control)(frm, "lblPalletHeader").Text)
         End Using
