@@ -64,7 +64,7 @@ Partial Public Class BinReceipt
                         Me.txtErrorDisplay.Text &= "* " & sz & vbCrLf & vbCrLf
                     Next
 
-                Case pnlOld.Name = "pnlErrorDisplay" And pnlNew.Name = "pnlBatchedLoads"
+                Case pnlOld.Name = "pnlErrorDisplays" And pnlNew.Name = "pnlBatchedLoad"
                     mszError = String.Empty
                     tlBatchedLoads.Items = BatchedLoads(gobjSettings.DatabaseConnectionString, False)
                     If tlBatchedLoads.Items.GetLength(0) > 0 Then

@@ -42,6 +42,7 @@ Partial Public Class BinReceipt
                 Exit For
             End If
         Next
+        If bFound And Me.DocketNumber.Length > 0 Then mbIsDirty = True
 
         If Not bFound Then
             DisplayMessageBox(ErrorType.Error, Me, "No Masterdata Found", sMessage, gobjRFConnection.IsConnected)

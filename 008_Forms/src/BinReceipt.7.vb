@@ -116,7 +116,7 @@ Partial Public Class BinReceipt
             szSQL = "SELECT * FROM ProductionArea WHERE "
 
             For Each j As Integer In lstBinLotType
-                szSQL = String.Concat(szSQL, "Type =", j, " OR ")
+                szSQL = String.Concat(szSQL, "Type =", j.ToString, " OR ")
             Next
 
             ' Mid is 1-based, so keeping Length - 4 characters drops the trailing " OR " left

@@ -423,6 +423,7 @@ Partial Public Class BinReceipt
                         DisplayMessageBox(ErrorType.Error, Me.txtDocketNumber, "Cannot Open Receipt", szError, gobjRFConnection.IsConnected)
                         Exit Sub
                     End If
+                    Me.mobjReceipt.DocketNumber = Me.DocketNumber
                 End If
             Case Else
                 Debugger.Break()

@@ -871,6 +871,8 @@ Partial Public Class GarnevikBinReceipts
                         DisplayMessageBox(Common.ErrorType.Warning, txtDocketNumber, "Cannot Open Receipt", szErrorMessage, gobjRFConnection.IsConnected)
                         Exit Sub
 
+                    Else
+                        mobjReceipt.DocketNumber = DocketNumber
                     End If
 
                 End If

@@ -429,6 +429,7 @@ Partial Class GarnevikBinReceipts
                         Exit For
                     End If
                 Next
+                If bFound And DocketNumber.Length > 0 Then mbIsDirty = True
             Case Common.gobjSettings.BinReceiptPickGangPrefix
                 For nPickIndex = 0 To lstPickGang.Count - 1
                     szMessage = "No Pick Gangs found to match scanned Pick Gang " & Mid(szValue, 1, Len(szValue) - 1)

@@ -8,7 +8,7 @@ Partial Public Module Common
             dat.Columns.Add("BinLotID")
             dat.Columns.Add("Description")
             objAccessMyData = New DataAccess.AccessMyData(szDatabaseConnectionString)
-            If Not objAccessMyData.OpenRecord(szSQL, dat, szErrorMessage) Then Return False
+            If Not objAccessMyData.OpenRecord(szSQL, dat, szErrorMessage) AndAlso szErrorMessage.Length > 0 Then Return False
             For Each dr As DataRow In dat.Rows
                 nBinLotIDs.Add(CInt(dr("BinLotID")))
             Next

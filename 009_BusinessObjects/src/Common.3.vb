@@ -12,7 +12,7 @@ Partial Public Module Common
 
         While True
             workingSize = painvar.Graphics.MeasureString(szString, ctrl.Font)
-            If workingSize.Width <= ctrl.Size.Width - 70 Then
+            If workingSize.Width <= ctrl.Size.Width - 70 Or szString.Length = 0 Then
                 Exit While
             End If
             szString = Mid(szString, 1, Len(szString) - 1)

@@ -64,6 +64,45 @@ Public Class BinReceiptTests
     End Sub
 
     <Fact>
+    Public Sub ReopenedEnvelopeSavesARenamedDocketsCommentAndAScannedTruckCompany()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.BinReceipt = d.Open(Of Forms.BinReceipt)("btnBinReceipt")
+            d.Scan("D00012346")
+            ScreenDriver.Tap(frm, "btnNext1")
+            d.Scan("1000000019")
+            ScreenDriver.Tap(frm, "btnBack2")
+            ScreenDriver.Type(frm, "txtDocketNumber", "12399")
+            ScreenDriver.Tap(frm, "btnNext1")
+            ScreenDriver.Tap(frm, "btnNext2")
+            ScreenDriver.Tap(frm, "btnNext4")
+            ScreenDriver.Find(Of Control)(frm, "txtComment").Text = "Late truck"
+            ScreenDriver.Tap(frm, "btnNext5")
+            Assert.Equal(1, ScreenDriver.Count("Receipt WHERE DocketNumber = '12399' AND Comments = 'Late truck'"))
+
+            ' the load edited again: a scanned truck company is kept
+            CType(ScreenDriver.Find(Of Control)(frm, "tlBatchedLoads"), Object).SelectedItemIndex = 0
+            ScreenDriver.Tap(frm, "btnEdit")
+            d.Scan("TEastern")
+            ScreenDriver.Tap(frm, "btnNext1")
+            Assert.Equal(1, ScreenDriver.Count("Receipt WHERE DocketNumber = '12399' AND TruckingCompanyID = 2"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScannedBinOffersThePickBlocksOfItsLot()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Common.gobjSettings.BinReceiptsUsePickBlock = True
+            Dim frm As Forms.BinReceipt = d.Open(Of Forms.BinReceipt)("btnBinReceipt")
+            d.Scan("D00012348")
+            ScreenDriver.Tap(frm, "btnNext1")
+            d.Scan("1001000007")
+            Assert.Empty(d.Messages)
+            ' "--" and lot 1001's two blocks, cut to the 48 pixel combo's width
+            Assert.Equal(3, ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbPickBlock").Items.Length)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GarnevikChecksTheBinDigitAndAsksForADocketPerYard()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
             Common.gobjSettings.EnforceMod11CheckDigitCheckForBinReceipts = True
