@@ -65,8 +65,9 @@ Partial Public Class ConditionCheck
                     ' Rows.Count is used as a Boolean here, so an empty Lines table skips row
                     ' selection.
                     If Not grdDonorPalletLines.DataSource Is Nothing AndAlso CType(grdDonorPalletLines.DataSource, DataTable).Rows.Count Then
-                        ' With no remembered pack run, the first line is selected. Otherwise the
-                        ' line whose PackRun matches the last saved donor pack run is selected.
+                        ' With no remembered pack run, or none on this pallet, the first line is
+                        ' selected. Otherwise the line whose PackRun matches the last saved donor
+                        ' pack run is selected.
                         If mszLastDonorPackRun.Length = 0 Then
                             grdDonorPalletLines.CurrentCell = New DataGridCell(0, 1)
                         Else
@@ -78,7 +79,11 @@ Partial Public Class ConditionCheck
                                 End If
                                 nRowIndex += 1
                             Next
-                            grdDonorPalletLines.Select(nRowIndex)
+                            If nRowIndex < CType(grdDonorPalletLines.DataSource, DataTable).Rows.Count Then
+                                grdDonorPalletLines.Select(nRowIndex)
+                            Else
+                                grdDonorPalletLines.CurrentCell = New DataGridCell(0, 1)
+                            End If
                         End If
                     End If
             End Select

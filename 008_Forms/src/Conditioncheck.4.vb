@@ -407,6 +407,8 @@ Partial Public Class ConditionCheck
 
 
             'Reset Controls
+            ' The focus leaves the grids first: Mono's grid fails when it is left after losing its rows.
+            ActiveControl = txtSourcePallet
             txtSourcePallet.Text = ""
             lblMaterialString1.Text = ""
             grdSourcePalletLines.DataSource = Nothing
@@ -482,6 +484,7 @@ Partial Public Class ConditionCheck
             cmbDefect.SelectedItemIndex = 0
             txtDefectQuantity.Text = ""
             ''Clear out the Donor Grid
+            ActiveControl = txtSourcePallet
             txtDonorPallet.Text = ""
             lblMaterialString4.Text = ""
             grdDonorPalletLines.DataSource = Nothing

@@ -130,13 +130,30 @@ Public Class ConditionCheckTests
             d.Answers.Enqueue(1)
             ScreenDriver.Tap(frm, "btnSend")
             ScreenDriver.Tap(frm, "btnBack4")
+            Dim nMessages As Integer = d.Messages.Count
             d.Scan("P0000044")
             ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REF28"
-            Dim nMessages As Integer = d.Messages.Count
             ScreenDriver.Tap(frm, "btnNext1")
             Assert.Equal(nMessages, d.Messages.Count)
             ' no refusal; the size is the sticky one that Next saved for ZIL pallets
             Assert.Equal("60", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
+            ' a donor without the last donor's pack run is taken at its first line
+            ScreenDriver.Tap(frm, "btnNext2")
+            d.Scan("9000000011")
+            Assert.Equal(nMessages, d.Messages.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NonZILPalletIsCheckedWithTheNonZILDefectsAndSampleSizes()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
+            d.Scan("9000000022")
+            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REFN"
+            ScreenDriver.Tap(frm, "btnNext1")
+            Assert.Empty(d.Messages)
+            Assert.Equal({"30"}, ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbSampleSize").Items)
+            Assert.Single(ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbDefect").Items)
         End Using
     End Sub
 
