@@ -705,8 +705,8 @@ Partial Public Class ApplicationSettings
         If mbFormIsLoading Then
             Exit Sub
         End If
-        ' A frequency that is not a number leaves the saved one as it is.
-        If IsNumeric(Me.AutoRFSendFrequency) Then
+        ' A frequency that is not a number of seconds the send timer can take leaves the saved one as it is.
+        If IsNumeric(Me.AutoRFSendFrequency) AndAlso Val(Me.AutoRFSendFrequency) >= 1 AndAlso Val(Me.AutoRFSendFrequency) <= 2147483 Then
             mbIsDirty = True
             gobjSettings.AutoRFSendFrequency = Me.AutoRFSendFrequency
             btnSave.Text = "Save & Close"

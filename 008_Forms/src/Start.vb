@@ -275,6 +275,8 @@ Partial Public Class Start
         RemoveHandler mfrmScreen.FormClosed, AddressOf Screen_FormClosed
         mfrmScreen = Nothing
         UnSetupScanner()
+        ' Settings changes the site as it is picked, saved or not.
+        ShowCurrent()
         If mtmrScreen IsNot Nothing Then
             RemoveHandler mtmrScreen.Tick, AddressOf AutoLogout_Tick
             mtmrScreen.Dispose()
@@ -326,7 +328,6 @@ Partial Public Class Start
                 lblStatus.Text = "Masterdata: " & szData
                 lblStatus.Refresh()
             Case EventType.Settings_Saved
-                ShowCurrent()
                 If mtmrScreen IsNot Nothing Then ResetAutoLogout(mtmrScreen)
                 UnSetupAutoRF()
                 If gobjSettings.AutoRFSend Then SetupAutoRF()

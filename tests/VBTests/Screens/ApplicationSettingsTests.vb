@@ -46,14 +46,14 @@ Public Class ApplicationSettingsTests
     End Sub
 
     <Fact>
-    Public Sub AutoRFFrequencyTypedIsSavedAndNotANumberIsLeft()
+    Public Sub AutoRFFrequencyTypedIsSavedAndAnythingButSecondsIsLeft()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
             Common.gobjSettings.AutoRFSendFrequency = 30
             Dim frm As Forms.ApplicationSettings = d.Open(Of Forms.ApplicationSettings)("btnSettings")
             For Each szButton In {"btnNext1", "btnNext2", "btnNext3", "btnNext4"}
                 ScreenDriver.Tap(frm, szButton)
             Next
-            For Each szText In {"abc", ""}
+            For Each szText In {"abc", "", "-1"}
                 ScreenDriver.Type(frm, "txtAutoRFFrequency", szText)
                 Assert.Equal(30, Common.gobjSettings.AutoRFSendFrequency)
             Next
