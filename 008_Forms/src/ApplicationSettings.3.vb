@@ -199,6 +199,7 @@ Partial Class ApplicationSettings
                 lstSites.Add(oComboBoxItem)
             Next
 
+            cmbSite.DataSource = Nothing
             cmbSite.DataSource = lstSites
             ' Set after the new DataSource so the selection is matched against the reloaded list.
             CurrentSite = BusinessObjects.Common.gobjSettings.CurrentSiteID

@@ -467,9 +467,12 @@ Partial Public Class ConditionCheck
                     End Select
                 Next
             Next
+            ' The same lists are refilled for each check; the combos reload them only when unbound first.
+            cmbDefect.DataSource = Nothing
             cmbDefect.DataSource = lstDefects
             cmbDefect.SelectedItemIndex = 0
 
+            cmbSampleSize.DataSource = Nothing
             cmbSampleSize.DataSource = lstSampleSizes
             If IsZespri Then
                 ' A sticky sample size ID above -1 selects that entry. Otherwise the first entry

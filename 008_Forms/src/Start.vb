@@ -100,6 +100,8 @@ Partial Public Class Start
             objItem.Description = CStr(dr("Description"))
             lstSites.Add(objItem)
         Next
+        ' The combos reload a refilled list only when unbound first.
+        cmbSite.DataSource = Nothing
         cmbSite.DataSource = lstSites
         cmbSite.SelectedItemIndex = 0
         SwapPanels(pnlLogin, pnlSite)
@@ -139,6 +141,7 @@ Partial Public Class Start
             lstFruitClasses.Add(objItem)
             If objItem.ID = gobjSettings.CurrentMaterialGroupID Then nSelected = lstFruitClasses.Count - 1
         Next
+        cmbFruitClass.DataSource = Nothing
         cmbFruitClass.DataSource = lstFruitClasses
         cmbFruitClass.SelectedItemIndex = nSelected
         SwapPanels(pnlOld, pnlFruitClass)

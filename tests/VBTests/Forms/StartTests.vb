@@ -70,6 +70,13 @@ Public Class StartTests
             Assert.Equal(objClass.ID, objSaved.CurrentMaterialGroupID)
             Assert.True(objSaved.CurrentProduceID > 0)
             Assert.Equal(objClass.ProduceID, objSaved.CurrentProduceID)
+
+            ' logged out, the picker is offered only the site of his own
+            Ui.Click(frm.btnLogout)
+            frm.txtUsername.Text = "picker"
+            frm.txtPassword.Text = "kiwi1"
+            Ui.Click(frm.btnLogin)
+            Assert.Equal({"Te Puke Coolstore"}, frm.cmbSite.Items)
         End Using
     End Sub
 

@@ -148,11 +148,21 @@ Public Class ConditionCheckTests
     Public Sub NonZILPalletIsCheckedWithTheNonZILDefectsAndSampleSizes()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
             Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
+            ' a ZIL check is begun (Yes if the pallet was checked before), then left for a new one
+            Dim cmbSampleSize As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbSampleSize")
+            d.Scan("9000000011")
+            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REFZ"
+            d.Answers.Enqueue(0)
+            ScreenDriver.Tap(frm, "btnNext1")
+            Assert.Equal({"30", "60"}, cmbSampleSize.Items)
+            ScreenDriver.Tap(frm, "btnBack2")
+            ScreenDriver.Tap(frm, "btnNew1")
+            Dim nMessages As Integer = d.Messages.Count
             d.Scan("9000000022")
             ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REFN"
             ScreenDriver.Tap(frm, "btnNext1")
-            Assert.Empty(d.Messages)
-            Assert.Equal({"30"}, ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbSampleSize").Items)
+            Assert.Equal(nMessages, d.Messages.Count)
+            Assert.Equal({"30"}, cmbSampleSize.Items)
             Assert.Single(ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbDefect").Items)
         End Using
     End Sub
