@@ -362,8 +362,8 @@ Partial Public Class BinReceipt
         Try
 
             tlCurrentLots.DataSource = mobjReceipt.CurrentLots
-            prgCurrentBinCount.Value = mobjReceipt.CurrentBinCount
             prgCurrentBinCount.Maximum = mobjReceipt.ExpectedQuantity
+            prgCurrentBinCount.Value = mobjReceipt.CurrentBinCount
             prgCurrentBinCount.Title = mobjReceipt.CurrentBinText
 
             ' Colour shows progress against the expected quantity: yellow while short, red when

@@ -8,8 +8,8 @@ using Xunit;
 namespace CSharpTests.RoundTextBox
 {
 	/// <summary>
-	/// RoundTextBox on a shown form under Xvfb. Keys go through the box's WndProc as the message
-	/// loop hands them on; what it draws is read back with DrawToBitmap. A button holds the focus,
+	/// RoundTextBox on a shown form under Xvfb. Keys go through the form's key preview and the box's
+	/// WndProc as the message loop hands them on; what it draws is read back with DrawToBitmap. A button holds the focus,
 	/// so the boxes are drawn unfocused.
 	/// </summary>
 	public class RoundTextBoxTests
@@ -25,7 +25,10 @@ namespace CSharpTests.RoundTextBox
 
 		static void Key(Control c, Keys key)
 		{
-			Send(c, WM_KEYDOWN, (int)key);
+			// The message loop first offers a key down to the form (focus keys), as Mono does.
+			Message m = Message.Create(c.Handle, WM_KEYDOWN, (IntPtr)(int)key, IntPtr.Zero);
+			if (!c.PreProcessMessage(ref m))
+				Send(c, WM_KEYDOWN, (int)key);
 			Send(c, WM_KEYUP, (int)key);
 		}
 
@@ -146,6 +149,7 @@ namespace CSharpTests.RoundTextBox
 			box.EnterPressed += delegate { entered++; };
 			using (Show(box))
 			{
+				box.Focus();
 				Type(box, "5");
 				Key(box, Keys.Enter);
 				Assert.Equal(1, entered);

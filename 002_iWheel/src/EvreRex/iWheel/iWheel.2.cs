@@ -237,6 +237,14 @@ namespace EvreRex.iWheel
 		}
 		#endregion
 
+		protected override bool IsInputKey(Keys keyData)
+		{
+			switch (keyData & Keys.KeyCode)
+			{
+				case Keys.Up: case Keys.Down: return true;
+			}
+			return base.IsInputKey(keyData);
+		}
 		#region On Mouse
 		protected override void OnMouseDown(MouseEventArgs e)
 		{

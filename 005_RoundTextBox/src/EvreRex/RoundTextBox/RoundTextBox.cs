@@ -732,6 +732,15 @@ namespace EvreRex.RoundTextBox
             }
         }
 
+        protected override bool IsInputKey(Keys keyData)
+        {
+            switch (keyData & Keys.KeyCode)
+            {
+                case Keys.Left: case Keys.Right: case Keys.Up: case Keys.Down: return true;
+            }
+            return base.IsInputKey(keyData);
+        }
+
         protected override void OnKeyPress(KeyPressEventArgs e)
         {
             base.OnKeyPress(e);
