@@ -242,6 +242,7 @@ Partial Public Class BinReceipt
 
             ' Loaded after the resize. SetDefaults needs these lists to pick its default items.
             LoadCombos()
+            SetDefaults()
 
         Catch ex As Exception
 

@@ -410,7 +410,7 @@ Partial Public Class BinReceipt
                                 Select Case True
                                     ' A bin already on this docket only plays a sound. Any other
                                     ' failure shows a dialog.
-                                    Case szError.Contains("Bin exists on Docket")
+                                    Case szError = "Bin exists on Docket " & DocketNumber
                                         Dim snd As New Sound("\Windows\decode.wav")
                                         snd.Play()
                                     Case Else

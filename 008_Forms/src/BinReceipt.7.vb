@@ -221,10 +221,10 @@ Partial Public Class BinReceipt
     Private Property ProblemLoad() As Boolean
         Get
             ' Any state other than Unchecked reads as True.
-            Return chkProblemLoad.CheckState
+            Return chkProblemLoad.Checked
         End Get
         Set(ByVal value As Boolean)
-            chkProblemLoad.CheckState = value
+            chkProblemLoad.Checked = value
         End Set
     End Property
 

@@ -383,7 +383,7 @@ Partial Class GarnevikBinReceipts
                                 Select Case True
                                     ' A bin already on this docket only plays a sound, not a
                                     ' dialog.
-                                    Case szErrorMessage.Contains("Bin exists on Docket")
+                                    Case szErrorMessage = "Bin exists on Docket " & DocketNumber
                                         objSound = New Sound("\Windows\decode.wav")
                                         objSound.Play()
                                     Case Else

@@ -328,7 +328,8 @@ Partial Public Class Start
         End If
         Select Case nType
             Case EventType.MasterdataProgress
-                lblStatus.Text = "Masterdata: " & szData
+                ' The download's last word, Stop, clears the line.
+                lblStatus.Text = If(szData = "Stop", "", "Masterdata: " & szData)
                 lblStatus.Refresh()
             Case EventType.Settings_Saved
                 If mtmrScreen IsNot Nothing Then ResetAutoLogout(mtmrScreen)

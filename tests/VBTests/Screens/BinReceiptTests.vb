@@ -59,7 +59,7 @@ Public Class BinReceiptTests
             Assert.Equal("**Docket 12345 has already been received with 3 bins. Add these bins to that load?|3", ServerAnswerFor("12345"))
             Assert.Equal(0, ScreenDriver.Count("Bin"))
             Assert.Equal(0, ScreenDriver.Count("Receipt"))
-            Assert.Equal({"Incorrect No. Of Bins Scanned: You have scanned 4 which is below the Expected number on the Load of 32", "Delete Bin: Are you sure you wish to delete this Bin?"}, d.Messages)
+            Assert.Equal({"Incorrect No. Of Bins Scanned: You have scanned 4 which is below the Expected number on the Load of 72", "Delete Bin: Are you sure you wish to delete this Bin?"}, d.Messages)
         End Using
     End Sub
 
@@ -76,15 +76,40 @@ Public Class BinReceiptTests
             ScreenDriver.Tap(frm, "btnNext2")
             ScreenDriver.Tap(frm, "btnNext4")
             ScreenDriver.Find(Of Control)(frm, "txtComment").Text = "Late truck"
+            ScreenDriver.Find(Of CheckBox)(frm, "chkProblemLoad").Checked = True
             ScreenDriver.Tap(frm, "btnNext5")
             Assert.Equal(1, ScreenDriver.Count("Receipt WHERE DocketNumber = '12399' AND Comments = 'Late truck'"))
 
-            ' the load edited again: a scanned truck company is kept
+            ' the load edited again: a scanned truck company is kept, the problem load still ticked
             CType(ScreenDriver.Find(Of Control)(frm, "tlBatchedLoads"), Object).SelectedItemIndex = 0
             ScreenDriver.Tap(frm, "btnEdit")
             d.Scan("TEastern")
             ScreenDriver.Tap(frm, "btnNext1")
             Assert.Equal(1, ScreenDriver.Count("Receipt WHERE DocketNumber = '12399' AND TruckingCompanyID = 2"))
+            ScreenDriver.Tap(frm, "btnNext2")
+            ScreenDriver.Tap(frm, "btnNext4")
+            Assert.Equal(CheckState.Checked, ScreenDriver.Find(Of CheckBox)(frm, "chkProblemLoad").CheckState)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewLoadTakesTheClassDefaultsAndNamesTheDocketOfABinScannedBefore()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.BinReceipt = d.Open(Of Forms.BinReceipt)("btnBinReceipt")
+            d.Scan("D00012350")
+            ScreenDriver.Tap(frm, "btnNext1")
+            ' the class's default truck company (BinReceiptDefaults) from the screen's opening
+            Assert.Equal(1, ScreenDriver.Count("Receipt WHERE DocketNumber = '12350' AND TruckingCompanyID = 1"))
+            d.Scan("1000000019")
+            ScreenDriver.Tap(frm, "btnBack2")
+            ScreenDriver.Tap(frm, "btnNew")
+            d.Scan("D00012351")
+            ScreenDriver.Tap(frm, "btnNext1")
+            d.Scan("1000000019")
+            ' a bin scanned twice on this docket only sounds
+            d.Scan("1000000020")
+            d.Scan("1000000020")
+            Assert.Equal({"Bin Exists: Bin exists on Docket 12350"}, d.Messages)
         End Using
     End Sub
 
