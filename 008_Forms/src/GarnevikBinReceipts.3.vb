@@ -851,6 +851,7 @@ Partial Public Class GarnevikBinReceipts
                         GetRecordCount(intCount, "SELECT COUNT(*) FROM Receipt WHERE DocketNumber ='" & DocketNumber.Replace("'", "''") & "'", gobjSettings.DatabaseConnectionString, szErrorMessage)
                         If intCount > 0 Then
                             DisplayMessageBox(Common.ErrorType.Information, Me, "Docket Already Found", "Docket Number is already used, please enter another.", gobjRFConnection.IsConnected)
+                            txtDocketNumber.Text = ""
                             txtDocketNumber.Focus()
                             txtDocketNumber.SelectAll()
                         Else

@@ -160,6 +160,11 @@ Public Class BinReceiptTests
             d.Scan("2000000015")
             Assert.Equal("New Docket: Please enter new Docket Details for Yard 2000", d.Messages.Last())
             Assert.Equal(Point.Empty, ScreenDriver.Find(Of Control)(frm, "pnlEnvelope").Location)
+            ' the first load's docket is refused for it
+            d.Scan("D00012348")
+            Assert.Equal("Docket Already Found: Docket Number is already used, please enter another.", d.Messages.Last())
+            ScreenDriver.Tap(frm, "btnNext1")
+            Assert.Equal(Point.Empty, ScreenDriver.Find(Of Control)(frm, "pnlEnvelope").Location)
             d.Scan("D00022342")
             ScreenDriver.Tap(frm, "btnNext1")
             Assert.Equal(1, ScreenDriver.Count("Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE BinNumber = '2000000015' AND DocketNumber = '22342' AND TruckingCompanyID = 2"))
