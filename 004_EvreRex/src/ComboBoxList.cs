@@ -928,6 +928,16 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		return true;
 	}
 
+	// Up and Down move the cursor (OnKeyDown), not the focus.
+	protected override bool IsInputKey(Keys keyData)
+	{
+		switch (keyData & Keys.KeyCode)
+		{
+			case Keys.Up: case Keys.Down: return true;
+		}
+		return base.IsInputKey(keyData);
+	}
+
 	/// <summary>
 	/// While a key repeat is running, further KeyDown events are swallowed, so the timer alone
 	/// drives the movement until KeyUp.

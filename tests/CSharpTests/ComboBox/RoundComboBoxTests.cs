@@ -11,7 +11,7 @@ namespace CSharpTests.EvreRexComboBox
 {
 	/// <summary>
 	/// Input and drawing helpers for the list controls on a shown form under Xvfb: messages go
-	/// through the control's WndProc as the message loop hands them on.
+	/// through the form's key preview and the control's WndProc as the message loop hands them on.
 	/// </summary>
 	internal static class ListUi
 	{
@@ -37,7 +37,10 @@ namespace CSharpTests.EvreRexComboBox
 
 		internal static void Key(Control c, Keys key)
 		{
-			Send(c, WM_KEYDOWN, (int)key, 0);
+			// The message loop first offers a key down to the form (focus keys), as Mono does.
+			Message m = Message.Create(c.Handle, WM_KEYDOWN, (IntPtr)(int)key, IntPtr.Zero);
+			if (!c.PreProcessMessage(ref m))
+				Send(c, WM_KEYDOWN, (int)key, 0);
 			Send(c, WM_KEYUP, (int)key, 0);
 		}
 
@@ -201,6 +204,26 @@ namespace CSharpTests.EvreRexComboBox
 				Assert.Equal(1, combo.SelectedItemIndex);
 				Assert.Equal("Banana", combo.SelectedValue);
 				Assert.Equal(new[] { "changing 0>1", "changed 1" }, log);
+			}
+			finally
+			{
+				form.Dispose();
+			}
+		}
+
+		[Fact]
+		public void UpAndDownOnTheClosedComboReachTheScreensKeyDown()
+		{
+			List<string> log = new List<string>();
+			RoundComboBox combo = NewCombo(log);
+			combo.KeyDown += delegate(object sender, KeyEventArgs e) { log.Add("key " + e.KeyCode); };
+			Form form = ListUi.Show(new Size(260, 260), combo);
+			try
+			{
+				combo.Items = new string[] { "Apple", "Banana" };
+				ListUi.Key(combo, Keys.Up);
+				ListUi.Key(combo, Keys.Down);
+				Assert.Equal(new[] { "key Up", "key Down" }, log);
 			}
 			finally
 			{

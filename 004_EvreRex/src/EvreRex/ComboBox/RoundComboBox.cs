@@ -941,6 +941,16 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		IsExpanded = !IsExpanded;
     }
 
+	// The arrow keys come to OnKeyDown and the screens' KeyDown, not to the form's focus moves.
+	protected override bool IsInputKey(Keys keyData)
+	{
+		switch (keyData & Keys.KeyCode)
+		{
+			case Keys.Left: case Keys.Right: case Keys.Up: case Keys.Down: return true;
+		}
+		return base.IsInputKey(keyData);
+	}
+
     //Enter opens the list, Left and Right move the focus to the neighbouring control
 	protected override void OnKeyDown(System.Windows.Forms.KeyEventArgs e)
 	{
