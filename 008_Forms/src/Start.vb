@@ -255,16 +255,15 @@ Partial Public Class Start
 
         mtmrScreen = New Timer
         AddHandler mtmrScreen.Tick, AddressOf AutoLogout_Tick
-        ResetAutoLogout(mtmrScreen)
         tmrMenu.Enabled = False
         mfrmScreen = frm
         AddHandler frm.FormClosed, AddressOf Screen_FormClosed
         FillScreen(frm)
         If TypeOf frm Is Enquiry Then
-            ' Enquiry takes no timer, so nothing it does could restart one: it is not logged out.
-            mtmrScreen.Enabled = False
+            ' Enquiry takes no timer, so nothing it does could restart one: its timer stays off.
             objScreen.OpenForm()
         Else
+            ResetAutoLogout(mtmrScreen)
             objScreen.OpenForm(mtmrScreen)
         End If
         If Not frm.Visible Then
