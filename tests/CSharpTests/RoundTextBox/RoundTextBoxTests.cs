@@ -1,7 +1,7 @@
 using System;
 using System.Drawing;
-using System.Reflection;
 using System.Windows.Forms;
+using CSharpTests.EvreRexComboBox;
 using EvreRex.RoundTextBox;
 using Xunit;
 
@@ -9,33 +9,17 @@ namespace CSharpTests.RoundTextBox
 {
 	/// <summary>
 	/// RoundTextBox on a shown form under Xvfb. Keys go through the form's key preview and the box's
-	/// WndProc as the message loop hands them on; what it draws is read back with DrawToBitmap. A button holds the focus,
+	/// WndProc as the message loop hands them on (ListUi); what it draws is read back with DrawToBitmap. A button holds the focus,
 	/// so the boxes are drawn unfocused.
 	/// </summary>
 	public class RoundTextBoxTests
 	{
-		const int WM_KEYDOWN = 0x100, WM_KEYUP = 0x101, WM_CHAR = 0x102;
-
-		static void Send(Control c, int msg, int wParam)
-		{
-			Message m = Message.Create(c.Handle, msg, (IntPtr)wParam, IntPtr.Zero);
-			typeof(Control).GetMethod("WndProc", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(c, new object[] { m });
-			Application.DoEvents();
-		}
-
-		static void Key(Control c, Keys key)
-		{
-			// The message loop first offers a key down to the form (focus keys), as Mono does.
-			Message m = Message.Create(c.Handle, WM_KEYDOWN, (IntPtr)(int)key, IntPtr.Zero);
-			if (!c.PreProcessMessage(ref m))
-				Send(c, WM_KEYDOWN, (int)key);
-			Send(c, WM_KEYUP, (int)key);
-		}
+		const int WM_CHAR = 0x102;
 
 		static void Type(Control c, string text)
 		{
 			foreach (char ch in text)
-				Send(c, WM_CHAR, ch);
+				ListUi.Send(c, WM_CHAR, ch, 0);
 		}
 
 		static Form Show(params Control[] boxes)
@@ -84,10 +68,10 @@ namespace CSharpTests.RoundTextBox
 			using (Show(box))
 			{
 				Type(box, "abd");
-				Key(box, Keys.Left);
+				ListUi.Key(box, Keys.Left);
 				Type(box, "c");
-				Key(box, Keys.End);
-				Key(box, Keys.Back);
+				ListUi.Key(box, Keys.End);
+				ListUi.Key(box, Keys.Back);
 				Assert.Equal("abc", box.Text);
 				Assert.Equal(3, box.SelectionStart);
 				Assert.Equal(5, changed);
@@ -151,7 +135,7 @@ namespace CSharpTests.RoundTextBox
 			{
 				box.Focus();
 				Type(box, "5");
-				Key(box, Keys.Enter);
+				ListUi.Key(box, Keys.Enter);
 				Assert.Equal(1, entered);
 				Assert.Equal("5", box.Text);
 			}

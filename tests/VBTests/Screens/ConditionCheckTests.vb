@@ -16,6 +16,13 @@ Public Class ConditionCheckTests
         mobjServer = objServer
     End Sub
 
+    ''' <summary>Scans the source pallet, gives the check its reference and goes on to the defects.</summary>
+    Private Shared Sub BeginCheck(d As ScreenDriver, frm As Forms.ConditionCheck, szPallet As String, szReference As String)
+        d.Scan(szPallet)
+        ScreenDriver.Find(Of Control)(frm, "txtReference").Text = szReference
+        ScreenDriver.Tap(frm, "btnNext1")
+    End Sub
+
     <Fact>
     Public Sub CheckWithTwoDefectsAndADonorIsPassedAndSent()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
@@ -24,9 +31,7 @@ Public Class ConditionCheckTests
             Assert.Equal("Source Pallet Error: Pallet 9999999999 is unknown.", d.Messages.Single())
 
             ' source pallet, its first grower line
-            d.Scan("9000000011")
-            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REF1"
-            ScreenDriver.Tap(frm, "btnNext1")
+            BeginCheck(d, frm, "9000000011", "REF1")
 
             ' two defects of the 30 fruit sample
             Dim cmbDefect As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbDefect")
@@ -108,9 +113,7 @@ Public Class ConditionCheckTests
     Public Sub RefusedSampleSizeGoesBackAndANewCheckAfterTheSendIsNotRefused()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
             Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
-            d.Scan("9000000011")
-            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REF23"
-            ScreenDriver.Tap(frm, "btnNext1")
+            BeginCheck(d, frm, "9000000011", "REF23")
             ' 30 -> 60, 57 defects, then 30 again
             Dim cmbSampleSize As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbSampleSize")
             cmbSampleSize.SelectedItemIndex = Array.IndexOf(cmbSampleSize.Items, "60")
@@ -131,9 +134,7 @@ Public Class ConditionCheckTests
             ScreenDriver.Tap(frm, "btnSend")
             ScreenDriver.Tap(frm, "btnBack4")
             Dim nMessages As Integer = d.Messages.Count
-            d.Scan("P0000044")
-            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REF28"
-            ScreenDriver.Tap(frm, "btnNext1")
+            BeginCheck(d, frm, "P0000044", "REF28")
             Assert.Equal(nMessages, d.Messages.Count)
             ' no refusal; the size is the sticky one that Next saved for ZIL pallets
             Assert.Equal("60", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
@@ -150,17 +151,13 @@ Public Class ConditionCheckTests
             Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
             ' a ZIL check is begun (Yes if the pallet was checked before), then left for a new one
             Dim cmbSampleSize As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbSampleSize")
-            d.Scan("9000000011")
-            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REFZ"
             d.Answers.Enqueue(0)
-            ScreenDriver.Tap(frm, "btnNext1")
+            BeginCheck(d, frm, "9000000011", "REFZ")
             Assert.Equal({"30", "60"}, cmbSampleSize.Items)
             ScreenDriver.Tap(frm, "btnBack2")
             ScreenDriver.Tap(frm, "btnNew1")
             Dim nMessages As Integer = d.Messages.Count
-            d.Scan("9000000022")
-            ScreenDriver.Find(Of Control)(frm, "txtReference").Text = "REFN"
-            ScreenDriver.Tap(frm, "btnNext1")
+            BeginCheck(d, frm, "9000000022", "REFN")
             Assert.Equal(nMessages, d.Messages.Count)
             Assert.Equal({"30"}, cmbSampleSize.Items)
             Assert.Single(ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbDefect").Items)
