@@ -100,6 +100,19 @@ namespace EvreRex.iMenu
             set
             {
                 _pages = value;
+                _pages.AddItemsChangedHandler(new iMenuItem.ItemEventHandler(iMenu_ItemsChanged));
+                _pages.PropertyChanged += ((sender, args) =>
+                {
+                    if (args.PropertyName.Equals("SelectedPage") && ActivePageIndex >= Pages.Count && Pages.Count > 0)
+                    {
+                        ActivePageIndex = Pages.Count - 1;
+                        return;
+                    }
+                    ClearBackgroundImage();
+                    Invalidate();
+                });
+                ClearBackgroundImage();
+                Invalidate();
             }
             get
             {
@@ -415,7 +428,7 @@ namespace EvreRex.iMenu
             // Hit-testing uses the cached cell rectangles, which RecalculateItemsSize keeps at
             // Dimension.Width * Dimension.Height entries; the page's item count picks how many of
             // them are tested.
-            for (int i = 0; i < _pages[_currentPageIndex].Items.Count && !found; i++)
+            for (int i = 0; i < _pages[_currentPageIndex].Items.Count && i < _menuItemsRectangles.Count && !found; i++)
             {
                 if (_menuItemsRectangles[i].Contains(_startingPoint))
                 {
@@ -719,10 +732,6 @@ namespace EvreRex.iMenu
                 if (_translationPoint.Y < 0 && System.Math.Abs(_translationPoint.Y) < TempHalfHeight)
                 {
                     SlidePages(_graph, _translationPoint, 1, _currentPageIndex, _currentPageIndex + 1);
-                    if (_currentPageIndex < _pages.Count - 1)
-                    {
-                        _currentPageIndex++;
-                    }
                     return;
                 }
                 else if (_translationPoint.Y > 0 && _translationPoint.Y >= TempHalfHeight)
