@@ -33,6 +33,9 @@ internal static class GdiBlitter
     [System.Runtime.InteropServices.DllImport("gdi32.dll", SetLastError = true)]
     private static extern bool DeleteObject(System.IntPtr hObj);
 
+    [System.Runtime.InteropServices.DllImport("coredll.dll", EntryPoint = "DeleteObject", SetLastError = true)]
+    private static extern bool DeleteObjectCE(System.IntPtr hObj);
+
     [System.Runtime.InteropServices.DllImport("EvreRex.Common.dll", SetLastError = true)]
     private static extern bool BeeAlphaBlend3(IntPtr hDSTDC, IntPtr hBmp, int dstX, int dstY, byte alpha);
 
@@ -135,10 +138,15 @@ internal static class GdiBlitter
     {
         IntPtr hDSTDC = g.GetHdc();
         IntPtr hBmp = bmp.GetHbitmap();
+        bool blended;
+        try
+        { blended = BeeAlphaBlend3(hDSTDC, hBmp, x, y, (byte)(255 - alpha)); }
+        finally
+        { DeleteObjectCE(hBmp); }
 
         // On failure the HDC is released before the message box and throw, so g can still be used
         // by the caller.
-        if (!BeeAlphaBlend3(hDSTDC, hBmp, x, y, (byte)(255 - alpha)))
+        if (!blended)
         {
             g.ReleaseHdc(hDSTDC);
             string s = "Can't find method BeeAlphaBlend3 in EvreRex.Common.dll on PocketPC";
