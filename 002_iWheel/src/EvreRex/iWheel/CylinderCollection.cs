@@ -99,11 +99,33 @@ namespace EvreRex.iWheel
                 }
             }
             base.OnClear();
+        }
+
+        protected override void OnClearComplete()
+        {
+            base.OnClearComplete();
             {
                 // Clear reports index -1 because no single cylinder is affected.
                 CylindersChangedEventArgs e = new CylindersChangedEventArgs(CylinderChangeType.AllCylindersRemoved, -1);
                 OnCylindersChanged(e);
             }
+        }
+
+        protected override void OnSetComplete(int index, object oldValue, object newValue)
+        {
+            Cylinder oldC = oldValue as Cylinder;
+            if (oldC != null)
+            {
+                oldC.Detach();
+                OnCylindersChanged(new CylindersChangedEventArgs(CylinderChangeType.OneCylinderRemoved, -1));
+            }
+            Cylinder newC = newValue as Cylinder;
+            if (newC != null)
+            {
+                newC.Attach(this);
+                OnCylindersChanged(new CylindersChangedEventArgs(CylinderChangeType.CylinderInserted, index));
+            }
+            base.OnSetComplete(index, oldValue, newValue);
         }
        
         protected override void OnInsertComplete(int index, object value)
