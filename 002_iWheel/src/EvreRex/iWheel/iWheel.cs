@@ -841,6 +841,10 @@ namespace EvreRex.iWheel
 		/// <param name="size"></param>
 		void CreateScratchPanBitmap( Size size )
 		{
+			if ( null != mScratchPanBitmap )
+			{
+				mScratchPanBitmap.Dispose();
+			}
 			mScratchPanBitmap = new Bitmap( size.Width, size.Height );
 			using ( Graphics g = Graphics.FromImage( mScratchPanBitmap ) )
 			{
@@ -864,6 +868,11 @@ namespace EvreRex.iWheel
 			{
 				mScratchItemImage.Dispose();
 				mScratchItemImage = null;
+			}
+			if ( null != mScratchPanBitmap )
+			{
+				mScratchPanBitmap.Dispose();
+				mScratchPanBitmap = null;
 			}
 		}
 		SizeF IWheelHost.GetGSizer()
