@@ -101,7 +101,7 @@ internal static partial class CornerPainter
         }
         if (offsetArc > r.Width)
         {
-            drawWidth = r.Width / 2;
+            drawWidth = System.Math.Min(drawWidth, r.Width / 2);
         }
 
         Bitmap bitmap = new Bitmap(x, y);
@@ -305,9 +305,11 @@ internal static partial class CornerPainter
                 }
             }
         }
-        // The bitmap and its Graphics built above are not disposed here; only the brush is.
+        // The bitmap and its Graphics built above are disposed here along with the brush.
         textbrush.Dispose();
         textbrush = null;
+        bitmapGraphics.Dispose();
+        bitmap.Dispose();
     }
 
     /// <summary>
@@ -393,6 +395,8 @@ internal static partial class CornerPainter
         }
         textbrush.Dispose();
         textbrush = null;
+        bitmapGraphics.Dispose();
+        bitmap.Dispose();
     }
 
     /// <summary>
@@ -453,13 +457,13 @@ internal static partial class CornerPainter
         Rectangle rect = new Rectangle(-r.Width + num1, 0, width, r.Height);
         StripeRenderer.DrawLinearGradient(g, rect, borderCol.GetBackColor(), borderCol.GetForeColor(), lineDirect);
         rect.Offset(width, 0);
-        rect.Height = num2;
+        rect.Width = num2;
         StripeRenderer.DrawLinearGradient(g, rect, borderCol.GetAltForeColor(), borderCol.GetAltBackColor(), lineDirect);
         rect.Offset(num2, 0);
-        rect.Height = width;
+        rect.Width = width;
         StripeRenderer.DrawLinearGradient(g, rect, borderCol.GetBackColor(), borderCol.GetForeColor(), lineDirect);
         rect.Offset(width, 0);
-        rect.Height = num2;
+        rect.Width = num2;
         StripeRenderer.DrawLinearGradient(g, rect, borderCol.GetAltForeColor(), borderCol.GetAltBackColor(), lineDirect);
     }
 
@@ -598,6 +602,8 @@ internal static partial class CornerPainter
         CornerPainter.DrawShape4(g, new Rectangle(r.X, r.Y + drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
         textbrush.Dispose();
         textbrush = null;
+        bitmapGraphics.Dispose();
+        bitmap.Dispose();
     }
 
     /// <summary>
@@ -637,7 +643,7 @@ internal static partial class CornerPainter
         }
         allPoints.RemoveAt(allPoints.Count - 1);
         allPointsArray = allPoints.ToArray();
-        if (!Color.Transparent.Equals(outerColor))
+        if (!Color.Transparent.Equals(outerColor) && allPointsArray.Length > 1)
         {
             Pen p = new Pen(outerColor, thick);
             try
@@ -686,7 +692,7 @@ internal static partial class CornerPainter
         // one pixel short of the box edge.
         allPointsArray[allPointsArray.Length - 1].X = allPointsArray[allPointsArray.Length - 1].X - 1;
 
-        if (!Color.Transparent.Equals(outerColor))
+        if (!Color.Transparent.Equals(outerColor) && allPointsArray.Length > 1)
         {
 
             Pen p = new Pen(outerColor, thick);
@@ -735,7 +741,7 @@ internal static partial class CornerPainter
 
         allPoints.RemoveAt(allPoints.Count - 1);
         allPointsArray = allPoints.ToArray();
-        if (!Color.Transparent.Equals(outerColor))
+        if (!Color.Transparent.Equals(outerColor) && allPointsArray.Length > 1)
         {
             Pen p = new Pen(outerColor, thick);
             try
@@ -783,7 +789,7 @@ internal static partial class CornerPainter
 
         allPoints.RemoveAt(allPoints.Count - 1);
         allPointsArray = allPoints.ToArray();
-        if (!Color.Transparent.Equals(outerColor))
+        if (!Color.Transparent.Equals(outerColor) && allPointsArray.Length > 1)
         {
             Pen p = new Pen(outerColor, thick);
             try
