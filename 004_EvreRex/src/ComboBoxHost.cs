@@ -334,8 +334,8 @@ internal sealed class ComboBoxHost : UserControl
     }
 
     /// <summary>
-    /// A null font falls back to an 8 point regular font. The default row styles are rebuilt so
-    /// that they pick up the new font.
+    /// A null font falls back to an 8 point regular font. The default row styles 0 and 1 are
+    /// updated so that they pick up the new font.
     /// </summary>
     internal void SetTextFont(Font font)
     {
@@ -347,9 +347,22 @@ internal sealed class ComboBoxHost : UserControl
         {
             textFont = font;
         }
-        // This adds another two styles to the collection each time it runs, because nothing is
-        // removed first.
-        CreateDefaultRowStyles();
+        // The existing default styles are updated in place, so the collection does not grow.
+        for (int i = 0; i < 2 && i < rowStyles.Count; i++)
+        {
+            if (rowStyles.GetRow(i).GetLayout().Count > 0)
+            {
+                TextRowItem2 text = rowStyles.GetRow(i).GetLayout().GetItem(0) as TextRowItem2;
+                if (text != null)
+                {
+                    text.SetFont(textFont);
+                }
+            }
+        }
+        if (list != null)
+        {
+            list.Invalidate();
+        }
     }
 
     protected bool ShouldSerializeNoDataText()
