@@ -216,6 +216,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		if (this.itemCount != value)
 		{
 			this.itemCount = value;
+			this.lastVisibleIndex = -1;
 			this.rowViewport = new RowViewport(this.Parent as ComboBoxHost);
 		}
 	}
@@ -569,7 +570,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 				return;
 			}
 			num--;
-			if (num <= 0)
+			if (num < 0)
 			{
 				break;
 			}
@@ -1539,7 +1540,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 					string text = this.GetItemTextAt(num2, e.X, e.Y - num);
 					this.RaiseRowItemClicked(text, num2);
 				}
-				bool flag4 = num2 < this.GetItemCount();
+				bool flag4 = num2 >= 0 && num2 < this.GetItemCount();
 				if (flag4)
 				{
 					this.SetSelectedIndex(num2);
