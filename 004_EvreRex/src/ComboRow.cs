@@ -23,10 +23,14 @@ internal sealed class ComboRow
 	public ComboRow()
 	{
 		layout = new ComboBoxItemCollection(this);
+		ComboBoxItemCollection initialLayout = layout;
 		// Changes in the row's items are raised again as this row's own changed event.
 		layout.SubscribeItemChanged(new ItemChangedEventHandler((object sender, ItemChangedEventArgs args) =>
 		{
-			OnItemChanged(args);
+			if (initialLayout == layout)
+			{
+				OnItemChanged(args);
+			}
 		}));
 	}
 
@@ -116,8 +120,18 @@ internal sealed class ComboRow
 
 	public void SetLayout(ComboBoxItemCollection value)
 	{
-		// The new collection is not subscribed, so changes to its items are not forwarded as the
-		// original's are.
+		// The new collection is subscribed so changes to its items are forwarded; changes from a
+		// replaced collection are ignored.
+		if (value != null && value != layout)
+		{
+			value.SubscribeItemChanged(new ItemChangedEventHandler((object sender, ItemChangedEventArgs args) =>
+			{
+				if (value == layout)
+				{
+					OnItemChanged(args);
+				}
+			}));
+		}
 		layout = value;
 		RaiseContentChanged();
 	}
