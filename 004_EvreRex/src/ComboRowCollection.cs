@@ -65,9 +65,20 @@ internal sealed class ComboRowCollection : CollectionBase
 
 	public void SetRow(int index, ComboRow row)
 	{
-		// Replacing a row goes through the set hooks, which are not overridden here, so the new
-		// row is not subscribed and gets no parent.
+		// Replacing a row goes through the set hooks, which are not overridden here, so the old
+		// row is detached and the new row is hooked up here.
+		ComboRow old = (ComboRow)List[index];
 		List[index] = row;
+		if (old != null)
+		{
+			old.RemoveItemChangedHandler(new ItemChangedEventHandler(OnRowChanged));
+			old.ClearParentTable();
+		}
+		if (row != null)
+		{
+			row.AddItemChangedHandler(new ItemChangedEventHandler(OnRowChanged));
+			row.SetParentTable(owner);
+		}
 	}
 
 	public ComboBoxHost GetOwner()
