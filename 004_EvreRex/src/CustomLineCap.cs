@@ -35,6 +35,11 @@ internal sealed class CustomLineCap
 	{
 		GdiPlusNative.GdipDeleteCustomLineCap(Handle);
 	}
+
+	~CustomLineCap()
+	{
+		Dispose();
+	}
 	
 	private void SetNativeBrush(CapHandleRef anr)
 	{
