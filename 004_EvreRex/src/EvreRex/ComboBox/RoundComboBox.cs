@@ -1193,6 +1193,11 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		{
 			// Dispose the old bitmap before replacing it, because a new one is allocated on every
 			// paint on desktop platforms.
+			if (normalGraphics != null)
+			{
+				normalGraphics.Dispose();
+				normalGraphics = null;
+			}
 			normalBitmap.Dispose();
 			normalBitmap = null;
 		}
@@ -2159,7 +2164,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		descriptor = properties.Find(memberName, false);
 		if ((descriptor != null))
 		{
-			propertyText.SetText(descriptor.GetValue(item).ToString());
+			propertyText.SetText(System.Convert.ToString(descriptor.GetValue(item)));
 		}
 		else
 		{
