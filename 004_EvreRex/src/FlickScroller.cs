@@ -247,6 +247,11 @@ internal sealed class FlickScroller
 
     public void StartFlick(int xVel, int yVel)
     {
+        if (this.moveThread != null && this.moveThread.IsAlive)
+        {
+            this.isFlicking = false;
+            this.moveThread.Join();
+        }
         xVelocity = xVel;
         yVelocity = yVel;
         isFlicking = true;
