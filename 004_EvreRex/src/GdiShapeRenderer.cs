@@ -120,6 +120,7 @@ internal sealed class GdiShapeRenderer : IDisposable
 			DrawPolylineManaged(graphics, points, color, width);
 			return;
 		}
+		EnsureStarted();
 		DrawPolylineNative(graphics, points, color, width);
 	}
 
