@@ -31,6 +31,14 @@ sealed internal class GdiplusInterop
 			output = default(HandlePair);
 			return GdiStatus.FileNotFound;
 		}
+		catch (TypeLoadException)
+		{
+			// DllNotFoundException and EntryPointNotFoundException also mean the library is missing.
+			gdiplusMissing = true;
+			token = IntPtr.Zero;
+			output = default(HandlePair);
+			return GdiStatus.FileNotFound;
+		}
 	}
 
 	static internal void TryShutdownGdiplus( IntPtr token )
