@@ -77,7 +77,7 @@ internal sealed class GradientButton : System.Windows.Forms.Control {
     /// the new size.
     /// </summary>
     protected override void OnResize(System.EventArgs e) {
-        SetOffscreenBitmap(new System.Drawing.Bitmap(base.ClientSize.Width, base.ClientSize.Height));
+        SetOffscreenBitmap(new System.Drawing.Bitmap(System.Math.Max(1, base.ClientSize.Width), System.Math.Max(1, base.ClientSize.Height)));
         base.OnResize(e);
     }
     protected override void OnGotFocus(System.EventArgs e) {
