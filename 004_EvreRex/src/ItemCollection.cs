@@ -148,9 +148,14 @@ internal sealed class ComboBoxItemCollection : CollectionBase
             }
         }
         base.OnClear();
+    }
+
+    protected override void OnClearComplete()
+    {
         // raise the ItemChanged event
         ItemChangedEventArgs args = new ItemChangedEventArgs(ItemChangeType.AllRowItemsRemoved);
         this.ItemContentChanged(this, args);
+        base.OnClearComplete();
     }
 
     protected override void OnInsertComplete(int index, object value)
