@@ -58,7 +58,7 @@ internal sealed class NativeImage : IDisposable
         {
             ImageInfo info;
             m_Image.GetImageInfo(out info);
-            m_Size = new Size((int)info.TileHeight, (int)info.ColorSpace);
+            m_Size = new Size((int)info.Width, (int)info.Height);
             return;
         }
 
