@@ -588,6 +588,7 @@ namespace EvreRex.RoundTextBox
 
                 //	blend the new background into the one already on the graphics
                 BitmapBlender.BlendBitmaps(gxOff, backGroundData, (byte)(this.opacity * 2.55f), 0, 0);
+                backGroundData.Dispose();
             }
         }
 
@@ -1278,7 +1279,7 @@ namespace EvreRex.RoundTextBox
             // Otherwise it shrinks the selection from the right.
             if (this.caret.CaretIndex == this.SelectionStart)
             {
-                this.SetSelection(this.SelectionStart - 1, this.SelectionLength + 1);
+                this.SetSelection(this.SelectionStart - 1, this.SelectionStart > 0 ? this.SelectionLength + 1 : this.SelectionLength);
                 this.SetTextOffset(this.SelectionStart);
                 this.SetCaret(this.SelectionStart);
             }
