@@ -51,7 +51,10 @@ namespace EvreRex.iMenu
             // The image is disposed before it leaves the list, so a removed image must not be
             // reused; Clear and RemoveAt both route through here and dispose every image they
             // drop.
-            value.Dispose();
+            if (value != null)
+            {
+                value.Dispose();
+            }
             List.Remove(value);
         }
         public void RemoveAt(int index)
@@ -86,7 +89,20 @@ namespace EvreRex.iMenu
             {
                 if (index >= 0 && index < List.Count)
                 {
+                    TImage old = (TImage)List[index];
                     List[index] = value;
+                    if (old != value)
+                    {
+                        if (old != null)
+                        {
+                            old.PropertyChanged -= new System.ComponentModel.PropertyChangedEventHandler(OnItemPropertyChanged);
+                            old.Dispose();
+                        }
+                        if (value != null)
+                        {
+                            value.PropertyChanged += new System.ComponentModel.PropertyChangedEventHandler(OnItemPropertyChanged);
+                        }
+                    }
                     return;
                 }
                 throw new System.ArgumentOutOfRangeException();
