@@ -148,8 +148,10 @@ namespace EvreRex.ToolBar
       {
         if(index >= 0 && index < List.Count) 
         {
+          ((Tool)List[index]).PropertyChanged -= new PropertyChangedEventHandler(OnToolPropertyChanged);
           ((Tool)List[index]).Dispose();
           List[index] = value;
+          value.PropertyChanged += new PropertyChangedEventHandler(OnToolPropertyChanged);
           return;
         }
         throw new ArgumentOutOfRangeException();
