@@ -223,6 +223,7 @@ namespace EvreRex.ToolBar
                     OnSelectedToolIndexChanged(new EventArgs());
                     PropertyChange = false;
                     _scrollingMode = false;
+                    _oldSelectedIndex = _livedSelectedToolIndex;
                 }
                 
             }
@@ -453,6 +454,7 @@ namespace EvreRex.ToolBar
                 // Opacity runs from 0 to 100 and is scaled to the 0 to 255 byte the compositor
                 // takes. The default of 75 gives 191.
                 OpacityCompositor.DrawImageOpaque(gxOff, OpaqueImage, ((byte)(Opacity * 2.55f)), 0, 0);
+                OpaqueImage.Dispose();
             }   
         }
 
@@ -545,9 +547,9 @@ namespace EvreRex.ToolBar
             if (_buttonDown)
             {
                 // Movement beyond MinMouseMove counts as a swipe that changes page. Anything
-                // shorter counts as a tap on a tool. The threshold is multiplied by the vertical
-                // scale in both orientations.
-                if (Math.Abs(x) > (MinMouseMove * Margins.GetScale().Height))
+                // shorter counts as a tap on a tool. Both the distance and the threshold are in
+                // 96-dpi units.
+                if (Math.Abs(x) > MinMouseMove)
                 {
                     int size;
 
@@ -589,16 +591,27 @@ namespace EvreRex.ToolBar
 
             if (Orientation == Orientation.Horizontal)
             {
-                // The slot index comes from equal-width slots across the whole control. For
-                // example, with Width 150 and 4 per page each slot is 37 px, so X = 80 falls in
-                // slot 2. On page 1 that is tool 6.
-                buttonSize = this.Width / ToolsPerPage;
-                indice = point.X / buttonSize;
+                // The slot index comes from the same start, usable length and slot split as the
+                // horizontal tool drawing. On page 1, slot 2 is tool 6.
+                buttonSize = (int)(Math.Round(GetB(Border.Left)));
+                if (this.Dock == DockStyle.Left || this.Dock == DockStyle.Right)
+                    buttonSize = this.Width - buttonSize - this.Radius;
+                else if (this.Dock == DockStyle.Fill)
+                    buttonSize = this.Width - buttonSize;
+                else
+                    buttonSize = this.Width - buttonSize - (this.Radius + this.Radius);
+                indice = SlotAt(point.X, (this.Dock != DockStyle.Left && this.Dock != DockStyle.Fill) ? this.Radius : 0, buttonSize);
             }
             else
             {
-                buttonSize = this.Height / ToolsPerPage;
-                indice = point.Y / buttonSize;
+                buttonSize = (int)(Math.Round(GetB(Border.Top)));
+                if (Dock == DockStyle.Top || Dock == DockStyle.Bottom)
+                    buttonSize = this.Height - buttonSize - this.Radius;
+                else if (Dock == DockStyle.Fill)
+                    buttonSize = this.Height - buttonSize;
+                else
+                    buttonSize = this.Height - buttonSize - this.Radius * 2;
+                indice = SlotAt(point.Y, (Dock != DockStyle.Fill) ? this.Radius : 0, buttonSize);
             }
             
             
@@ -612,6 +625,25 @@ namespace EvreRex.ToolBar
         #endregion
 
         #region Private
+
+        /// <summary>
+        /// Returns the slot under a position, using the same start, length and remainder split as
+        /// the tool drawing.
+        /// </summary>
+        private int SlotAt(int position, int start, int size)
+        {
+            int slot = size / ToolsPerPage;
+            int rest = size % ToolsPerPage;
+            int end = start;
+
+            for (int k = 0; k < ToolsPerPage; k++)
+            {
+                end += (k < rest) ? slot + 1 : slot;
+                if (position < end)
+                    return k;
+            }
+            return ToolsPerPage - 1;
+        }
 
         private void Draw2(Graphics e)
         {
