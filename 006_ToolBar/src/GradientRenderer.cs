@@ -48,9 +48,9 @@ internal sealed partial class GradientRenderer {
         double widthValue = width;
         if (orientation == GradientOrientation.Vertical) {
             // The <= bound draws height+1 lines, so the last line lands on bounds.Bottom. A zero
-            // height divides by zero, giving ratio NaN for row 0.
+            // height uses ratio 0 for row 0.
             for (int row = 0; row <= height; row++) {
-                ratio = row / heightValue;
+                ratio = height == 0 ? 0.0 : row / heightValue;
                 red = (int)(startColor.R + (endColor.R - startColor.R) * ratio);
                 green = (int)(startColor.G + (endColor.G - startColor.G) * ratio);
                 blue = (int)(startColor.B + (endColor.B - startColor.B) * ratio);
@@ -62,7 +62,7 @@ internal sealed partial class GradientRenderer {
         } else {
             // Same inclusive range on the horizontal axis; the end column lands on bounds.Right.
             for (int column = 0; column <= width; column++) {
-                ratio = column / widthValue;
+                ratio = width == 0 ? 0.0 : column / widthValue;
                 red = (int)(startColor.R + (endColor.R - startColor.R) * ratio);
                 green = (int)(startColor.G + (endColor.G - startColor.G) * ratio);
                 blue = (int)(startColor.B + (endColor.B - startColor.B) * ratio);
