@@ -217,7 +217,7 @@ namespace EvreRex.WaitingBar
                 // re-parenting leaves handlers on former parents.
                 Parent.PropertyChanged += delegate(object cb, PropertyChangedEventArgs ea)
                 {
-                    if (ea.PropertyName.Equals("BackGroundImage"))
+                    if (string.IsNullOrEmpty(ea.PropertyName) || ea.PropertyName.Equals("BackGroundImage"))
                     {
                         this.ReDrawBackground();
                     }
