@@ -127,9 +127,9 @@ namespace EvreRex.WaitingBar
             set 
             { 
                 this.m_color2 = value;
-                // Color2, Color3 and Color4 all raise the event with the name "Color1", so
-                // listeners cannot tell which color changed.
-                this.OnPropertyChanged(new PropertyChangedEventArgs("Color1"));
+                // Each color raises the event with its own property name, so
+                // listeners can tell which color changed.
+                this.OnPropertyChanged(new PropertyChangedEventArgs("Color2"));
             }
         }
 
@@ -161,7 +161,7 @@ namespace EvreRex.WaitingBar
             set
             {
                 this.m_color3 = value;
-                this.OnPropertyChanged(new PropertyChangedEventArgs("Color1"));
+                this.OnPropertyChanged(new PropertyChangedEventArgs("Color3"));
             }
         }
 
@@ -192,7 +192,7 @@ namespace EvreRex.WaitingBar
             set
             {
                 this.m_color4 = value;
-                this.OnPropertyChanged(new PropertyChangedEventArgs("Color1"));
+                this.OnPropertyChanged(new PropertyChangedEventArgs("Color4"));
             }
         }
 
