@@ -549,13 +549,21 @@ namespace EvreRex.WaitingBar
                         {
                             // Painting has to happen on the UI thread, so the redraw is posted
                             // there and the thread does not wait for it.
-                            base.BeginInvoke(new ThreadStart(
-                                delegate()
-                                {
-                                    this.DirtyForeground = true;
-                                    Refresh();
-                                }
-                                ));
+                            try
+                            {
+                                base.BeginInvoke(new ThreadStart(
+                                    delegate()
+                                    {
+                                        this.DirtyForeground = true;
+                                        Refresh();
+                                    }
+                                    ));
+                            }
+                            catch (InvalidOperationException)
+                            {
+                                // No window handle to post to yet, or it is being destroyed;
+                                // this redraw is skipped.
+                            }
                             // Update the position
                             if (dir)
                             {
