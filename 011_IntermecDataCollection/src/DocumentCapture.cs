@@ -490,6 +490,8 @@ namespace Intermec.DataCollection
                     //Document Capture feature is supported.
                     ImageOpenSuccess = true;
                     numberOfInstance++;
+                    try
+                    {
 
                     //Store previous EnableDocuemtnCapture value.
                     try
@@ -580,6 +582,15 @@ namespace Intermec.DataCollection
                     // arrives.
                     workerThread.IsBackground = true;
                     workerThread.Start();
+                    }
+                    catch
+                    {
+                        // Setup failed after the open: close the imager and release the instance count.
+                        ITCIMAGER_Close();
+                        numberOfInstance--;
+                        ImageOpenSuccess = false;
+                        throw;
+                    }
                 }
                 else
                 {
