@@ -160,10 +160,17 @@ namespace Intermec.DataCollection
 			try
 			{
 			// The camera is probed separately after the imager is closed. An old driver without
-			// OpenSource makes this throw, even when the imager probe above succeeded.
+			// OpenSource reports no camera document capture.
 			int	RetVal = -1;
 			StringBuilder imager = new StringBuilder("Camera");
-			RetVal = Intermec.DataCollection.ImageSupportInfo.ITCIMAGER_OpenSource(imager);
+			try
+				{
+				RetVal = Intermec.DataCollection.ImageSupportInfo.ITCIMAGER_OpenSource(imager);
+				}
+			catch (System.MissingMethodException)
+				{
+				RetVal = -1;
+				}
 
 			if (RetVal != 0)
 				{
