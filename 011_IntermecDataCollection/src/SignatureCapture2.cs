@@ -396,6 +396,13 @@ namespace Intermec.DataCollection
 				// ITCIMAGER_GetMessage polling in ReadSigCap2Data, not window messages.
 				hr = SignatureCapture2.StartSigCap2Thread_Dispatch(IntPtr.Zero, ref retHandle);
 
+				// Close the imager opened above before reporting a thread start error
+				if ( hr != SignatureCapture2.SUCCESS && ImageOpenSuccess )
+				{
+					ITCIMAGER_Close();
+					ImageOpenSuccess = false;
+				}
+
 				// If error 
 				if ( hr == SignatureCapture2.UNABLE_TO_START_SIGCAP_THREAD )
 				{
@@ -417,7 +424,13 @@ namespace Intermec.DataCollection
 			{
 				string sTmp1 = ce.Message;
 				// Missing dispatch entry point throws here, so a pre-3.0 DLL can never finish
-				// construction even though the open step tolerated it.
+				// construction even though the open step tolerated it. The imager opened above
+				// is closed first.
+				if ( ImageOpenSuccess )
+				{
+					ITCIMAGER_Close();
+					ImageOpenSuccess = false;
+				}
 				hResult = -22;
 			}
 
