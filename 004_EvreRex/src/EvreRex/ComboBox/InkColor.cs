@@ -38,9 +38,7 @@ namespace EvreRex.ComboBox
 			set
 			{
 				this.f_Color2 = value;
-				// Every setter raises the same property name, so listeners cannot tell which
-				// colour changed.
-				this.OnPropertyChanged(new PropertyChangedEventArgs("InkColor1"));
+				this.OnPropertyChanged(new PropertyChangedEventArgs("InkColor2"));
 			}
 		}
 		
@@ -53,7 +51,7 @@ namespace EvreRex.ComboBox
 			set
 			{
 				this.f_Color3 = value;
-				this.OnPropertyChanged(new PropertyChangedEventArgs("InkColor1"));
+				this.OnPropertyChanged(new PropertyChangedEventArgs("InkColor3"));
 			}
 		}
 		
@@ -66,7 +64,7 @@ namespace EvreRex.ComboBox
 			set
 			{
 				this.f_Color4 = value;
-				this.OnPropertyChanged(new PropertyChangedEventArgs("InkColor1"));
+				this.OnPropertyChanged(new PropertyChangedEventArgs("InkColor4"));
 			}
 		}
 		
