@@ -195,6 +195,15 @@ internal sealed class ComboBoxItemCollection : CollectionBase
         base.OnRemoveComplete(index, value);
     }
 
+    protected override void OnSetComplete(int index, object oldValue, object newValue)
+    {
+        // A replaced row is unwired and announced as removed, the new one wired and announced as
+        // inserted.
+        this.OnRemoveComplete(index, oldValue);
+        this.OnInsertComplete(index, newValue);
+        base.OnSetComplete(index, oldValue, newValue);
+    }
+
     // CollectionChanged callback
     //
     private void ItemContentChanged(object sender, ItemChangedEventArgs args)
