@@ -75,6 +75,12 @@ namespace CSharpTests.RoundTextBox
 				Assert.Equal("abc", box.Text);
 				Assert.Equal(3, box.SelectionStart);
 				Assert.Equal(5, changed);
+
+				// Shift+Left at the start selects nothing.
+				ListUi.Key(box, Keys.Home);
+				ListUi.Key(box, Keys.Left | Keys.Shift);
+				Assert.Equal(0, box.SelectionStart);
+				Assert.Equal(0, box.SelectionLength);
 			}
 		}
 

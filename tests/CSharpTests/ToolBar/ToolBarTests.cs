@@ -66,6 +66,12 @@ namespace CSharpTests.ToolBar
 
 				T.Tap(toolBar, 100, 30, 200, 30);
 				Assert.Equal(0, toolBar.ActivePage);
+
+				// With rounded ends the slots start after the radius, as they are drawn: x = 170
+				// lies in the fourth slot.
+				toolBar.Radius = 30;
+				T.Tap(toolBar, 170, 30, 170, 30);
+				Assert.Equal(3, toolBar.SelectedToolIndex);
 			}
 		}
 

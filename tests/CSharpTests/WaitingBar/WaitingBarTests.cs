@@ -58,6 +58,13 @@ namespace CSharpTests.WaitingBar
 				Thread.Sleep(100);
 				Assert.Equal(0, BandDifference(moved, Draw(bar)));
 			}
+
+			// Started before the bar has a window, the animation skips its redraws.
+			var unshown = new EvreRex.WaitingBar.WaitingBar { Size = new Size(240, 50), SleepTime = 10 };
+			unshown.AnimationStart();
+			Thread.Sleep(100);
+			unshown.AnimationStop();
+			unshown.Dispose();
 		}
 
 		[Fact]

@@ -69,6 +69,23 @@ namespace CSharpTests.iMenu
 
 				T.Tap(menu, 40, 180, 40, 180);
 				Assert.Equal("1/3", clicked);
+
+				// A page holding more items than cells: a tap below every cell hits nothing.
+				clicked = null;
+				for (int i = 0; i < 3; i++)
+					menu.Pages[1].Items.Add(new iMenuItem());
+				T.Tap(menu, 120, 252, 120, 252);
+				Assert.Null(clicked);
+
+				// A slow upward drag shorter than half the height snaps back to the same page.
+				menu.ScrollingMode = ScrollModes.UpAndDown;
+				menu.ActivePageIndex = 0;
+				T.Send(menu, T.WM_LBUTTONDOWN, 1, 120, 200);
+				T.Send(menu, WM_MOUSEMOVE, 1, 120, 160);
+				T.Send(menu, WM_MOUSEMOVE, 1, 120, 120);
+				System.Threading.Thread.Sleep(1100);
+				T.Send(menu, T.WM_LBUTTONUP, 0, 120, 120);
+				Assert.Equal(0, menu.ActivePageIndex);
 			}
 		}
 
