@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports BusinessObjects
 
 ''' <summary>
-''' The start (issue 15): first run, log in, site and fruit class, main menu, auto logout; against
+''' The start: first run, log in, site and fruit class, main menu, auto logout; against
 ''' the RF server stand-in.
 ''' </summary>
 Public Class StartTests

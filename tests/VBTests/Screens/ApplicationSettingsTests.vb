@@ -2,8 +2,8 @@ Imports System.Windows.Forms
 Imports BusinessObjects
 
 ''' <summary>
-''' Issue 22: Application Settings opened from the main menu against the RF server stand-in: its
-''' tick boxes, page 4's Bin Type list, the Auto RF frequency (issue 28: not a number is left), the admin password after a restart, and
+''' Application Settings opened from the main menu against the RF server stand-in: its
+''' tick boxes, page 4's Bin Type list, the Auto RF frequency (not a number is left), the admin password after a restart, and
 ''' Reset Bin Receipt Masterdata, which Bin Receipt downloads again.
 ''' </summary>
 Public Class ApplicationSettingsTests

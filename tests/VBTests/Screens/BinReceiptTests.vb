@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports BusinessObjects
 
 ''' <summary>
-''' Issue 16: Bin Receipt and Garnevik Bin Receipts, opened from the main menu, scans through the
+''' Bin Receipt and Garnevik Bin Receipts, opened from the main menu, scans through the
 ''' scanner stand-in, against the RF server stand-in.
 ''' </summary>
 Public Class BinReceiptTests
@@ -186,7 +186,7 @@ Public Class BinReceiptTests
         End Using
     End Sub
 
-    ''' <summary>Issue 23: Edit of a load scanned since the screen opened opens it and takes bins.</summary>
+    ''' <summary>Edit of a load scanned since the screen opened opens it and takes bins.</summary>
     <Fact>
     Public Sub GarnevikEditsALoadScannedInTheSession()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports BusinessObjects
 
 ''' <summary>
-''' Issue 17: Condition Check and Enquiry, opened from the main menu, scans through the scanner
+''' Condition Check and Enquiry, opened from the main menu, scans through the scanner
 ''' stand-in, against the RF server stand-in.
 ''' </summary>
 Public Class ConditionCheckTests
@@ -75,7 +75,7 @@ Public Class ConditionCheckTests
         Return ScreenDriver.Find(Of ListBox)(frm, "lstSummary").Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()
     End Function
 
-    ''' <summary>Issue 23: a reopened check keeps its grower lines, and so does "Use Last Donor Pallet".</summary>
+    ''' <summary>A reopened check keeps its grower lines, and so does "Use Last Donor Pallet".</summary>
     <Fact>
     Public Sub ResumedCheckAndLastDonorKeepTheSecondGrowerLine()
         ' the second line (PR1002) of 9000000011, as source, then as donor
@@ -107,8 +107,8 @@ Public Class ConditionCheckTests
         Next
     End Sub
 
-    ''' <summary>Issue 23: a sample size refused for the defects goes back to the one in force.
-    ''' Issue 28: once that check is sent, New starts one with no defects and no refusal.</summary>
+    ''' <summary>A sample size refused for the defects goes back to the one in force.
+    ''' Once that check is sent, New starts one with no defects and no refusal.</summary>
     <Fact>
     Public Sub RefusedSampleSizeGoesBackAndANewCheckAfterTheSendIsNotRefused()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports BusinessObjects
 
 ''' <summary>
-''' Issue 18: Location, Internal Bin Transfer, Application Settings and the Webservice dialog,
+''' Location, Internal Bin Transfer, Application Settings and the Webservice dialog,
 ''' opened as the program opens them, scans through the scanner stand-in, against the RF server
 ''' stand-in.
 ''' </summary>
@@ -47,7 +47,7 @@ Public Class LocationSettingsTests
         End Using
     End Sub
 
-    ''' <summary>Issue 23: the scan page's batched count follows each saved location.</summary>
+    ''' <summary>The scan page's batched count follows each saved location.</summary>
     <Fact>
     Public Sub BatchedCountFollowsEachSave()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
@@ -59,7 +59,7 @@ Public Class LocationSettingsTests
         End Using
     End Sub
 
-    ''' <summary>Issue 23: Pallet Information takes scans again after Next and Back.</summary>
+    ''' <summary>Pallet Information takes scans again after Next and Back.</summary>
     <Fact>
     Public Sub PalletInformationTakesScansAfterNextAndBack()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
