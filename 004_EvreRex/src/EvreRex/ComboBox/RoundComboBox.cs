@@ -690,19 +690,19 @@ public class RoundComboBox : System.Windows.Forms.UserControl
         InitializeComponent();
         // The scale factor must be set first, because the radius, the sizes and MaxHeight are all
         // derived from it.
-        ThemeDefaults.ans = GetScaleFactor();
-        radius = ThemeDefaults.anx();
-        arrowRegionWidth = ThemeDefaults.anq;
+        ThemeDefaults.ScaleFactor = GetScaleFactor();
+        radius = ThemeDefaults.CornerRadius();
+        arrowRegionWidth = ThemeDefaults.ArrowRegionWidth;
         selectedIndex = -1;
-        borderColor = ThemeDefaults.amz;
-        arrowBackgroundTopColor = ThemeDefaults.anf;
-        arrowBackgroundBottomColor = ThemeDefaults.ang;
-        arrowColor = ThemeDefaults.anh;
-        topColor = ThemeDefaults.ana;
-        bottomColor = ThemeDefaults.anb;
-        focusedBorderColor = ThemeDefaults.anr;
-        base.Height = ThemeDefaults.anq;
-        MaxHeight = ThemeDefaults.anv;
+        borderColor = ThemeDefaults.BorderColor;
+        arrowBackgroundTopColor = ThemeDefaults.ArrowBackgroundTopColor;
+        arrowBackgroundBottomColor = ThemeDefaults.ArrowBackgroundBottomColor;
+        arrowColor = ThemeDefaults.ArrowColor;
+        topColor = ThemeDefaults.TopColor;
+        bottomColor = ThemeDefaults.BottomColor;
+        focusedBorderColor = ThemeDefaults.FocusedBorderColor;
+        base.Height = ThemeDefaults.ArrowRegionWidth;
+        MaxHeight = ThemeDefaults.ListMaxHeight;
         renderer = new GdiShapeRenderer();
         items = new string[0];
         FontInList = new System.Drawing.Font(StringTable.GetString(1078647470), 9f, FontStyle.Regular);
@@ -748,7 +748,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		LayoutCell.DefaultHeight = 1;
 
 		dropDownList = new ComboBoxHost();
-		dropDownList.Size = new System.Drawing.Size((int)(ThemeDefaults.ans.Width * 150), (int)(ThemeDefaults.ans.Height * 150));
+		dropDownList.Size = new System.Drawing.Size((int)(ThemeDefaults.ScaleFactor.Width * 150), (int)(ThemeDefaults.ScaleFactor.Height * 150));
 
 		textFactory.texts = items;
 		dropDownList.ExternalHandler = textFactory;
@@ -763,10 +763,10 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		dropDownList.CursorRadius(0);
 		dropDownList.UseGradientBackground(true);
 		dropDownList.OverScrollingEnabled(false);
-		dropDownList.GradientStartColor(ThemeDefaults.amx);
-		dropDownList.GradientEndColor(ThemeDefaults.amy);
+		dropDownList.GradientStartColor(ThemeDefaults.ListGradientStartColor);
+		dropDownList.GradientEndColor(ThemeDefaults.ListGradientEndColor);
 		dropDownList.BackgroundFillDirection(GradientFill.FillDirection.TopToBottom);
-		dropDownList.BackColor = ThemeDefaults.amz;
+		dropDownList.BackColor = ThemeDefaults.BorderColor;
 
 		// This forwards the list's lost focus as the control's LostFocus, but only when focus did
 		// not go back to the control itself.
@@ -1001,7 +1001,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
     protected virtual bool ShouldSerializeTopColor()
     {
-        return topColor.Equals(ThemeDefaults.ana) == false;
+        return topColor.Equals(ThemeDefaults.TopColor) == false;
     }
 
     //Bottom color for rounded corner button
@@ -1027,7 +1027,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
     protected virtual bool ShouldSerializeBottomColor()
     {
-        return bottomColor.Equals(ThemeDefaults.anb) == false;
+        return bottomColor.Equals(ThemeDefaults.BottomColor) == false;
     }
 
     //Border color for rounded corner button
@@ -1054,7 +1054,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
     protected virtual bool ShouldSerializeBorderColor()
     {
-        return borderColor.Equals(ThemeDefaults.amz) == false;
+        return borderColor.Equals(ThemeDefaults.BorderColor) == false;
     }
 
     //Border color for rounded corner button when focused
@@ -1078,7 +1078,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
     protected virtual bool ShouldSerializeFocusedBorderColor()
     {
-        return focusedBorderColor.Equals(ThemeDefaults.anr) == false;
+        return focusedBorderColor.Equals(ThemeDefaults.FocusedBorderColor) == false;
     }
 
     //Top color of arrow button.
@@ -1104,7 +1104,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
     protected virtual bool ShouldSerializeArrowBackgroundTopColor()
     {
-        return arrowBackgroundTopColor.Equals(ThemeDefaults.anf) == false;
+        return arrowBackgroundTopColor.Equals(ThemeDefaults.ArrowBackgroundTopColor) == false;
     }
 
     public System.Drawing.Color ArrowBackgroundBottomColor
@@ -1129,7 +1129,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
     protected virtual bool ShouldSerializeArrowBackgroundBottomColor()
     {
-        return arrowBackgroundBottomColor.Equals(ThemeDefaults.ang) == false;
+        return arrowBackgroundBottomColor.Equals(ThemeDefaults.ArrowBackgroundBottomColor) == false;
     }
 
     //Color of the arrow symbol
@@ -1151,12 +1151,12 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
     protected virtual bool ShouldSerializeArrowColor()
     {
-        return arrowColor.Equals(ThemeDefaults.anh) == false;
+        return arrowColor.Equals(ThemeDefaults.ArrowColor) == false;
     }
 
 	protected virtual bool ShouldSerializeArrowRegionWidth()
 	{
-		return arrowRegionWidth != ThemeDefaults.anq;
+		return arrowRegionWidth != ThemeDefaults.ArrowRegionWidth;
 	}
 #endregion
 
@@ -1269,7 +1269,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 			if ((adjw > 0))
 			{
 				rB.Width = rA.Width = adjw;
-				rB.Height = rA.Height = (int)ThemeDefaults.ans.Height;
+				rB.Height = rA.Height = (int)ThemeDefaults.ScaleFactor.Height;
 
                 //Up half
 				rB.X = Location.X + Radius;
@@ -1283,7 +1283,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 			if ((adjh > 0))
 			{
 				rB.Height = rA.Height = adjh;
-				rB.Width = rA.Width = (int)ThemeDefaults.ans.Width;
+				rB.Width = rA.Width = (int)ThemeDefaults.ScaleFactor.Width;
 
 				rB.X = Location.X;
 				rB.Y = Location.Y + Radius;
@@ -1307,7 +1307,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 			// The stored radius is in unscaled units. For example, a stored radius of 6 at 1.5×
 			// scale reads back as 9. The setter stores the raw value, so reading the property
 			// after writing it can return a different number.
-			return System.Convert.ToInt32(System.Math.Round(radius * ThemeDefaults.ans.Width));
+			return System.Convert.ToInt32(System.Math.Round(radius * ThemeDefaults.ScaleFactor.Width));
 		}
 		set
 		{
@@ -1323,7 +1323,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		{
 			// The same scaling applies here: the stored width is multiplied by the horizontal
 			// scale factor and rounded.
-			return System.Convert.ToInt32(System.Math.Round(arrowRegionWidth * ThemeDefaults.ans.Width));
+			return System.Convert.ToInt32(System.Math.Round(arrowRegionWidth * ThemeDefaults.ScaleFactor.Width));
 		}
 		set
 		{
@@ -1381,7 +1381,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		InkColor b2;
 
 		width = base.ClientRectangle.Width - ArrowRegionWidth;
-		height = base.Height - (int)ThemeDefaults.anw();
+		height = base.Height - (int)ThemeDefaults.BorderWidth();
 		rect = new Rectangle(base.ClientRectangle.X, base.ClientRectangle.Y, width, height);
 
 		b1 = new InkColor();
@@ -1394,7 +1394,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		renderer.DrawRaisedFrame(g, rect, Radius, b1, Color.Transparent, 1, FrameStyle.Raw);
 
 		rect.Width = ArrowRegionWidth;
-		rect.X = base.ClientRectangle.Width - rect.Width - (int)ThemeDefaults.anw();
+		rect.X = base.ClientRectangle.Width - rect.Width - (int)ThemeDefaults.BorderWidth();
 
 		b2 = new InkColor();
 		b2.Color1 = arrowBackgroundTopColor;
@@ -1405,8 +1405,8 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		renderer.DrawSunkenFrame(g, rect, Radius, b2, Color.Transparent, 1, FrameStyle.Raw);
 
 		rect = base.ClientRectangle;
-		rect.Width = rect.Width - (int)ThemeDefaults.anw();
-		rect.Height = rect.Height - (int)ThemeDefaults.anw();
+		rect.Width = rect.Width - (int)ThemeDefaults.BorderWidth();
+		rect.Height = rect.Height - (int)ThemeDefaults.BorderWidth();
 
 		if (System.Environment.OSVersion.Platform != PlatformID.WinCE)
 		{
@@ -1416,7 +1416,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		{
 			renderer.SetTarget(DrawMode.TopDiagonal);
 		}
-		renderer.FillRoundedRect(g, rect, Radius, frameColor, ThemeDefaults.anw());
+		renderer.FillRoundedRect(g, rect, Radius, frameColor, ThemeDefaults.BorderWidth());
 	}
 
 	private void DrawSelectedText(Graphics g)
@@ -1429,11 +1429,11 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		{
 			// The text starts at a fixed fraction of the width from the left. Its width is what
 			// remains after the left and right fractions and the arrow region are taken away.
-			float aw = System.Convert.ToInt32(System.Math.Round(base.ClientRectangle.Width * ThemeDefaults.ano));
+			float aw = System.Convert.ToInt32(System.Math.Round(base.ClientRectangle.Width * ThemeDefaults.TextLeftInset));
 			float ah = 0;
 			float sw = System.Convert.ToInt32(System.Math.Round(
 				(base.ClientRectangle.Width *
-				(1 - ThemeDefaults.ano - ThemeDefaults.anp)) - ArrowRegionWidth));
+				(1 - ThemeDefaults.TextLeftInset - ThemeDefaults.TextRightInset)) - ArrowRegionWidth));
 			float sh = base.Height;
 
 			StringFormat sf;
@@ -1463,20 +1463,20 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		Point[] points = new Point[3];
 
 		int aw = ArrowRegionWidth;
-		int ah = System.Convert.ToInt32(System.Math.Round(aw * ThemeDefaults.ann));
-		int sw = System.Convert.ToInt32(System.Math.Round(base.Height * ThemeDefaults.anm));
+		int ah = System.Convert.ToInt32(System.Math.Round(aw * ThemeDefaults.ArrowBaseWidth));
+		int sw = System.Convert.ToInt32(System.Math.Round(base.Height * ThemeDefaults.ArrowHeight));
 
 		if (direction == ArrowDirection.Down)
 		{
-			points[0] = new Point(base.ClientRectangle.Width - aw + System.Convert.ToInt32(System.Math.Round((aw - ah) / 2d)), System.Convert.ToInt32(System.Math.Round(base.Height * ThemeDefaults.ani)));
+			points[0] = new Point(base.ClientRectangle.Width - aw + System.Convert.ToInt32(System.Math.Round((aw - ah) / 2d)), System.Convert.ToInt32(System.Math.Round(base.Height * ThemeDefaults.ArrowTop)));
 			points[1] = new Point(points[0].X + ah, points[0].Y);
 			points[2] = new Point(base.ClientRectangle.Width - System.Convert.ToInt32(System.Math.Round(aw / 2d)), points[1].Y + sw);
 		}
 		else
 		{
-			points[0] = new Point(base.ClientRectangle.Width - aw + System.Convert.ToInt32(System.Math.Round((aw - ah) / 2d)), System.Convert.ToInt32(System.Math.Round(base.Height * ThemeDefaults.ani)) + sw);
+			points[0] = new Point(base.ClientRectangle.Width - aw + System.Convert.ToInt32(System.Math.Round((aw - ah) / 2d)), System.Convert.ToInt32(System.Math.Round(base.Height * ThemeDefaults.ArrowTop)) + sw);
 			points[1] = new Point(points[0].X + ah, points[0].Y);
-			points[2] = new Point(base.ClientRectangle.Width - System.Convert.ToInt32(System.Math.Round(aw / 2d)), System.Convert.ToInt32(System.Math.Round(base.Height * ThemeDefaults.ani)));
+			points[2] = new Point(base.ClientRectangle.Width - System.Convert.ToInt32(System.Math.Round(aw / 2d)), System.Convert.ToInt32(System.Math.Round(base.Height * ThemeDefaults.ArrowTop)));
 		}
 		return points;
 	}
@@ -1619,7 +1619,7 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 	private System.Drawing.Size GetDropDownSize()
 	{
 		int w = base.Width - (Radius * 2);
-		System.Drawing.Size s = (new System.Drawing.Size(w, (int)(ThemeDefaults.ans.Height * maxHeight)));
+		System.Drawing.Size s = (new System.Drawing.Size(w, (int)(ThemeDefaults.ScaleFactor.Height * maxHeight)));
 		int h = GetSelectedRows().GetHeight();
 		for (int i = 1; (i < items.Length); i++)
 		{
