@@ -745,12 +745,12 @@ internal sealed class ComboBoxHost : UserControl
             {
                 cell = new LayoutCell();
                 cell.Order = order;
-                Rows().aoi(cell);
+                Rows().AddCell(cell);
             }
         }
         else
         {
-            cell = Rows().aof(index);
+            cell = Rows().GetCell(index);
         }
         // The selected row takes its style index from cell.Height. Every other row uses
         // cell.Width.

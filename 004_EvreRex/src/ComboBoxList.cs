@@ -1176,7 +1176,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 				// The selected row uses the selected template (cell.Height) only when its cell is
 				// enabled. Otherwise it is drawn with the normal template (cell.Width) and gets no
 				// cursor.
-				bool flag3 = this.rowViewport.aof(num).IsEnabled;
+				bool flag3 = this.rowViewport.GetCell(num).IsEnabled;
 				if (flag3)
 				{
 					comboRow = this.rows.GetRow(cell.Height);
@@ -1489,7 +1489,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 			// A tap is cancelled once the pointer moves more than a third of the touched row's
 			// height.
 			this.tapTolerance = this.GetRowHeight(num2) / 3;
-			bool flag2 = this.ContextMenu != null && MouseMenuHelper.amp(e, base.Handle);
+			bool flag2 = this.ContextMenu != null && MouseMenuHelper.IsContextMenuGesture(e, base.Handle);
 			if (flag2)
 			{
 				this.ContextMenu.Show(this, new Point(e.X, e.Y));
@@ -1843,14 +1843,14 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		}
 		else
 		{
-			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().aof(position).IsExpanded;
+			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded;
 			if (flag2)
 			{
 				result = LayoutCell.DefaultWidth;
 			}
 			else
 			{
-				result = this.GetRowViewport().aof(position).Width;
+				result = this.GetRowViewport().GetCell(position).Width;
 			}
 		}
 		return result;
@@ -1866,14 +1866,14 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		}
 		else
 		{
-			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().aof(position).IsExpanded;
+			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded;
 			if (flag2)
 			{
 				result = LayoutCell.DefaultHeight;
 			}
 			else
 			{
-				result = this.GetRowViewport().aof(position).Height;
+				result = this.GetRowViewport().GetCell(position).Height;
 			}
 		}
 		return result;
@@ -1893,21 +1893,21 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		}
 		else
 		{
-			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().aof(position).IsExpanded;
+			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded;
 			if (flag2)
 			{
 				LayoutCell cell = this.LoadRowEntry(position);
 				bool flag3 = cell != null;
 				if (flag3)
 				{
-					this.GetRowViewport().aog(position, cell);
-					this.GetRowViewport().aof(position).IsExpanded = false;
+					this.GetRowViewport().SetCell(position, cell);
+					this.GetRowViewport().GetCell(position).IsExpanded = false;
 				}
 				result = cell;
 			}
 			else
 			{
-				result = this.GetRowViewport().aof(position);
+				result = this.GetRowViewport().GetCell(position);
 			}
 		}
 		return result;

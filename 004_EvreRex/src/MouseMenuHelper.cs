@@ -8,7 +8,7 @@ using System.Windows.Forms;
 /// </summary>
 internal static class MouseMenuHelper
 {
-	internal static bool amp(MouseEventArgs e, IntPtr hwnd)
+	internal static bool IsContextMenuGesture(MouseEventArgs e, IntPtr hwnd)
 	{
 		if (e.Button == MouseButtons.Right)
 		{

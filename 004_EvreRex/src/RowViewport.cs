@@ -24,7 +24,7 @@ internal sealed class RowViewport
 		cells.Clear();
 	}
 
-	public LayoutCell aof(int index)
+	public LayoutCell GetCell(int index)
 	{
 		return cells[index];
 	}
@@ -32,7 +32,7 @@ internal sealed class RowViewport
 	/// <summary>
 	/// Sets the cell at the index, appending when the index is the count.
 	/// </summary>
-	public void aog(int index, LayoutCell cell)
+	public void SetCell(int index, LayoutCell cell)
 	{
 		if (index == cells.Count)
 		{
@@ -42,7 +42,7 @@ internal sealed class RowViewport
 		cells[index] = cell;
 	}
 
-	public void aoi(LayoutCell cell)
+	public void AddCell(LayoutCell cell)
 	{
 		cells.Add(cell);
 	}
