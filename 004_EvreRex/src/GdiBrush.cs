@@ -4,18 +4,18 @@
 /// </summary>
 internal class GdiBrush : System.IDisposable {
     protected GdiStatus status;
-    internal NativeHandle2 nativeBrush;
+    internal BrushHandle nativeBrush;
     public GdiBrush() {
         // Marks a brush built with no native handle as NotImplemented.
         SetStatus(GdiStatus.NotImplemented);
     }
-    public GdiBrush(NativeHandle2 brush, GdiStatus status) {
+    public GdiBrush(BrushHandle brush, GdiStatus status) {
         this.status = status;
         SetNativeBrush(brush);
     }
     internal virtual GdiBrush Clone() {
-        NativeHandle2 clonedBrush;
-        clonedBrush = default(NativeHandle2);
+        BrushHandle clonedBrush;
+        clonedBrush = default(BrushHandle);
         // The clone shares the status from the clone call, including any failure.
         SetStatus(GdiPlusNative.GdipCloneBrush(nativeBrush, out clonedBrush));
         GdiBrush clone = new GdiBrush(clonedBrush, status);
@@ -32,7 +32,7 @@ internal class GdiBrush : System.IDisposable {
         // Zeroing the handle after deletion makes repeated Dispose calls do nothing.
         if ((System.IntPtr)nativeBrush != System.IntPtr.Zero) {
             GdiPlusNative.GdipDeleteBrush(nativeBrush);
-            nativeBrush = default(NativeHandle2);
+            nativeBrush = default(BrushHandle);
         }
     }
     private void ReleaseBrush() {
@@ -51,7 +51,7 @@ internal class GdiBrush : System.IDisposable {
         SetStatus(GdiPlusNative.GdipGetBrushType(nativeBrush, out brushType));
         return brushType;
     }
-    public void SetNativeBrush(NativeHandle2 brush) {
+    public void SetNativeBrush(BrushHandle brush) {
         nativeBrush = brush;
     }
     /// <summary>

@@ -8,59 +8,59 @@ using System.Runtime.InteropServices;
 internal static partial class GdiPlusNative
 {
 	// Line gradient brushes
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushI(ref IntPoint point1, ref IntPoint point2, int argb1, int argb2, WrapMode wrapMode, out NativeHandle3 brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrush(ref NativePointF point1, ref NativePointF point2, int argb1, int argb2, WrapMode wrapMode, out NativeHandle3 brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushFromRectI(ref IntRectangle rect, int argb1, int argb2, GradientMode mode, WrapMode wrapMode, out NativeHandle3 brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushFromRect(ref NativeRectF rect, int argb1, int argb2, GradientMode mode, WrapMode wrapMode, out NativeHandle3 brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushFromRectWithAngleI(ref IntRectangle rect, int argb1, int argb2, float angle, bool isAngleScalable, WrapMode wrapMode, out NativeHandle3 brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushFromRectWithAngle(ref NativeRectF rect, int argb1, int argb2, float angle, bool isAngleScalable, WrapMode wrapMode, out NativeHandle3 brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineBlend(NativeHandle3 brush, float[] factors, float[] positions, int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineBlend(NativeHandle3 brush, float[] factors, float[] positions, int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineBlendCount(NativeHandle3 brush, out int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineGammaCorrection(NativeHandle3 brush, out bool useGammaCorrection);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineGammaCorrection(NativeHandle3 brush, bool useGammaCorrection);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLinePresetBlendCount(NativeHandle3 brush, out int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLinePresetBlend(NativeHandle3 brush, int[] argb, float[] positions, int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetLinePresetBlend(NativeHandle3 brush, int[] argb, float[] positions, int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineColors(NativeHandle3 brush, int[] argb);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineColors(NativeHandle3 brush, int argb1, int argb2);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineRectI(NativeHandle3 brush, out IntRectangle rect);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineRect(NativeHandle3 brush, out NativeRectF rect);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineWrapMode(NativeHandle3 brush, out WrapMode wrapMode);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineWrapMode(NativeHandle3 brush, WrapMode wrapMode);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineSigmaBlend(NativeHandle3 brush, float focus, float scale);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineLinearBlend(NativeHandle3 brush, float focus, float scale);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushI(ref IntPoint point1, ref IntPoint point2, int argb1, int argb2, WrapMode wrapMode, out LineGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrush(ref NativePointF point1, ref NativePointF point2, int argb1, int argb2, WrapMode wrapMode, out LineGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushFromRectI(ref IntRectangle rect, int argb1, int argb2, GradientMode mode, WrapMode wrapMode, out LineGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushFromRect(ref NativeRectF rect, int argb1, int argb2, GradientMode mode, WrapMode wrapMode, out LineGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushFromRectWithAngleI(ref IntRectangle rect, int argb1, int argb2, float angle, bool isAngleScalable, WrapMode wrapMode, out LineGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreateLineBrushFromRectWithAngle(ref NativeRectF rect, int argb1, int argb2, float angle, bool isAngleScalable, WrapMode wrapMode, out LineGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineBlend(LineGradientHandle brush, float[] factors, float[] positions, int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineBlend(LineGradientHandle brush, float[] factors, float[] positions, int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineBlendCount(LineGradientHandle brush, out int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineGammaCorrection(LineGradientHandle brush, out bool useGammaCorrection);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineGammaCorrection(LineGradientHandle brush, bool useGammaCorrection);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLinePresetBlendCount(LineGradientHandle brush, out int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLinePresetBlend(LineGradientHandle brush, int[] argb, float[] positions, int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetLinePresetBlend(LineGradientHandle brush, int[] argb, float[] positions, int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineColors(LineGradientHandle brush, int[] argb);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineColors(LineGradientHandle brush, int argb1, int argb2);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineRectI(LineGradientHandle brush, out IntRectangle rect);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineRect(LineGradientHandle brush, out NativeRectF rect);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetLineWrapMode(LineGradientHandle brush, out WrapMode wrapMode);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineWrapMode(LineGradientHandle brush, WrapMode wrapMode);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineSigmaBlend(LineGradientHandle brush, float focus, float scale);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetLineLinearBlend(LineGradientHandle brush, float focus, float scale);
 
 	// Path gradient brushes
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreatePathGradientFromPath(IntPtr path, out df brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreatePathGradientI(IntPoint[] points, int count, WrapMode wrapMode, out df brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipCreatePathGradient(NativePointF[] points, int count, WrapMode wrapMode, out df brush);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientBlend(df brush, float[] factors, float[] positions, int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientBlend(df brush, float[] factors, float[] positions, int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientBlendCount(df brush, out int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientCenterColor(df brush, out int argb);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientCenterColor(df brush, int argb);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientCenterPointI(df brush, out IntPoint point);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientCenterPoint(df brush, out NativePointF point);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientCenterPointI(df brush, ref IntPoint point);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientCenterPoint(df brush, ref NativePointF point);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientGammaCorrection(df brush, out bool useGammaCorrection);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientGammaCorrection(df brush, bool useGammaCorrection);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientPath(df brush, out IntPtr path);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientPath(df brush, IntPtr path);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientPresetBlendCount(df brush, out int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientPresetBlend(df brush, int[] argb, float[] positions, int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientPresetBlend(df brush, int[] argb, float[] positions, int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientPointCount(df brush, out int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientRectI(df brush, out IntRectangle rect);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientRect(df brush, out NativeRectF rect);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientSurroundColorCount(df brush, out int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientSurroundColorsWithCount(df brush, int[] argb, out int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientSurroundColorsWithCount(df brush, int[] argb, ref int count);
-	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientWrapMode(df brush, out WrapMode wrapMode);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientWrapMode(df brush, WrapMode wrapMode);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientSigmaBlend(df brush, float focus, float scale);
-	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientLinearBlend(df brush, float focus, float scale);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreatePathGradientFromPath(IntPtr path, out PathGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreatePathGradientI(IntPoint[] points, int count, WrapMode wrapMode, out PathGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipCreatePathGradient(NativePointF[] points, int count, WrapMode wrapMode, out PathGradientHandle brush);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientBlend(PathGradientHandle brush, float[] factors, float[] positions, int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientBlend(PathGradientHandle brush, float[] factors, float[] positions, int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientBlendCount(PathGradientHandle brush, out int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientCenterColor(PathGradientHandle brush, out int argb);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientCenterColor(PathGradientHandle brush, int argb);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientCenterPointI(PathGradientHandle brush, out IntPoint point);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientCenterPoint(PathGradientHandle brush, out NativePointF point);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientCenterPointI(PathGradientHandle brush, ref IntPoint point);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientCenterPoint(PathGradientHandle brush, ref NativePointF point);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientGammaCorrection(PathGradientHandle brush, out bool useGammaCorrection);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientGammaCorrection(PathGradientHandle brush, bool useGammaCorrection);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientPath(PathGradientHandle brush, out IntPtr path);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientPath(PathGradientHandle brush, IntPtr path);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientPresetBlendCount(PathGradientHandle brush, out int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientPresetBlend(PathGradientHandle brush, int[] argb, float[] positions, int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientPresetBlend(PathGradientHandle brush, int[] argb, float[] positions, int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientPointCount(PathGradientHandle brush, out int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientRectI(PathGradientHandle brush, out IntRectangle rect);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientRect(PathGradientHandle brush, out NativeRectF rect);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientSurroundColorCount(PathGradientHandle brush, out int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientSurroundColorsWithCount(PathGradientHandle brush, int[] argb, out int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientSurroundColorsWithCount(PathGradientHandle brush, int[] argb, ref int count);
+	[DllImport(Lib)] internal static extern GdiStatus GdipGetPathGradientWrapMode(PathGradientHandle brush, out WrapMode wrapMode);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientWrapMode(PathGradientHandle brush, WrapMode wrapMode);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientSigmaBlend(PathGradientHandle brush, float focus, float scale);
+	[DllImport(Lib)] internal static extern GdiStatus GdipSetPathGradientLinearBlend(PathGradientHandle brush, float focus, float scale);
 
 	// Hatch brushes and image attributes
 	[DllImport(Lib)] internal static extern GdiStatus GdipCreateHatchBrush(HatchStyles style, int foreArgb, int backArgb, out HandleHolder brush);
@@ -77,23 +77,23 @@ internal static partial class GdiPlusNative
 /// <summary>
 /// Native path-gradient brush handle; converts to and from the generic brush handle.
 /// </summary>
-internal struct df
+internal struct PathGradientHandle
 {
 	private IntPtr handle;
 
-	public static explicit operator NativeHandle2(df value)
+	public static explicit operator BrushHandle(PathGradientHandle value)
 	{
-		return new NativeHandle2 { Handle = value.handle };
+		return new BrushHandle { Handle = value.handle };
 	}
 
-	public static explicit operator df(NativeHandle2 value)
+	public static explicit operator PathGradientHandle(BrushHandle value)
 	{
-		return new df { handle = value.Handle };
+		return new PathGradientHandle { handle = value.Handle };
 	}
 }
 
 /// <summary>
-/// A native path: ik is its handle, NativePath the same path as a custom-cap argument.
+/// A native path: PathHandle is its handle, NativePath the same path as a custom-cap argument.
 /// </summary>
 internal struct NativeRectF
 {

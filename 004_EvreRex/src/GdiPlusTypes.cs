@@ -82,12 +82,12 @@ internal struct SolidFillHandle
 {
 	private IntPtr handle;
 
-	public static explicit operator NativeHandle2(SolidFillHandle value)
+	public static explicit operator BrushHandle(SolidFillHandle value)
 	{
-		return new NativeHandle2 { Handle = value.handle };
+		return new BrushHandle { Handle = value.handle };
 	}
 
-	public static explicit operator SolidFillHandle(NativeHandle2 value)
+	public static explicit operator SolidFillHandle(BrushHandle value)
 	{
 		return new SolidFillHandle { handle = value.Handle };
 	}
@@ -103,7 +103,7 @@ internal struct CapHandleRef
 
 internal sealed class CapBase
 {
-	internal IntPtr ik;
+	internal IntPtr PathHandle;
 
 	internal NullableHandle NativePath;
 }

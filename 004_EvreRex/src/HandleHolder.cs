@@ -1,19 +1,19 @@
 /// <summary>
-/// Carries a raw handle and converts to and from NativeHandle2 by copying the value.
+/// Carries a raw handle and converts to and from BrushHandle by copying the value.
 /// </summary>
 internal struct HandleHolder
 {
 	private nint handle;
 
-	public static implicit operator NativeHandle2(HandleHolder holder)
+	public static implicit operator BrushHandle(HandleHolder holder)
 	{
-		return new NativeHandle2
+		return new BrushHandle
 		{
 			Handle = holder.handle
 		};
 	}
 
-	public static explicit operator HandleHolder(NativeHandle2 nativeHandle)
+	public static explicit operator HandleHolder(BrushHandle nativeHandle)
 	{
 		return new HandleHolder
 		{

@@ -13,7 +13,7 @@ internal sealed class LineGradientBrush : GdiBrush
     private LineGradientBrush(IntPoint point1, 
         IntPoint point2, Color color1, Color color2)
     {
-        NativeHandle3 line;
+        LineGradientHandle line;
 
         // The handle is stored even if creation failed, so status has to be checked before the
         // brush is used.
@@ -21,7 +21,7 @@ internal sealed class LineGradientBrush : GdiBrush
             color1.ToArgb(), color2.ToArgb(), WrapMode.Tile, out line);
 
         {
-            SetNativeBrush((NativeHandle2)line);
+            SetNativeBrush((BrushHandle)line);
         }
     }
 
@@ -30,25 +30,25 @@ internal sealed class LineGradientBrush : GdiBrush
     /// </summary>
     public LineGradientBrush(NativePointF point1, NativePointF point2, Color color1, Color color2)
     {
-        NativeHandle3 line;
+        LineGradientHandle line;
         status = GdiPlusNative.GdipCreateLineBrush(ref point1, 
             ref point2, 
             color1.ToArgb(), color2.ToArgb(), WrapMode.Tile, out line);
-        SetNativeBrush((NativeHandle2)line);
+        SetNativeBrush((BrushHandle)line);
     }
 
     private LineGradientBrush(
         IntRectangle rect, Color color1, Color color2, 
         GradientMode gradient)
     {
-        NativeHandle3 line;
+        LineGradientHandle line;
 
         status = GdiPlusNative.GdipCreateLineBrushFromRectI(ref rect, 
             color1.ToArgb(), color2.ToArgb(), 
             gradient, WrapMode.Tile, out line);
 
         {
-            SetNativeBrush((NativeHandle2)line);
+            SetNativeBrush((BrushHandle)line);
         }
     }
 
@@ -57,11 +57,11 @@ internal sealed class LineGradientBrush : GdiBrush
     /// </summary>
     public LineGradientBrush(NativeRectF rect, Color color1, Color color2, GradientMode gradient)
     {
-        NativeHandle3 line;
+        LineGradientHandle line;
         status = GdiPlusNative.GdipCreateLineBrushFromRect
             (ref rect, color1.ToArgb(), color2.ToArgb(), gradient, WrapMode.Tile, out line);
 
-        SetNativeBrush((NativeHandle2)line);
+        SetNativeBrush((BrushHandle)line);
     }
 
     /// <summary>
@@ -70,23 +70,23 @@ internal sealed class LineGradientBrush : GdiBrush
     private LineGradientBrush(IntRectangle rect, Color color1, Color color2,
         float angle, bool isAngleScaleable)
     {
-        NativeHandle3 line = default(NativeHandle3);
+        LineGradientHandle line = default(LineGradientHandle);
 
         status = GdiPlusNative.GdipCreateLineBrushFromRectWithAngleI(ref rect,
             color1.ToArgb(), color2.ToArgb(), angle, isAngleScaleable, WrapMode.Tile, out line);
 
-        SetNativeBrush((NativeHandle2)line);
+        SetNativeBrush((BrushHandle)line);
     }
 
 
     private LineGradientBrush(NativeRectF rect, Color color1, Color color2, float angle, bool isAngleScaleable)
     {
-        NativeHandle3 line;
+        LineGradientHandle line;
 
         status = GdiPlusNative.GdipCreateLineBrushFromRectWithAngle(ref rect, 
             color1.ToArgb(), color2.ToArgb(), angle, isAngleScaleable, WrapMode.Tile, out line);
 
-        SetNativeBrush((NativeHandle2)line);
+        SetNativeBrush((BrushHandle)line);
     }
 
     /// <summary>
@@ -96,7 +96,7 @@ internal sealed class LineGradientBrush : GdiBrush
     private GdiStatus GetBlend(float[] blendFactors, float[] blendPositions)
     {
         return SetStatus(GdiPlusNative.GdipGetLineBlend
-            ((NativeHandle3)nativeBrush, blendFactors, blendPositions, blendFactors.Length));
+            ((LineGradientHandle)nativeBrush, blendFactors, blendPositions, blendFactors.Length));
     }
 
     /// <summary>
@@ -105,21 +105,21 @@ internal sealed class LineGradientBrush : GdiBrush
     private int GetBlendCount()
     {
         int count = 0;
-        SetStatus(GdiPlusNative.GdipGetLineBlendCount((NativeHandle3)nativeBrush, out count));
+        SetStatus(GdiPlusNative.GdipGetLineBlendCount((LineGradientHandle)nativeBrush, out count));
         return count;
     }
 
     private bool GetGammaCorrection()
     {
         bool useGammaCorrection;
-        SetStatus(GdiPlusNative.GdipGetLineGammaCorrection((NativeHandle3)nativeBrush, out useGammaCorrection));
+        SetStatus(GdiPlusNative.GdipGetLineGammaCorrection((LineGradientHandle)nativeBrush, out useGammaCorrection));
         return useGammaCorrection;
     }
 
     private int GetPresetBlendCount()
     {
         int count = 0;
-        SetStatus(GdiPlusNative.GdipGetLinePresetBlendCount((NativeHandle3)nativeBrush, out count));
+        SetStatus(GdiPlusNative.GdipGetLinePresetBlendCount((LineGradientHandle)nativeBrush, out count));
         return count;
     }
 
@@ -131,7 +131,7 @@ internal sealed class LineGradientBrush : GdiBrush
     {
         int count = presetColors.Length;
         var colorArray1 = new int[count];
-        GdiStatus result = SetStatus(GdiPlusNative.GdipGetLinePresetBlend((NativeHandle3)nativeBrush, colorArray1, 
+        GdiStatus result = SetStatus(GdiPlusNative.GdipGetLinePresetBlend((LineGradientHandle)nativeBrush, colorArray1, 
             presetBlendPositions, colorArray1.Length));
         if (result == GdiStatus.Ok)
         {
@@ -149,7 +149,7 @@ internal sealed class LineGradientBrush : GdiBrush
     private GdiStatus GetLineColors(Color[] colors)
     {
         int[] argbValues = new int[2];
-        GdiStatus result = SetStatus(GdiPlusNative.GdipGetLineColors((NativeHandle3)nativeBrush, argbValues));
+        GdiStatus result = SetStatus(GdiPlusNative.GdipGetLineColors((LineGradientHandle)nativeBrush, argbValues));
         if (result == GdiStatus.Ok)
         {
             colors[0] = Color.FromArgb(argbValues[0]);
@@ -160,40 +160,40 @@ internal sealed class LineGradientBrush : GdiBrush
 
     private GdiStatus GetLineRect(out IntRectangle lineRect)
     {
-        return SetStatus(GdiPlusNative.GdipGetLineRectI((NativeHandle3)nativeBrush, out lineRect));
+        return SetStatus(GdiPlusNative.GdipGetLineRectI((LineGradientHandle)nativeBrush, out lineRect));
     }
 
     private GdiStatus GetLineRect(out NativeRectF lineRect)
     {
-        return SetStatus(GdiPlusNative.GdipGetLineRect((NativeHandle3)nativeBrush, out lineRect));
+        return SetStatus(GdiPlusNative.GdipGetLineRect((LineGradientHandle)nativeBrush, out lineRect));
     }
 
     private WrapMode GetWrapMode()
     {
         WrapMode mode;
-        SetStatus(GdiPlusNative.GdipGetLineWrapMode((NativeHandle3)nativeBrush, out mode));
+        SetStatus(GdiPlusNative.GdipGetLineWrapMode((LineGradientHandle)nativeBrush, out mode));
         return mode;
     }
 
     private GdiStatus SetBlend(float[] blendFactors, float[] blendPositions)
     {
         return SetStatus(GdiPlusNative.GdipSetLineBlend
-            ((NativeHandle3)nativeBrush, blendFactors, blendPositions, blendFactors.Length));
+            ((LineGradientHandle)nativeBrush, blendFactors, blendPositions, blendFactors.Length));
     }
 
     private GdiStatus SetSigmaBellShape(float focus, float scale)
     {
-        return SetStatus(GdiPlusNative.GdipSetLineSigmaBlend((NativeHandle3)nativeBrush, focus, scale));
+        return SetStatus(GdiPlusNative.GdipSetLineSigmaBlend((LineGradientHandle)nativeBrush, focus, scale));
     }
 
     private GdiStatus SetLinearBlend(float focus, float scale)
     {
-        return SetStatus(GdiPlusNative.GdipSetLineLinearBlend((NativeHandle3)nativeBrush, focus, scale));
+        return SetStatus(GdiPlusNative.GdipSetLineLinearBlend((LineGradientHandle)nativeBrush, focus, scale));
     }
 
     private GdiStatus SetGammaCorrection(bool useGammaCorrection)
     {
-        return SetStatus(GdiPlusNative.GdipSetLineGammaCorrection((NativeHandle3)nativeBrush, useGammaCorrection));
+        return SetStatus(GdiPlusNative.GdipSetLineGammaCorrection((LineGradientHandle)nativeBrush, useGammaCorrection));
     }
 
     /// <summary>
@@ -208,16 +208,16 @@ internal sealed class LineGradientBrush : GdiBrush
         {
             argbValues[index] = presetColors[index].ToArgb();
         }
-        return SetStatus(GdiPlusNative.GdipSetLinePresetBlend((NativeHandle3)nativeBrush, argbValues, presetBlendPositions, argbValues.Length));
+        return SetStatus(GdiPlusNative.GdipSetLinePresetBlend((LineGradientHandle)nativeBrush, argbValues, presetBlendPositions, argbValues.Length));
     }
 
     private GdiStatus SetLineColors(Color color1, Color color2)
     {
-        return SetStatus(GdiPlusNative.GdipSetLineColors((NativeHandle3)nativeBrush, color1.ToArgb(), color2.ToArgb()));
+        return SetStatus(GdiPlusNative.GdipSetLineColors((LineGradientHandle)nativeBrush, color1.ToArgb(), color2.ToArgb()));
     }
 
     private GdiStatus SetWrapMode(WrapMode wrapMode)
     {
-        return SetStatus(GdiPlusNative.GdipSetLineWrapMode((NativeHandle3)nativeBrush, wrapMode));
+        return SetStatus(GdiPlusNative.GdipSetLineWrapMode((LineGradientHandle)nativeBrush, wrapMode));
     }
 }

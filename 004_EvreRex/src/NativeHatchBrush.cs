@@ -13,6 +13,6 @@ internal sealed class NativeHatchBrush : GdiBrush
 		// A failed create is stored in status and the brush still takes the default handle.
 		HandleHolder handle;
 		status = GdiPlusNative.GdipCreateHatchBrush(hatchStyles, foreColor.ToArgb(), backColor.ToArgb(), out handle);
-		SetNativeBrush((NativeHandle2)handle);
+		SetNativeBrush((BrushHandle)handle);
 	}
 }

@@ -12,7 +12,7 @@ internal sealed class NativePen : IDisposable
 	/// </summary>
 	protected GdiStatus lastStatus;
 
-	internal NativeHandle5 NativeHandle;
+	internal PenHandle NativeHandle;
 
 	//
 	// Summary:
@@ -29,7 +29,7 @@ internal sealed class NativePen : IDisposable
 		// Pens are always created with center alignment, so the stroke straddles the shape's edge
 		// rather than lying inside it.
 		MyPenAlignment align = MyPenAlignment.Center;
-		NativeHandle = default(NativeHandle5);
+		NativeHandle = default(PenHandle);
 		// A failed create leaves the error in lastStatus, and the handle stays at its default
 		// value; the object is still built and no exception is thrown.
 		lastStatus = GdiPlusNative.GdipCreatePen2(brush.nativeBrush, width, align, out NativeHandle);
@@ -45,7 +45,7 @@ internal sealed class NativePen : IDisposable
 	//
 	//   status:
 	//     Status of the operation that created the handle.
-	protected NativePen(NativeHandle5 nativePen, GdiStatus status)
+	protected NativePen(PenHandle nativePen, GdiStatus status)
 	{
 		// The status of the clone call is kept, so a failed clone can be seen through
 		// ConsumeStatus on the new pen.
@@ -66,7 +66,7 @@ internal sealed class NativePen : IDisposable
 	public NativePen(Color color, float width)
 	{
 		MyPenAlignment align = MyPenAlignment.Center;
-		NativeHandle = default(NativeHandle5);
+		NativeHandle = default(PenHandle);
 		lastStatus = GdiPlusNative.GdipCreatePen1(color.ToArgb(), width, align, out NativeHandle);
 	}
 
@@ -75,7 +75,7 @@ internal sealed class NativePen : IDisposable
 	//     Creates an exact copy of this pen.
 	public NativePen ClonePen()
 	{
-		NativeHandle5 clonePen = default(NativeHandle5);
+		PenHandle clonePen = default(PenHandle);
 		lastStatus = GdiPlusNative.GdipClonePen(NativeHandle, out clonePen);
 		// The clone gets its own native handle and must be disposed separately from this pen.
 		return new NativePen(clonePen, lastStatus);
@@ -102,7 +102,7 @@ internal sealed class NativePen : IDisposable
 		if ((IntPtr)NativeHandle != IntPtr.Zero)
 		{
 			GdiPlusNative.GdipDeletePen(NativeHandle);
-			NativeHandle = default(NativeHandle5);
+			NativeHandle = default(PenHandle);
 		}
 	}
 
@@ -348,7 +348,7 @@ internal sealed class NativePen : IDisposable
 		return SetStatus(GdiPlusNative.GdipSetPenMiterLimit(NativeHandle, limit));
 	}
 
-	private void SetNativePen(NativeHandle5 pen)
+	private void SetNativePen(PenHandle pen)
 	{
 		NativeHandle = pen;
 	}

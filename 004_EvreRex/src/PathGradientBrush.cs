@@ -13,23 +13,23 @@ internal sealed class PathGradientBrush : GdiBrush
     /// </summary>
     public PathGradientBrush(CapBase path)
     {
-        df res;
-        status = GdiPlusNative.GdipCreatePathGradientFromPath(path.ik, out res);
-        SetNativeBrush((NativeHandle2)res);
+        PathGradientHandle res;
+        status = GdiPlusNative.GdipCreatePathGradientFromPath(path.PathHandle, out res);
+        SetNativeBrush((BrushHandle)res);
     }
 
     public PathGradientBrush(IntPoint[] points, WrapMode wrapMode)
     {
-        df res;
+        PathGradientHandle res;
         status = GdiPlusNative.GdipCreatePathGradientI(points, points.Length, wrapMode, out res);
-        SetNativeBrush((NativeHandle2)res);
+        SetNativeBrush((BrushHandle)res);
     }
 
     public PathGradientBrush(NativePointF[] points, WrapMode wrapMode)
     {
-        df res;
+        PathGradientHandle res;
         status = GdiPlusNative.GdipCreatePathGradient(points, points.Length, wrapMode, out res);
-        SetNativeBrush((NativeHandle2)res);
+        SetNativeBrush((BrushHandle)res);
     }
 
     /// <summary>
@@ -38,50 +38,50 @@ internal sealed class PathGradientBrush : GdiBrush
     /// </summary>
     public GdiStatus GetBlend(float[] factors, float[] positions)
     {
-        return SetStatus(GdiPlusNative.GdipGetPathGradientBlend((df)nativeBrush, factors, positions, factors.Length));
+        return SetStatus(GdiPlusNative.GdipGetPathGradientBlend((PathGradientHandle)nativeBrush, factors, positions, factors.Length));
     }
 
     public int GetBlendCount()
     {
         int res = 0;
-        SetStatus(GdiPlusNative.GdipGetPathGradientBlendCount((df)nativeBrush, out res));
+        SetStatus(GdiPlusNative.GdipGetPathGradientBlendCount((PathGradientHandle)nativeBrush, out res));
         return res;
     }
 
     public GdiStatus GetCenterColor(out System.Drawing.Color color)
     {
         int res;
-        SetStatus(GdiPlusNative.GdipGetPathGradientCenterColor((df)nativeBrush, out res));
+        SetStatus(GdiPlusNative.GdipGetPathGradientCenterColor((PathGradientHandle)nativeBrush, out res));
         color = System.Drawing.Color.FromArgb(res);
         return status;
     }
 
     public GdiStatus GetCenterPointI(out IntPoint point)
     {
-        return SetStatus(GdiPlusNative.GdipGetPathGradientCenterPointI((df)nativeBrush, out point));
+        return SetStatus(GdiPlusNative.GdipGetPathGradientCenterPointI((PathGradientHandle)nativeBrush, out point));
     }
 
     public GdiStatus GetCenterPoint(out NativePointF point)
     {
-        return SetStatus(GdiPlusNative.GdipGetPathGradientCenterPoint((df)nativeBrush, out point));
+        return SetStatus(GdiPlusNative.GdipGetPathGradientCenterPoint((PathGradientHandle)nativeBrush, out point));
     }
 
     public bool GetGammaCorrection()
     {
-        SetStatus(GdiPlusNative.GdipGetPathGradientGammaCorrection((df)nativeBrush, out bool res));
+        SetStatus(GdiPlusNative.GdipGetPathGradientGammaCorrection((PathGradientHandle)nativeBrush, out bool res));
         return res;
     }
 
     public GdiStatus GetPath(out CapBase path)
     {
         path = new CapBase();
-        return SetStatus(GdiPlusNative.GdipGetPathGradientPath((df)nativeBrush, out path.ik));
+        return SetStatus(GdiPlusNative.GdipGetPathGradientPath((PathGradientHandle)nativeBrush, out path.PathHandle));
     }
 
     public int GetPresetBlendCount()
     {
         int res = 0;
-        SetStatus(GdiPlusNative.GdipGetPathGradientPresetBlendCount((df)nativeBrush, out res));
+        SetStatus(GdiPlusNative.GdipGetPathGradientPresetBlendCount((PathGradientHandle)nativeBrush, out res));
         return res;
     }
 
@@ -92,7 +92,7 @@ internal sealed class PathGradientBrush : GdiBrush
     public GdiStatus GetPresetBlend(System.Drawing.Color[] colors, float[] positions)
     {
         int[] argb = new int[colors.Length];
-        GdiStatus result = SetStatus(GdiPlusNative.GdipGetPathGradientPresetBlend((df)nativeBrush, argb, positions, argb.Length));
+        GdiStatus result = SetStatus(GdiPlusNative.GdipGetPathGradientPresetBlend((PathGradientHandle)nativeBrush, argb, positions, argb.Length));
         for (int i = 0; i < colors.Length; i++)
         {
             ref System.Drawing.Color reference = ref colors[i];
@@ -103,25 +103,25 @@ internal sealed class PathGradientBrush : GdiBrush
 
     public int GetPointCount()
     {
-        SetStatus(GdiPlusNative.GdipGetPathGradientPointCount((df)nativeBrush, out int res));
+        SetStatus(GdiPlusNative.GdipGetPathGradientPointCount((PathGradientHandle)nativeBrush, out int res));
         return res;
     }
 
     public GdiStatus GetRectI(out IntRectangle rect)
     {
         rect = default(IntRectangle);
-        return SetStatus(GdiPlusNative.GdipGetPathGradientRectI((df)nativeBrush, out rect));
+        return SetStatus(GdiPlusNative.GdipGetPathGradientRectI((PathGradientHandle)nativeBrush, out rect));
     }
 
     public GdiStatus GetRect(out NativeRectF rect)
     {
         rect = default(NativeRectF);
-        return SetStatus(GdiPlusNative.GdipGetPathGradientRect((df)nativeBrush, out rect));
+        return SetStatus(GdiPlusNative.GdipGetPathGradientRect((PathGradientHandle)nativeBrush, out rect));
     }
 
     public int GetSurroundColorCount()
     {
-        SetStatus(GdiPlusNative.GdipGetPathGradientSurroundColorCount((df)nativeBrush, out int res));
+        SetStatus(GdiPlusNative.GdipGetPathGradientSurroundColorCount((PathGradientHandle)nativeBrush, out int res));
         return res;
     }
 
@@ -132,7 +132,7 @@ internal sealed class PathGradientBrush : GdiBrush
     /// </summary>
     public GdiStatus GetSurroundColors(System.Drawing.Color[] colors, ref int count)
     {
-        SetStatus(GdiPlusNative.GdipGetPathGradientSurroundColorCount((df)nativeBrush, out int res));
+        SetStatus(GdiPlusNative.GdipGetPathGradientSurroundColorCount((PathGradientHandle)nativeBrush, out int res));
         if (status == GdiStatus.Ok)
         {
             if (count < res || res <= 0)
@@ -140,7 +140,7 @@ internal sealed class PathGradientBrush : GdiBrush
                 return SetStatus(GdiStatus.InsufficientBuffer);
             }
             int[] carry = new int[res];
-            SetStatus(GdiPlusNative.GdipGetPathGradientSurroundColorsWithCount((df)nativeBrush, carry, out res));
+            SetStatus(GdiPlusNative.GdipGetPathGradientSurroundColorsWithCount((PathGradientHandle)nativeBrush, carry, out res));
             if (status == GdiStatus.Ok)
             {
                 for (int i = 0; i < res; i++)
@@ -156,23 +156,23 @@ internal sealed class PathGradientBrush : GdiBrush
 
     public WrapMode GetWrapMode()
     {
-        SetStatus(GdiPlusNative.GdipGetPathGradientWrapMode((df)nativeBrush, out WrapMode res));
+        SetStatus(GdiPlusNative.GdipGetPathGradientWrapMode((PathGradientHandle)nativeBrush, out WrapMode res));
         return res;
     }
 
     public GdiStatus SetBlend(float[] factors, float[] positions)
     {
-        return SetStatus(GdiPlusNative.GdipSetPathGradientBlend((df)nativeBrush, factors, positions, factors.Length));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientBlend((PathGradientHandle)nativeBrush, factors, positions, factors.Length));
     }
 
     public GdiStatus SetSigmaBlend(float focus, float scale)
     {
-        return SetStatus(GdiPlusNative.GdipSetPathGradientSigmaBlend((df)nativeBrush, focus, scale));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientSigmaBlend((PathGradientHandle)nativeBrush, focus, scale));
     }
 
     public GdiStatus SetLinearBlend(float focus, float scale)
     {
-        return SetStatus(GdiPlusNative.GdipSetPathGradientLinearBlend((df)nativeBrush, focus, scale));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientLinearBlend((PathGradientHandle)nativeBrush, focus, scale));
     }
 
     /// <summary>
@@ -180,23 +180,23 @@ internal sealed class PathGradientBrush : GdiBrush
     /// </summary>
     public GdiStatus SetCenterColor(System.Drawing.Color color)
     {
-        SetStatus(GdiPlusNative.GdipSetPathGradientCenterColor((df)nativeBrush, color.ToArgb()));
+        SetStatus(GdiPlusNative.GdipSetPathGradientCenterColor((PathGradientHandle)nativeBrush, color.ToArgb()));
         return status;
     }
 
     public GdiStatus SetCenterPointI(IntPoint point)
     {
-        return SetStatus(GdiPlusNative.GdipSetPathGradientCenterPointI((df)nativeBrush, ref point));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientCenterPointI((PathGradientHandle)nativeBrush, ref point));
     }
 
     public GdiStatus SetCenterPoint(NativePointF point)
     {
-        return SetStatus(GdiPlusNative.GdipSetPathGradientCenterPoint((df)nativeBrush, ref point));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientCenterPoint((PathGradientHandle)nativeBrush, ref point));
     }
 
     public GdiStatus SetGammaCorrection(bool useGammaCorrection)
     {
-        return SetStatus(GdiPlusNative.GdipSetPathGradientGammaCorrection((df)nativeBrush, useGammaCorrection));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientGammaCorrection((PathGradientHandle)nativeBrush, useGammaCorrection));
     }
 
     /// <summary>
@@ -208,7 +208,7 @@ internal sealed class PathGradientBrush : GdiBrush
         {
             return SetStatus(GdiStatus.InvalidParameter);
         }
-        return SetStatus(GdiPlusNative.GdipSetPathGradientPath((df)nativeBrush, path.ik));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientPath((PathGradientHandle)nativeBrush, path.PathHandle));
     }
 
     public GdiStatus SetPresetBlend(System.Drawing.Color[] colors, float[] positions)
@@ -218,7 +218,7 @@ internal sealed class PathGradientBrush : GdiBrush
         {
             array[i] = colors[i].ToArgb();
         }
-        return SetStatus(GdiPlusNative.GdipSetPathGradientPresetBlend((df)nativeBrush, array, positions, array.Length));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientPresetBlend((PathGradientHandle)nativeBrush, array, positions, array.Length));
     }
 
     /// <summary>
@@ -238,7 +238,7 @@ internal sealed class PathGradientBrush : GdiBrush
         {
             array[i] = colors[i].ToArgb();
         }
-        SetStatus(GdiPlusNative.GdipSetPathGradientSurroundColorsWithCount((df)nativeBrush, array, ref num));
+        SetStatus(GdiPlusNative.GdipSetPathGradientSurroundColorsWithCount((PathGradientHandle)nativeBrush, array, ref num));
         if (status == GdiStatus.Ok)
         {
             count = num;
@@ -248,6 +248,6 @@ internal sealed class PathGradientBrush : GdiBrush
 
     public GdiStatus SetWrapMode(WrapMode wrapMode)
     {
-        return SetStatus(GdiPlusNative.GdipSetPathGradientWrapMode((df)nativeBrush, wrapMode));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientWrapMode((PathGradientHandle)nativeBrush, wrapMode));
     }
 }

@@ -9,7 +9,7 @@ internal sealed class SolidFillBrush : GdiBrush {
         SolidFillHandle handle;
         // A failure status is stored as is. The handle is attached even if creation failed.
         status = GdiPlusNative.GdipCreateSolidFill(color.ToArgb(), out handle);
-        SetNativeBrush((NativeHandle2)handle);
+        SetNativeBrush((BrushHandle)handle);
         this.color = color;
     }
     /// <summary>

@@ -3,11 +3,11 @@ using System;
 /// <summary>
 /// Handle wrapper that converts to IntPtr for native calls.
 /// </summary>
-internal struct NativeHandle5
+internal struct PenHandle
 {
 	private IntPtr handle;
 
-	public static implicit operator IntPtr(NativeHandle5 tuple)
+	public static implicit operator IntPtr(PenHandle tuple)
 	{
 		return tuple.handle;
 	}
@@ -15,13 +15,13 @@ internal struct NativeHandle5
 	/// <summary>
 	/// Only a null string converts, giving a zero handle; any other string throws.
 	/// </summary>
-	public static implicit operator NativeHandle5(string ms)
+	public static implicit operator PenHandle(string ms)
 	{
 		if (ms != null)
 		{
 			throw new ArgumentException();
 		}
-		return new NativeHandle5();
+		return new PenHandle();
 	}
 
 }

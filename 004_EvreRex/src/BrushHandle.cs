@@ -1,0 +1,9 @@
+internal struct BrushHandle
+{
+	internal nint Handle;
+
+	public static implicit operator nint(BrushHandle nativeHandle)
+	{
+		return nativeHandle.Handle;
+	}
+}
