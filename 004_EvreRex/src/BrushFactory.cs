@@ -21,12 +21,7 @@ internal static class BrushFactory
 		return brush;
 	}
 
-	internal static SolidBrush ih(Color color)
-	{
-		return GetSolidBrush(color);
-	}
-
-	internal static Pen ii(Color color)
+	internal static Pen GetPen(Color color)
 	{
 		Pen pen;
 		if (!pens.TryGetValue(color, out pen))

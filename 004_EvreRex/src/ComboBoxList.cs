@@ -1361,7 +1361,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		}
 		else
 		{
-			g.FillRectangle(BrushFactory.ih(SystemColors.Highlight), 0, y, base.ClientSize.Width - (this.GetScrollBar().Visible ? this.GetScrollBar().Size.Width : 0), height);
+			g.FillRectangle(BrushFactory.GetSolidBrush(SystemColors.Highlight), 0, y, base.ClientSize.Width - (this.GetScrollBar().Visible ? this.GetScrollBar().Size.Width : 0), height);
 		}
 	}
 
@@ -1393,14 +1393,14 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		bool flag = this.showDividers;
 		if (flag)
 		{
-			g.DrawLine(BrushFactory.ii(this.dividerColor), 0, y + height, base.ClientSize.Width - (this.GetScrollBar().Visible ? this.GetScrollBar().Size.Width : 0), y + height);
+			g.DrawLine(BrushFactory.GetPen(this.dividerColor), 0, y + height, base.ClientSize.Width - (this.GetScrollBar().Visible ? this.GetScrollBar().Size.Width : 0), y + height);
 		}
 	}
 
 	private void DrawEmptyMessage(Graphics g, int y)
 	{
 		SizeF sizeF = g.MeasureString(this.emptyMessage, this.emptyMessageFont);
-		g.DrawString(this.emptyMessage, this.emptyMessageFont, BrushFactory.ih(this.ForeColor), ((float)base.Width - sizeF.Width) / 2f, (float)y);
+		g.DrawString(this.emptyMessage, this.emptyMessageFont, BrushFactory.GetSolidBrush(this.ForeColor), ((float)base.Width - sizeF.Width) / 2f, (float)y);
 	}
 
 	/// <summary>
