@@ -22,6 +22,12 @@ internal static class GdiPlusHost {
             token = IntPtr.Zero;
             output = default(GdiPlusStartupOutput);
             return GdiStatus.FileNotFound;
+        } catch (TypeLoadException) {
+            // DllNotFoundException and EntryPointNotFoundException also mean the library is missing.
+            ek = true;
+            token = IntPtr.Zero;
+            output = default(GdiPlusStartupOutput);
+            return GdiStatus.FileNotFound;
         }
     }
 
