@@ -2,11 +2,11 @@ using System;
 using System.Runtime.InteropServices;
 
 /// <summary>
-/// Starts and stops GDI+ for ShapeRenderer. ek is set once the library cannot be found, so
-/// drawing falls back to System.Drawing.
+/// Starts and stops GDI+ for ShapeRenderer. gdiplusMissing is set once the library cannot be
+/// found, so drawing falls back to System.Drawing.
 /// </summary>
 internal static class GdiPlusHost {
-    internal static bool ek;
+    internal static bool gdiplusMissing;
 
     [DllImport("gdiplus", EntryPoint = "GdiplusStartup")]
     private static extern GdiStatus GdiplusStartup(out IntPtr token, GdiplusStartupInput input, out GdiPlusStartupOutput output);
@@ -14,31 +14,31 @@ internal static class GdiPlusHost {
     [DllImport("gdiplus", EntryPoint = "GdiplusShutdown")]
     private static extern void GdiplusShutdown(IntPtr token);
 
-    internal static GdiStatus en(out IntPtr token, GdiplusStartupInput input, out GdiPlusStartupOutput output) {
+    internal static GdiStatus TryStartGdiplus(out IntPtr token, GdiplusStartupInput input, out GdiPlusStartupOutput output) {
         try {
             return GdiplusStartup(out token, input, out output);
         } catch (MissingMethodException) {
-            ek = true;
+            gdiplusMissing = true;
             token = IntPtr.Zero;
             output = default(GdiPlusStartupOutput);
             return GdiStatus.FileNotFound;
         } catch (TypeLoadException) {
             // DllNotFoundException and EntryPointNotFoundException also mean the library is missing.
-            ek = true;
+            gdiplusMissing = true;
             token = IntPtr.Zero;
             output = default(GdiPlusStartupOutput);
             return GdiStatus.FileNotFound;
         }
     }
 
-    internal static void eo(IntPtr token) {
-        if (ek) {
+    internal static void TryShutdownGdiplus(IntPtr token) {
+        if (gdiplusMissing) {
             return;
         }
         try {
             GdiplusShutdown(token);
         } catch (MissingMethodException) {
-            ek = true;
+            gdiplusMissing = true;
         }
     }
 }

@@ -2,7 +2,7 @@ using System.Drawing;
 
 /// <summary>
 /// Wraps a native linear-gradient brush; every constructor creates it with tile wrap mode and
-/// passes the native result code to wb for checking.
+/// stores the native handle with SetNativeBrush.
 /// </summary>
 internal sealed class GradientBrushHandle : NativeBrushBase {
     public GradientBrushHandle() {
@@ -11,13 +11,13 @@ internal sealed class GradientBrushHandle : NativeBrushBase {
         NativeHandle result;
         // Both colours cross into native code as packed ARGB integers, so alpha is kept; tile wrap
         // repeats the gradient beyond the two points.
-        vw = NativeMethods.abx(ref startPoint, ref endPoint, startColor.ToArgb(), endColor.ToArgb(), NativeFlags.WrapModeTile, out result);
-        wb((NativeResultCode)result);
+        lastStatus = NativeMethods.GdipCreateLineBrushI(ref startPoint, ref endPoint, startColor.ToArgb(), endColor.ToArgb(), NativeFlags.WrapModeTile, out result);
+        SetNativeBrush((NativeResultCode)result);
     }
     public GradientBrushHandle(NativePointF startPoint, NativePointF endPoint, Color startColor, Color endColor) {
         NativeHandle result;
-        vw = NativeMethods.abs(ref startPoint, ref endPoint, startColor.ToArgb(), endColor.ToArgb(), NativeFlags.WrapModeTile, out result);
-        wb((NativeResultCode)result);
+        lastStatus = NativeMethods.GdipCreateLineBrush(ref startPoint, ref endPoint, startColor.ToArgb(), endColor.ToArgb(), NativeFlags.WrapModeTile, out result);
+        SetNativeBrush((NativeResultCode)result);
     }
     /// <summary>
     /// The mode value selects the gradient direction across the rectangle, rather than explicit
@@ -25,13 +25,13 @@ internal sealed class GradientBrushHandle : NativeBrushBase {
     /// </summary>
     private GradientBrushHandle(NativeRect bounds, Color startColor, Color endColor, NativeGradientOptions mode) {
         NativeHandle result;
-        vw = NativeMethods.abu(ref bounds, startColor.ToArgb(), endColor.ToArgb(), mode, NativeFlags.WrapModeTile, out result);
-        wb((NativeResultCode)result);
+        lastStatus = NativeMethods.GdipCreateLineBrushFromRectI(ref bounds, startColor.ToArgb(), endColor.ToArgb(), mode, NativeFlags.WrapModeTile, out result);
+        SetNativeBrush((NativeResultCode)result);
     }
     public GradientBrushHandle(NativeRectF bounds, Color startColor, Color endColor, NativeGradientOptions mode) {
         NativeHandle result;
-        vw = NativeMethods.abt(ref bounds, startColor.ToArgb(), endColor.ToArgb(), mode, NativeFlags.WrapModeTile, out result);
-        wb((NativeResultCode)result);
+        lastStatus = NativeMethods.GdipCreateLineBrushFromRect(ref bounds, startColor.ToArgb(), endColor.ToArgb(), mode, NativeFlags.WrapModeTile, out result);
+        SetNativeBrush((NativeResultCode)result);
     }
     /// <summary>
     /// Angle-based variant; the scalable flag is passed through unchanged and chooses whether the
@@ -40,20 +40,20 @@ internal sealed class GradientBrushHandle : NativeBrushBase {
     private GradientBrushHandle(NativeRect bounds, Color startColor, Color endColor, float angle, bool isAngleScalable) {
         NativeHandle result;
         result = default(NativeHandle);
-        vw = NativeMethods.abw(ref bounds, startColor.ToArgb(), endColor.ToArgb(), angle, isAngleScalable, NativeFlags.WrapModeTile, out result);
-        wb((NativeResultCode)result);
+        lastStatus = NativeMethods.GdipCreateLineBrushFromRectWithAngleI(ref bounds, startColor.ToArgb(), endColor.ToArgb(), angle, isAngleScalable, NativeFlags.WrapModeTile, out result);
+        SetNativeBrush((NativeResultCode)result);
     }
     private GradientBrushHandle(NativeRectF bounds, Color startColor, Color endColor, float angle, bool isAngleScalable) {
         NativeHandle result;
-        vw = NativeMethods.abv(ref bounds, startColor.ToArgb(), endColor.ToArgb(), angle, isAngleScalable, NativeFlags.WrapModeTile, out result);
-        wb((NativeResultCode)result);
+        lastStatus = NativeMethods.GdipCreateLineBrushFromRectWithAngle(ref bounds, startColor.ToArgb(), endColor.ToArgb(), angle, isAngleScalable, NativeFlags.WrapModeTile, out result);
+        SetNativeBrush((NativeResultCode)result);
     }
     /// <summary>
     /// The factors array length sets the count given to native code, so positions must be at least
     /// as long as factors.
     /// </summary>
     private NativeStatus GetBlend(float[] factors, float[] positions) {
-        return wc(NativeMethods.afs((NativeHandle)vx, factors, positions, factors.Length));
+        return SetStatus(NativeMethods.GdipGetLineBlend((NativeHandle)nativeBrush, factors, positions, factors.Length));
     }
     /// <summary>
     /// If the native call fails, count stays zero, so callers see an empty blend instead of a stale
@@ -61,17 +61,17 @@ internal sealed class GradientBrushHandle : NativeBrushBase {
     /// </summary>
     private int GetBlendCount() {
         int count = 0;
-        wc(NativeMethods.aft((NativeHandle)vx, out count));
+        SetStatus(NativeMethods.GdipGetLineBlendCount((NativeHandle)nativeBrush, out count));
         return count;
     }
     private bool GetGammaCorrection() {
         bool useGammaCorrection;
-        wc(NativeMethods.afv((NativeHandle)vx, out useGammaCorrection));
+        SetStatus(NativeMethods.GdipGetLineGammaCorrection((NativeHandle)nativeBrush, out useGammaCorrection));
         return useGammaCorrection;
     }
     private int GetPresetBlendCount() {
         int count = 0;
-        wc(NativeMethods.afx((NativeHandle)vx, out count));
+        SetStatus(NativeMethods.GdipGetLinePresetBlendCount((NativeHandle)nativeBrush, out count));
         return count;
     }
     /// <summary>
@@ -81,7 +81,7 @@ internal sealed class GradientBrushHandle : NativeBrushBase {
     private NativeStatus GetPresetBlend(Color[] colors, float[] positions) {
         int count = colors.Length;
         int[] argbValues = new int[count];
-        NativeStatus status = wc(NativeMethods.afw((NativeHandle)vx, argbValues, positions, argbValues.Length));
+        NativeStatus status = SetStatus(NativeMethods.GdipGetLinePresetBlend((NativeHandle)nativeBrush, argbValues, positions, argbValues.Length));
         if (status == NativeStatus.Ok) {
             for (int index = 0; index < count; index++) {
                 colors[index] = Color.FromArgb(argbValues[index]);
@@ -95,7 +95,7 @@ internal sealed class GradientBrushHandle : NativeBrushBase {
     /// </summary>
     private NativeStatus GetColors(Color[] colors) {
         int[] argbValues = new int[2];
-        NativeStatus status = wc(NativeMethods.afu((NativeHandle)vx, argbValues));
+        NativeStatus status = SetStatus(NativeMethods.GdipGetLineColors((NativeHandle)nativeBrush, argbValues));
         if (status == NativeStatus.Ok) {
             colors[0] = Color.FromArgb(argbValues[0]);
             colors[1] = Color.FromArgb(argbValues[1]);
@@ -103,30 +103,30 @@ internal sealed class GradientBrushHandle : NativeBrushBase {
         return status;
     }
     private NativeStatus GetRectangle(out NativeRect bounds) {
-        return wc(NativeMethods.afz((NativeHandle)vx, out bounds));
+        return SetStatus(NativeMethods.GdipGetLineRectI((NativeHandle)nativeBrush, out bounds));
     }
     private NativeStatus GetRectangleF(out NativeRectF bounds) {
-        return wc(NativeMethods.afy((NativeHandle)vx, out bounds));
+        return SetStatus(NativeMethods.GdipGetLineRect((NativeHandle)nativeBrush, out bounds));
     }
     private NativeFlags GetWrapMode() {
         NativeFlags wrapMode;
-        wc(NativeMethods.aga((NativeHandle)vx, out wrapMode));
+        SetStatus(NativeMethods.GdipGetLineWrapMode((NativeHandle)nativeBrush, out wrapMode));
         return wrapMode;
     }
     /// <summary>
     /// As with GetBlend, the factors length is the count sent, and positions must match it.
     /// </summary>
     private NativeStatus SetBlend(float[] factors, float[] positions) {
-        return wc(NativeMethods.aiz((NativeHandle)vx, factors, positions, factors.Length));
+        return SetStatus(NativeMethods.GdipSetLineBlend((NativeHandle)nativeBrush, factors, positions, factors.Length));
     }
     private NativeStatus SetSigmaBellShape(float focus, float scale) {
-        return wc(NativeMethods.aje((NativeHandle)vx, focus, scale));
+        return SetStatus(NativeMethods.GdipSetLineSigmaBlend((NativeHandle)nativeBrush, focus, scale));
     }
     private NativeStatus SetLinearBlend(float focus, float scale) {
-        return wc(NativeMethods.ajc((NativeHandle)vx, focus, scale));
+        return SetStatus(NativeMethods.GdipSetLineLinearBlend((NativeHandle)nativeBrush, focus, scale));
     }
     private NativeStatus SetGammaCorrection(bool useGammaCorrection) {
-        return wc(NativeMethods.ajb((NativeHandle)vx, useGammaCorrection));
+        return SetStatus(NativeMethods.GdipSetLineGammaCorrection((NativeHandle)nativeBrush, useGammaCorrection));
     }
     /// <summary>
     /// Colors are converted to ARGB integers first because the native side takes packed values;
@@ -138,12 +138,12 @@ internal sealed class GradientBrushHandle : NativeBrushBase {
         for (int index = 0; index < count; index++) {
             argbValues[index] = colors[index].ToArgb();
         }
-        return wc(NativeMethods.ajd((NativeHandle)vx, argbValues, positions, argbValues.Length));
+        return SetStatus(NativeMethods.GdipSetLinePresetBlend((NativeHandle)nativeBrush, argbValues, positions, argbValues.Length));
     }
     private NativeStatus SetColors(Color startColor, Color endColor) {
-        return wc(NativeMethods.aja((NativeHandle)vx, startColor.ToArgb(), endColor.ToArgb()));
+        return SetStatus(NativeMethods.GdipSetLineColors((NativeHandle)nativeBrush, startColor.ToArgb(), endColor.ToArgb()));
     }
     private NativeStatus SetWrapMode(NativeFlags wrapMode) {
-        return wc(NativeMethods.ajf((NativeHandle)vx, wrapMode));
+        return SetStatus(NativeMethods.GdipSetLineWrapMode((NativeHandle)nativeBrush, wrapMode));
     }
 }

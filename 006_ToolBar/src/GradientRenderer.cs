@@ -78,7 +78,7 @@ internal sealed partial class GradientRenderer {
     /// Always returns true; the result of the chosen path is ignored.
     /// </summary>
     public static bool FillGradient(Graphics graphics, Rectangle bounds, Color startColor, Color endColor, GradientOrientation orientation) {
-        if (useManagedFallback || GdiPlusHost.ek || EvreRex.ToolBar.ToolBar.UseManagedGradient) {
+        if (useManagedFallback || GdiPlusHost.gdiplusMissing || EvreRex.ToolBar.ToolBar.UseManagedGradient) {
             FillGradientManaged(graphics, bounds, startColor, endColor, orientation);
         } else {
             FillGradientNative(graphics, bounds, startColor, endColor, orientation);

@@ -4,7 +4,7 @@ using EvreRex.ToolBar;
 
 /// <summary>
 /// Draws shapes through GDI+ when possible and falls back to System.Drawing when forceManaged or
-/// GdiPlusHost.ek is set. The GDI+ token is static and shared by all instances.
+/// GdiPlusHost.gdiplusMissing is set. The GDI+ token is static and shared by all instances.
 /// </summary>
 internal sealed class ShapeRenderer : IDisposable {
     private static GdiPlusStartupOutput startupOutput;
@@ -18,7 +18,7 @@ internal sealed class ShapeRenderer : IDisposable {
         }
         // The token is static, so only the first instance starts GDI+; later instances reuse it.
         if (gdiPlusToken == IntPtr.Zero) {
-            GdiPlusHost.en(out gdiPlusToken, new GdiplusStartupInput(), out startupOutput);
+            GdiPlusHost.TryStartGdiplus(out gdiPlusToken, new GdiplusStartupInput(), out startupOutput);
         }
     }
     internal static bool forceManaged = false;
@@ -32,7 +32,7 @@ internal sealed class ShapeRenderer : IDisposable {
             return;
         }
         if (gdiPlusToken != IntPtr.Zero) {
-            GdiPlusHost.eo(gdiPlusToken);
+            GdiPlusHost.TryShutdownGdiplus(gdiPlusToken);
             gdiPlusToken = IntPtr.Zero;
         }
     }
@@ -41,14 +41,14 @@ internal sealed class ShapeRenderer : IDisposable {
         GC.SuppressFinalize((object)this);
     }
     public void DrawCircle(Graphics graphics, Color color, Rectangle bounds, float width) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             DrawCircleManaged(graphics, color, bounds, width);
             return;
         }
         DrawCircleNative(graphics, color, bounds, width);
     }
     public void DrawEllipseOutline(Graphics graphics, Color color, Rectangle bounds, float width) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             using (Pen pen = new Pen(color, width)) {
                 graphics.DrawEllipse(pen, bounds);
             }
@@ -57,7 +57,7 @@ internal sealed class ShapeRenderer : IDisposable {
         }
     }
     public void DrawLine(Graphics graphics, Color color, float x1, float y1, float x2, float y2, float width) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             using (Pen pen = new Pen(color, width)) {
                 // The managed path truncates float coordinates to int, so 2.9 becomes 2. The
                 // native path truncates the same way.
@@ -68,14 +68,14 @@ internal sealed class ShapeRenderer : IDisposable {
         }
     }
     public void DrawPolyline(Graphics graphics, Point[] points, Color color, float width) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             DrawPolylineManaged(graphics, points, color, width);
             return;
         }
         DrawPolylineNative(graphics, points, color, width);
     }
     public void DrawRoundedRectangle(Graphics graphics, Rectangle bounds, float radius, Color color, float width) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             DrawRoundedRectangleManaged(graphics, bounds, radius, color, width);
             return;
         }
@@ -86,14 +86,14 @@ internal sealed class ShapeRenderer : IDisposable {
     /// square on the shorter side.
     /// </summary>
     public void FillGradientRectangleInk(Graphics graphics, Rectangle bounds, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             InkRenderer.DrawInkBorder(graphics, bounds, RendererInk(fill), borderColor, borderWidth, (FrameStyle)direction);
             return;
         }
         FillGradientCircleNative(graphics, bounds, fill, borderColor, borderWidth, direction);
     }
     public void FillEllipse(Graphics graphics, Color color, Rectangle bounds) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             using (SolidBrush brush = new SolidBrush(color)) {
                 graphics.FillEllipse(brush, bounds);
             }
@@ -102,7 +102,7 @@ internal sealed class ShapeRenderer : IDisposable {
         }
     }
     public void FillPolygon(Graphics graphics, Color color, Point[] points) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             using (SolidBrush brush = new SolidBrush(color)) {
                 graphics.FillPolygon(brush, points);
             }
@@ -122,21 +122,21 @@ internal sealed class ShapeRenderer : IDisposable {
         }
     }
     public void FillGradientCapsule(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             FillGradientCapsuleManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
             return;
         }
         FillGradientCapsuleNative(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
     }
     public void FillGradientRoundedBox(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             FillGradientRoundedBoxManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
             return;
         }
         FillGradientRoundedBoxNative(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
     }
     public void FillGradientRounded(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             FillGradientRoundedManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
             return;
         }
@@ -146,7 +146,7 @@ internal sealed class ShapeRenderer : IDisposable {
         FillGradientRounded(graphics, bounds, radius, fill, borderColor, 1f, GradientFillDirection.TopToBottom);
     }
     public void FillGradientRoundedLarge(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             FillGradientRoundedLargeManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
             return;
         }
@@ -156,18 +156,18 @@ internal sealed class ShapeRenderer : IDisposable {
         FillGradientRoundedLarge(graphics, bounds, radius, fill, borderColor, 1f, GradientFillDirection.TopToBottom);
     }
     public void FillGradientRectangle(Graphics graphics, Rectangle bounds, float radius, InkColor fill, Color borderColor, float borderWidth, GradientFillDirection direction) {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             FillGradientRectangleManaged(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
             return;
         }
         FillGradientRectangleNative(graphics, bounds, radius, fill, borderColor, borderWidth, direction);
     }
     /// <summary>
-    /// This is ignored while GdiPlusHost.ek is set, so the stored mode keeps its previous value.
+    /// This is ignored while GdiPlusHost.gdiplusMissing is set, so the stored mode keeps its previous value.
     /// The mode only affects native paths that apply the field.
     /// </summary>
     public void SetSmoothingMode(SmoothingMode mode) {
-        if (GdiPlusHost.ek) {
+        if (GdiPlusHost.gdiplusMissing) {
             return;
         }
         smoothingMode = mode;
@@ -395,11 +395,11 @@ internal sealed class ShapeRenderer : IDisposable {
     /// shared token.
     /// </summary>
     private void EnsureGdiPlus() {
-        if (forceManaged || GdiPlusHost.ek) {
+        if (forceManaged || GdiPlusHost.gdiplusMissing) {
             return;
         }
         if (gdiPlusToken == IntPtr.Zero) {
-            GdiPlusHost.en(out gdiPlusToken, new GdiplusStartupInput(), out startupOutput);
+            GdiPlusHost.TryStartGdiplus(out gdiPlusToken, new GdiplusStartupInput(), out startupOutput);
         }
     }
     /// <summary>
@@ -522,7 +522,7 @@ internal sealed class ShapeRenderer : IDisposable {
     /// </summary>
     protected void ReleaseResources(bool disposing) {
         if (!disposed && !forceManaged && gdiPlusToken != IntPtr.Zero) {
-            GdiPlusHost.eo(gdiPlusToken);
+            GdiPlusHost.TryShutdownGdiplus(gdiPlusToken);
             gdiPlusToken = IntPtr.Zero;
         }
         disposed = true;
