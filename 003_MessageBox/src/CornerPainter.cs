@@ -21,7 +21,7 @@ internal static partial class CornerPainter
         List<Point> points;
         if ((borderMode & CornerPainter.CornerFlags.DrawLeftTopRadius) == CornerPainter.CornerFlags.DrawLeftTopRadius)
         {
-            points = CornerPainter.GetRoundAnglePoint1(new Point(r.X, r.Y), offset);
+            points = CornerPainter.GetTopLeftArcPoints(new Point(r.X, r.Y), offset);
             allPoints.AddRange(points);
         }
         else
@@ -30,7 +30,7 @@ internal static partial class CornerPainter
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawRightTopRadius) == CornerPainter.CornerFlags.DrawRightTopRadius)
         {
-            points = CornerPainter.GetRoundAnglePoint(new Point(r.X + r.Width - offset, r.Y), offset);
+            points = CornerPainter.GetTopRightArcPoints(new Point(r.X + r.Width - offset, r.Y), offset);
             allPoints.AddRange(points);
         }
         else
@@ -39,7 +39,7 @@ internal static partial class CornerPainter
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawRightBottomRadius) == CornerPainter.CornerFlags.DrawRightBottomRadius)
         {
-            points = CornerPainter.GetRoundAnglePoint2(new Point(r.X + r.Width - offset, r.Y + r.Height - offset), offset);
+            points = CornerPainter.GetBottomRightArcPoints(new Point(r.X + r.Width - offset, r.Y + r.Height - offset), offset);
             allPoints.AddRange(points);
         }
         else
@@ -48,7 +48,7 @@ internal static partial class CornerPainter
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawLeftBottomRadius) == CornerPainter.CornerFlags.DrawLeftBottomRadius)
         {
-            points = CornerPainter.GetRoundAnglePoint3(new Point(r.X, r.Y + r.Height - offset), offset);
+            points = CornerPainter.GetBottomLeftArcPoints(new Point(r.X, r.Y + r.Height - offset), offset);
             allPoints.AddRange(points);
         }
         else
@@ -111,11 +111,11 @@ internal static partial class CornerPainter
         // give two bands. With neither pair set, nothing is filled and only outlines are drawn.
         if (!Color.Empty.Equals(borderCol.GetForeColor()) && !Color.Empty.Equals(borderCol.GetAltForeColor()))
         {
-            DrawLinearGradientBorder2(bitmapGraphics, r, borderCol, lineDirect);
+            DrawFourBandTexture(bitmapGraphics, r, borderCol, lineDirect);
         }
         else if (!Color.Empty.Equals(borderCol.GetBackColor()) && !Color.Empty.Equals(borderCol.GetAltBackColor()))
         {
-            DrawLinearGradientBorder1(bitmapGraphics, r, borderCol, lineDirect);
+            DrawTwoBandTexture(bitmapGraphics, r, borderCol, lineDirect);
         }
         else
         {
@@ -201,19 +201,19 @@ internal static partial class CornerPainter
         // top of it.
         if ((borderMode & CornerPainter.CornerFlags.DrawLeftTopRadius) == CornerPainter.CornerFlags.DrawLeftTopRadius)
         {
-            CornerPainter.DrawShape1(g, new Rectangle(r.X, r.Y, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawBorder);
+            CornerPainter.DrawTopLeftCorner(g, new Rectangle(r.X, r.Y, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawBorder);
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawRightTopRadius) == CornerPainter.CornerFlags.DrawRightTopRadius)
         {
-            CornerPainter.DrawShape2(g, new Rectangle(r.X + r.Width - drawWidth, r.Y, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawBorder);
+            CornerPainter.DrawTopRightCorner(g, new Rectangle(r.X + r.Width - drawWidth, r.Y, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawBorder);
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawRightBottomRadius) == CornerPainter.CornerFlags.DrawRightBottomRadius)
         {
-            CornerPainter.DrawShape3(g, new Rectangle(r.X + r.Width - drawWidth, r.Y + r.Height - drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawBorder);
+            CornerPainter.DrawBottomRightCorner(g, new Rectangle(r.X + r.Width - drawWidth, r.Y + r.Height - drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawBorder);
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawLeftBottomRadius) == CornerPainter.CornerFlags.DrawLeftBottomRadius)
         {
-            CornerPainter.DrawShape4(g, new Rectangle(r.X, r.Y + r.Height - drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawBorder);
+            CornerPainter.DrawBottomLeftCorner(g, new Rectangle(r.X, r.Y + r.Height - drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawBorder);
         }
         if (!Color.Transparent.Equals(outerColor))
         {
@@ -291,7 +291,7 @@ internal static partial class CornerPainter
                         allPoints.Add(new Point(r.X, r.Y));
                     }
                     // Only the straight edges are drawn here. The arcs were already stroked by
-                    // DrawShape1 to DrawShape4.
+                    // DrawTopLeftCorner to DrawBottomLeftCorner.
                     for (int i = 0; i < allPoints.Count / 2; i++)
                     {
                         Point sp = allPoints[i * 2];
@@ -326,11 +326,11 @@ internal static partial class CornerPainter
         bool isDrawBorder = false;
         if (!Color.Empty.Equals(borderCol.GetForeColor()) && !Color.Empty.Equals(borderCol.GetAltForeColor()))
         {
-            DrawLinearGradientBorder2(bitmapGraphics, r, borderCol, lineDirect);
+            DrawFourBandTexture(bitmapGraphics, r, borderCol, lineDirect);
         }
         else if (!Color.Empty.Equals(borderCol.GetBackColor()) && !Color.Empty.Equals(borderCol.GetAltBackColor()))
         {
-            DrawLinearGradientBorder1(bitmapGraphics, r, borderCol, lineDirect);
+            DrawTwoBandTexture(bitmapGraphics, r, borderCol, lineDirect);
         }
         else
         {
@@ -340,7 +340,7 @@ internal static partial class CornerPainter
         List<Point> allPoints = new List<Point>();
         if ((borderMode & CornerPainter.CornerFlags.DrawLeftTopRadius) == CornerPainter.CornerFlags.DrawLeftTopRadius)
         {
-            List<Point> points = CornerPainter.GetRoundAnglePoint1(new Point(r.X, r.Y), offset);
+            List<Point> points = CornerPainter.GetTopLeftArcPoints(new Point(r.X, r.Y), offset);
             allPoints.AddRange(points);
         }
         else
@@ -349,7 +349,7 @@ internal static partial class CornerPainter
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawRightTopRadius) == CornerPainter.CornerFlags.DrawRightTopRadius)
         {
-            List<Point> points = CornerPainter.GetRoundAnglePoint(new Point(r.X + r.Width - offset, r.Y), offset);
+            List<Point> points = CornerPainter.GetTopRightArcPoints(new Point(r.X + r.Width - offset, r.Y), offset);
             allPoints.AddRange(points);
         }
         else
@@ -358,7 +358,7 @@ internal static partial class CornerPainter
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawRightBottomRadius) == CornerPainter.CornerFlags.DrawRightBottomRadius)
         {
-            List<Point> points = CornerPainter.GetRoundAnglePoint2(new Point(r.X + r.Width - offset, r.Y + r.Height - offset), offset);
+            List<Point> points = CornerPainter.GetBottomRightArcPoints(new Point(r.X + r.Width - offset, r.Y + r.Height - offset), offset);
             allPoints.AddRange(points);
         }
         else
@@ -367,7 +367,7 @@ internal static partial class CornerPainter
         }
         if ((borderMode & CornerPainter.CornerFlags.DrawLeftBottomRadius) == CornerPainter.CornerFlags.DrawLeftBottomRadius)
         {
-            List<Point> points = CornerPainter.GetRoundAnglePoint3(new Point(r.X, r.Y + r.Height - offset), offset);
+            List<Point> points = CornerPainter.GetBottomLeftArcPoints(new Point(r.X, r.Y + r.Height - offset), offset);
             allPoints.AddRange(points);
         }
         else
@@ -404,7 +404,7 @@ internal static partial class CornerPainter
     /// r.X mod r.Width), so the pattern stays in phase with the rectangle's screen position. The
     /// second copy covers the rest of the texture.
     /// </summary>
-    private static void DrawLinearGradientBorder1(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
+    private static void DrawTwoBandTexture(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
     {
         Rectangle rectangle;
         if (lineDirect == StripeOrientation.Horizontal)
@@ -431,15 +431,15 @@ internal static partial class CornerPainter
         StripeRenderer.DrawLinearGradient(g, rectangle, borderCol.GetBackColor(), borderCol.GetAltBackColor(), lineDirect);
     }
 
-    private static void DrawLinearGradientBorder2(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
+    private static void DrawFourBandTexture(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
     {
         if (lineDirect == StripeOrientation.Horizontal)
         {
-            CornerPainter.DrawLinearGradientBorder4(g, r, borderCol, lineDirect);
+            CornerPainter.DrawHorizontalFourBandTexture(g, r, borderCol, lineDirect);
         }
         else
         {
-            CornerPainter.DrawLinearGradientBorder3(g, r, borderCol, lineDirect);
+            CornerPainter.DrawVerticalFourBandTexture(g, r, borderCol, lineDirect);
         }
     }
 
@@ -448,7 +448,7 @@ internal static partial class CornerPainter
     /// the rest, repeated once more to cover the phase shift. With an odd width the second band of
     /// each pair is one pixel wider.
     /// </summary>
-    private static void DrawLinearGradientBorder3(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
+    private static void DrawVerticalFourBandTexture(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
     {
         int num1 = r.X % r.Width;
         // For example, width 11 gives bands of 5 and 6.
@@ -468,10 +468,10 @@ internal static partial class CornerPainter
     }
 
     /// <summary>
-    /// Horizontal counterpart of DrawLinearGradientBorder3. The split is along the height, for
+    /// Horizontal counterpart of DrawVerticalFourBandTexture. The split is along the height, for
     /// example height 11 gives bands of 5 then 6, and the start shifts by r.Y mod r.Height.
     /// </summary>
-    private static void DrawLinearGradientBorder4(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
+    private static void DrawHorizontalFourBandTexture(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
     {
         int num1 = r.Y % r.Height;
         int height = r.Height / 2;
@@ -494,7 +494,7 @@ internal static partial class CornerPainter
     /// ratio, so ratio + 1 points, with y rounded from sqrt(ratio² - x²). This one runs left to
     /// right for the top-right corner.
     /// </summary>
-    private static List<Point> GetRoundAnglePoint(Point startP, int ratio)
+    private static List<Point> GetTopRightArcPoints(Point startP, int ratio)
     {
         List<Point> points = new List<Point>();
         Point p = new Point();
@@ -512,7 +512,7 @@ internal static partial class CornerPainter
     /// Mirrored about x for the top-left corner: y rises from the box bottom at x = 0 to the top at
     /// x = ratio.
     /// </summary>
-    private static List<Point> GetRoundAnglePoint1(Point startP, int ratio)
+    private static List<Point> GetTopLeftArcPoints(Point startP, int ratio)
     {
         List<Point> points = new List<Point>();
         Point p = new Point();
@@ -531,7 +531,7 @@ internal static partial class CornerPainter
     /// The x steps go from ratio down to 0 for the bottom-right corner, so the outline keeps going
     /// clockwise.
     /// </summary>
-    private static List<Point> GetRoundAnglePoint2(Point startP, int ratio)
+    private static List<Point> GetBottomRightArcPoints(Point startP, int ratio)
     {
         List<Point> points = new List<Point>();
         Point p = new Point();
@@ -548,7 +548,7 @@ internal static partial class CornerPainter
     /// <summary>
     /// Bottom-left corner, still traversed clockwise from right to left.
     /// </summary>
-    private static List<Point> GetRoundAnglePoint3(Point startP, int ratio)
+    private static List<Point> GetBottomLeftArcPoints(Point startP, int ratio)
     {
         List<Point> points = new List<Point>();
         Point p = new Point();
@@ -576,11 +576,11 @@ internal static partial class CornerPainter
         bool isDrawLinearGradientBorder = false;
         if (!Color.Empty.Equals(borderCol.GetForeColor()) && !Color.Empty.Equals(borderCol.GetAltForeColor()))
         {
-            CornerPainter.DrawLinearGradientBorder2(bitmapGraphics, r, borderCol, lineDirect);
+            CornerPainter.DrawFourBandTexture(bitmapGraphics, r, borderCol, lineDirect);
         }
         else if (!Color.Empty.Equals(borderCol.GetBackColor()) && !Color.Empty.Equals(borderCol.GetAltBackColor()))
         {
-            CornerPainter.DrawLinearGradientBorder1(bitmapGraphics, r, borderCol, lineDirect);
+            CornerPainter.DrawTwoBandTexture(bitmapGraphics, r, borderCol, lineDirect);
         }
         else
         {
@@ -596,10 +596,10 @@ internal static partial class CornerPainter
         {
             drawWidth = r.Width / 2;
         }
-        CornerPainter.DrawShape1(g, new Rectangle(r.X, r.Y, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
-        CornerPainter.DrawShape2(g, new Rectangle(r.X + drawWidth, r.Y, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
-        CornerPainter.DrawShape3(g, new Rectangle(r.X + drawWidth, r.Y + drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
-        CornerPainter.DrawShape4(g, new Rectangle(r.X, r.Y + drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
+        CornerPainter.DrawTopLeftCorner(g, new Rectangle(r.X, r.Y, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
+        CornerPainter.DrawTopRightCorner(g, new Rectangle(r.X + drawWidth, r.Y, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
+        CornerPainter.DrawBottomRightCorner(g, new Rectangle(r.X + drawWidth, r.Y + drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
+        CornerPainter.DrawBottomLeftCorner(g, new Rectangle(r.X, r.Y + drawWidth, drawWidth, drawWidth), textbrush, outerColor, thick, isDrawLinearGradientBorder);
         textbrush.Dispose();
         textbrush = null;
         bitmapGraphics.Dispose();
@@ -611,7 +611,7 @@ internal static partial class CornerPainter
     /// fill wedge. That corner point is removed before stroking so only the arc is outlined. ratio
     /// is the smaller side of r.
     /// </summary>
-    private static void DrawShape1(Graphics g, Rectangle r, TextureBrush brush, Color outerColor, float thick, bool isDrawBorder)
+    private static void DrawTopLeftCorner(Graphics g, Rectangle r, TextureBrush brush, Color outerColor, float thick, bool isDrawBorder)
     {
         List<Point> allPoints = new List<Point>();
         int ratio;
@@ -657,7 +657,7 @@ internal static partial class CornerPainter
         }
     }
 
-    private static void DrawShape2(Graphics g, Rectangle r, TextureBrush brush, Color outerColor, float thick, bool isDrawBorder)
+    private static void DrawTopRightCorner(Graphics g, Rectangle r, TextureBrush brush, Color outerColor, float thick, bool isDrawBorder)
     {
         List<Point> allPoints = new List<Point>();
         int ratio;
@@ -710,7 +710,7 @@ internal static partial class CornerPainter
     /// <summary>
     /// Bottom-right quarter disc. The apex is the box's top-left corner, at r.X, r.Y.
     /// </summary>
-    private static void DrawShape3(Graphics g, Rectangle r, TextureBrush brush, Color outerColor, float thick, bool isDrawBorder)
+    private static void DrawBottomRightCorner(Graphics g, Rectangle r, TextureBrush brush, Color outerColor, float thick, bool isDrawBorder)
     {
         List<Point> allPoints = new List<Point>();
         int ratio;
@@ -758,7 +758,7 @@ internal static partial class CornerPainter
     /// <summary>
     /// Bottom-left quarter disc. The apex is the box's top-right corner.
     /// </summary>
-    private static void DrawShape4(Graphics g, Rectangle r, TextureBrush brush, Color outerColor, float thick, bool isDrawBorder)
+    private static void DrawBottomLeftCorner(Graphics g, Rectangle r, TextureBrush brush, Color outerColor, float thick, bool isDrawBorder)
     {
         List<Point> allPoints = new List<Point>();
         int ratio;
