@@ -463,7 +463,7 @@ internal sealed class ComboBoxHost : UserControl
         return !OverScrollingEnabled();
     }
 
-    public ComboRowCollection RowStyles2()
+    public ComboRowCollection RowStyles()
     {
         return rowStyles;
     }

@@ -25,10 +25,10 @@ internal class GdiBrush : System.IDisposable {
         return clone;
     }
     public void Dispose() {
-        Dispose2(true);
+        Dispose(true);
         System.GC.SuppressFinalize(this);
     }
-    protected virtual void Dispose2(bool disposing) {
+    protected virtual void Dispose(bool disposing) {
         // Zeroing the handle after deletion makes repeated Dispose calls do nothing.
         if ((System.IntPtr)nativeBrush != System.IntPtr.Zero) {
             GdiPlusNative.GdipDeleteBrush(nativeBrush);
@@ -36,7 +36,7 @@ internal class GdiBrush : System.IDisposable {
         }
     }
     private void ReleaseBrush() {
-        Dispose2(true);
+        Dispose(true);
     }
     /// <summary>
     /// Returns the stored status and resets it to Ok.

@@ -17,11 +17,11 @@ internal sealed class ImageResources {
     internal static void SetResourceCulture(System.Globalization.CultureInfo value) {
         resourceCulture = value;
     }
-    internal static System.Drawing.Bitmap GetBitmapResource1() {
+    internal static System.Drawing.Bitmap GetSmallBitmap() {
         object resource = GetObject(StringTable.GetString(1078647756));
         return (System.Drawing.Bitmap)resource;
     }
-    internal static System.Drawing.Bitmap GetBitmapResource2() {
+    internal static System.Drawing.Bitmap GetLargeBitmap() {
         object resource = GetObject(StringTable.GetString(1078647612));
         return (System.Drawing.Bitmap)resource;
     }

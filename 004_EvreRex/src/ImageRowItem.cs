@@ -101,9 +101,9 @@ internal sealed class ImageRowItem : RowItemBase
         Bitmap CurrentImage;
 
 		if ((rec.Width < 32))
-			CurrentImage = ImageResources.GetBitmapResource1();
+			CurrentImage = ImageResources.GetSmallBitmap();
 		else
-			CurrentImage = ImageResources.GetBitmapResource2();
+			CurrentImage = ImageResources.GetLargeBitmap();
 
 		int iWidth;
 		int iHeight;

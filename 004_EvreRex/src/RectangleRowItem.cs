@@ -189,7 +189,7 @@ internal sealed class RectangleRowItem : RowItemBase
         rect.Y += nPaintTop;
 
         if (this.isLGrad)
-            this.DrawRoundRect1(g, rect, this.inkColor, this.borderColor, this.roundRadius);
+            this.DrawGradientRoundRect(g, rect, this.inkColor, this.borderColor, this.roundRadius);
         else
         {
             // A zero radius takes the plain path; a transparent fill or border color skips that
@@ -224,7 +224,7 @@ internal sealed class RectangleRowItem : RowItemBase
 
                 using (Pen pen = new Pen(this.borderColor))
                 {
-                    DrawRoundRect0(g, pen, bkColor, rect, new Size(nEllipseL, nEllipseL));
+                    DrawSolidRoundRect(g, pen, bkColor, rect, new Size(nEllipseL, nEllipseL));
                 }
             }
         }
@@ -238,7 +238,7 @@ internal sealed class RectangleRowItem : RowItemBase
     /// <param name="rectBounds">rectangle bounds</param>
     /// <param name="szEllipse">the ellipse size</param>
     /// </summary>
-    private static void DrawRoundRect0(Graphics g, Pen pen, Color color, Rectangle rectBounds, Size szEllipse)
+    private static void DrawSolidRoundRect(Graphics g, Pen pen, Color color, Rectangle rectBounds, Size szEllipse)
     {
         // Octagon that fills the interior between the four corner ellipses; its edges sit one
         // pixel inside the top and left borders so the fill does not paint over those lines.
@@ -321,7 +321,7 @@ internal sealed class RectangleRowItem : RowItemBase
     /// <param name="borderColor">the border pen color</param>
     /// <param name="radius">the radius</param>
     /// </summary>
-    private void DrawRoundRect1(Graphics graphics, Rectangle rect, InkColor inkColor, Color borderColor, float radius)
+    private void DrawGradientRoundRect(Graphics graphics, Rectangle rect, InkColor inkColor, Color borderColor, float radius)
     {
         // The bitmap is built once at the first rect's size and reused; a later change of row size
         // only stretches it in DrawImage until a setter clears it.

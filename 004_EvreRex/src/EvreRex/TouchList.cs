@@ -27,8 +27,8 @@ namespace EvreRex
 			// Rows use the first style, the selected row the second.
 			LayoutCell.DefaultWidth = 0;
 			LayoutCell.DefaultHeight = 1;
-			host.RowStyles2().Clear();
-			rowStyles = new RowStyleCollection(host.RowStyles2());
+			host.RowStyles().Clear();
+			rowStyles = new RowStyleCollection(host.RowStyles());
 			host.ExternalHandler = this;
 			host.Dock = DockStyle.Fill;
 			host.AddSelectionChanged(OnHostSelectionChanged);

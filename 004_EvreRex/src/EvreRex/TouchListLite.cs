@@ -68,9 +68,9 @@ namespace EvreRex
 			row.GetLayout().AddItem(text2);
 			row.GetLayout().AddItem(rightImage);
 			// The same style draws the normal rows and the selected row.
-			host.RowStyles2().Clear();
-			host.RowStyles2().AddRow(row);
-			host.RowStyles2().AddRow(row);
+			host.RowStyles().Clear();
+			host.RowStyles().AddRow(row);
+			host.RowStyles().AddRow(row);
 			host.ExternalHandler = this;
 			host.Dock = DockStyle.Fill;
 			Controls.Add(host);

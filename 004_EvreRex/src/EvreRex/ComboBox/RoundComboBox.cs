@@ -794,8 +794,8 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 		dropDownList.AddRefreshed(new System.EventHandler(OnListRefreshed));
 		dropDownList.AllRowsCount(0);
 
-		normalRows = dropDownList.RowStyles2().GetRow(0);
-		selectedRows = dropDownList.RowStyles2().GetRow(1);
+		normalRows = dropDownList.RowStyles().GetRow(0);
+		selectedRows = dropDownList.RowStyles().GetRow(1);
 	}
 
 	private void OnListRefreshed(object sender, System.EventArgs e)
@@ -1545,8 +1545,8 @@ public class RoundComboBox : System.Windows.Forms.UserControl
 
 		// The row styles edited on this control are copied back into the list every time it opens,
 		// so changes made while the list was closed take effect.
-		dropDownList.RowStyles2().SetRow(0, normalRows);
-		dropDownList.RowStyles2().SetRow(1, selectedRows);
+		dropDownList.RowStyles().SetRow(0, normalRows);
+		dropDownList.RowStyles().SetRow(1, selectedRows);
 
 		if ((dropDownList.Parent == null))
 		{

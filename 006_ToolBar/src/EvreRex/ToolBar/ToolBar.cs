@@ -422,7 +422,7 @@ namespace EvreRex.ToolBar
             // background.
             if (Opacity == 100)
             {
-                Draw2(gxOff);
+                DrawGradientBackground(gxOff);
             }
             else if (Opacity == 0)
             {
@@ -443,7 +443,7 @@ namespace EvreRex.ToolBar
                     // The base background is drawn into the bitmap too, so the blended image
                     // carries the same base under the gradient.
                     base.DrawBackground(gr);
-                    Draw2(gr);
+                    DrawGradientBackground(gr);
                 }
                 finally
                 {
@@ -645,7 +645,7 @@ namespace EvreRex.ToolBar
             return ToolsPerPage - 1;
         }
 
-        private void Draw2(Graphics e)
+        private void DrawGradientBackground(Graphics e)
         {
             if (!UseGradientBackground)
             {
