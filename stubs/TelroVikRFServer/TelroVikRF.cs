@@ -1,6 +1,6 @@
 // Stand-in for the TelroVik RF web service (the real service can't be had): the web methods that the
 // program calls, with the signatures, parameter names and ByRef (ref) parameters of the proxy in
-// 009_BusinessObjects/src/TelroVikRFServer. Every answer is computed from the Store and the request.
+// BusinessObjects/TelroVikRFServer. Every answer is computed from the Store and the request.
 using System;
 using System.Collections.Generic;
 using System.Data;

@@ -1,5 +1,5 @@
 /// <summary>
-/// Stand-in for the hidden string table that TImageCollection (moved here from 006) and 006's
+/// Stand-in for the hidden string table that TImageCollection and EvreRex.ToolBar's
 /// ToolBar read. The table is not in the repository and is not written: this decodes nothing
 /// and returns the id as hexadecimal text, as StringLookup does for a string it cannot decode.
 /// </summary>

@@ -11,7 +11,7 @@ namespace EvreRex.TransparentControls
 	{
 		/// <summary>
 		/// Fills a (rounded) rectangle top to bottom with the four colours at 0, 49, 50 and 100 %,
-		/// as 004 builds its colour stops: an empty Color2 or Color3 adds no stop, so with both
+		/// as EvreRex.ComboBox builds its colour stops: an empty Color2 or Color3 adds no stop, so with both
 		/// empty the fill runs from Color1 to Color4. Every colour is scaled by opacity (0..255).
 		/// </summary>
 		internal static void FillGradient(Graphics g, Rectangle rect, InkColor ink, byte opacity, int radius)

@@ -6,7 +6,7 @@ using InkColor = EvreRex.ComboBox.InkColor;
 /// <summary>
 /// Managed System.Drawing counterpart of DeviceGraphics, used when native GDI+ drawing is off:
 /// rounded frames filled with the four InkColor stops (0, 49, 50, 100; an empty Color2 or Color3 is
-/// left out) and their outlines. 006_ToolBar draws with it too.
+/// left out) and their outlines. EvreRex.ToolBar draws with it too.
 /// </summary>
 internal static class InkRenderer
 {

@@ -4,7 +4,7 @@ using System.Drawing;
 /// <summary>
 /// A native GDI+ graphics object over a device context (Graphics.GetHdc): rounded frames, colour-stop
 /// gradients, lines, polygons and ellipses drawn through the flat API. Dispose it before the device
-/// context is released. 006_ToolBar draws with it too (its NativeGraphics).
+/// context is released. EvreRex.ToolBar draws with it too (its NativeGraphics).
 /// </summary>
 internal sealed class DeviceGraphics : IDisposable
 {

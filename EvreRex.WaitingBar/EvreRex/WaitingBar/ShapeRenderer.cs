@@ -76,8 +76,8 @@ namespace EvreRex.WaitingBar
         }
 
         /// <summary>
-        /// The outline of rect with corners of radius (a plain rectangle when there is none); 001's
-        /// transparent controls and 005's box draw their frames with it too.
+        /// The outline of rect with corners of radius (a plain rectangle when there is none); EvreRex.iMenu's
+        /// transparent controls and EvreRex.RoundTextBox's box draw their frames with it too.
         /// </summary>
         internal static GraphicsPath RoundedPath(Rectangle rect, float radius)
         {

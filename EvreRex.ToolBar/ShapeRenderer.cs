@@ -192,7 +192,7 @@ internal sealed class ShapeRenderer : IDisposable {
         return gradient;
     }
     /// <summary>
-    /// InkRenderer is 004's and takes 004's InkColor: the same four colours.
+    /// InkRenderer is EvreRex.ComboBox's and takes its InkColor: the same four colours.
     /// </summary>
     private static EvreRex.ComboBox.InkColor RendererInk(InkColor fill) {
         EvreRex.ComboBox.InkColor ink = new EvreRex.ComboBox.InkColor();
