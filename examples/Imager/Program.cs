@@ -1,4 +1,4 @@
-// Example of 011 Intermec.DataCollection's imaging jobs against the imager device stand-in
+// Example of Intermec.DataCollection's imaging jobs against the imager device stand-in
 // (stubs/ITCImager): probe the imager, capture a signature in scenario 1 and a document, and print
 // the file names that the events report. The stand-in's ITCSTUB_Trigger stands for the scan trigger;
 // its files land under ITCIMAGER_ROOT (default: the current folder).

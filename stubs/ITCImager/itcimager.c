@@ -1,8 +1,8 @@
 /*
- * Stand-in for the Intermec imager device library ITCImager.DLL behind 011_IntermecDataCollection:
- * a plain device stand-in for Linux/Mono, built by 011's project with gcc as libITCImager.so and
+ * Stand-in for the Intermec imager device library ITCImager.DLL behind Intermec.DataCollection:
+ * a plain device stand-in for Linux/Mono, built by Intermec.DataCollection's project with gcc as libITCImager.so and
  * mapped as ITCImager.DLL by a dllmap (Intermec.DataCollection.dll.config). It exports the entry
- * points 011 calls. It keeps the settings in memory by group/field (ISCP-style: [GID][FID][value],
+ * points Intermec.DataCollection calls. It keeps the settings in memory by group/field (ISCP-style: [GID][FID][value],
  * FID 0x40-0x7F one byte, 0x80-0xBF two bytes big-endian, 0xC0+ a 16-bit length and data), the
  * document capture (PDC) attributes as text, and two blocking queues: document capture events and
  * signature capture messages. There is no imager, so captures come from ITCSTUB_Trigger (and
@@ -20,7 +20,7 @@
 #define BOOL int
 #define E_TOO_BIG ((int)0xC104001B)
 #define E_FAIL ((int)0x80004005)
-#define MSG_SIGCAP_COMPLETE 1 /* MessageType.SPIQ_SIGCAP_COMPLETE in 011 */
+#define MSG_SIGCAP_COMPLETE 1 /* MessageType.SPIQ_SIGCAP_COMPLETE in Intermec.DataCollection */
 #define EVT_SNAPSHOT 3
 #define EVT_DOCUMENT 5
 
@@ -60,7 +60,7 @@ static void put_number(unsigned char gid, unsigned char fid, int value)
     if (fid >= 0x80) put(gid, fid, v, 2); else put(gid, fid, v + 1, 1);
 }
 
-/* The factory defaults that 011 documents (scenario.cs table comments; light goal 33). */
+/* The factory defaults that Intermec.DataCollection documents (scenario.cs table comments; light goal 33). */
 static void defaults(void)
 {
     static const unsigned char one[][2] = { {0x48, 2}, {0x54, 3}, {0x5C, 100}, {0x68, 1}, {0x70, 1} };

@@ -1,5 +1,5 @@
-// Tests of 011 Intermec.DataCollection's imaging jobs, run under Xvfb against the imager device
-// stand-in (stubs/ITCImager, built with 011 as libITCImager.so). Captures are triggered through the
+// Tests of Intermec.DataCollection's imaging jobs, run under Xvfb against the imager device
+// stand-in (stubs/ITCImager, built with Intermec.DataCollection as libITCImager.so). Captures are triggered through the
 // stand-in's ITCSTUB_Trigger; its files land under ITCIMAGER_ROOT.
 using System;
 using System.IO;

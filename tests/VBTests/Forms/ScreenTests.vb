@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports BusinessObjects
 
-''' <summary>The screens of 008 as the menu opens them.</summary>
+''' <summary>The program's screens as the menu opens them.</summary>
 Public Class ScreenTests
     Implements IClassFixture(Of RFServerFixture)
 
