@@ -555,22 +555,22 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private void ScrollUp(int scrollValue)
 	{
-		int num = this.GetTopIndex();
-		int num2 = 0;
+		int rowIndex = this.GetTopIndex();
+		int heightSum = 0;
 		// This is the visible part of the current top row, measured from its top edge.
-		int num3 = this.GetRowHeight(this.GetTopIndex()) - this.topRowOffset;
-		while (num < this.GetItemCount())
+		int topRowVisible = this.GetRowHeight(this.GetTopIndex()) - this.topRowOffset;
+		while (rowIndex < this.GetItemCount())
 		{
-			int num4 = this.GetRowHeight(num);
-			num2 += num4;
-			if (num3 + scrollValue < num2)
+			int rowHeight = this.GetRowHeight(rowIndex);
+			heightSum += rowHeight;
+			if (topRowVisible + scrollValue < heightSum)
 			{
-				this.topRowOffset = num2 - scrollValue - num3;
-				this.SetTopIndex(num);
+				this.topRowOffset = heightSum - scrollValue - topRowVisible;
+				this.SetTopIndex(rowIndex);
 				return;
 			}
-			num--;
-			if (num < 0)
+			rowIndex--;
+			if (rowIndex < 0)
 			{
 				break;
 			}
@@ -617,29 +617,29 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 				return;
 			}
 		}
-		int num = this.GetTopIndex();
-		int num2 = 0;
-		while (num <= this.GetLastVisibleIndex())
+		int rowIndex = this.GetTopIndex();
+		int heightSum = 0;
+		while (rowIndex <= this.GetLastVisibleIndex())
 		{
-			int num3 = this.GetRowHeight(num);
-			num2 += num3;
-			// The scroll ends inside row num once the running height passes topRowOffset +
+			int rowHeight = this.GetRowHeight(rowIndex);
+			heightSum += rowHeight;
+			// The scroll ends inside row rowIndex once the running height passes topRowOffset +
 			// scrollValue. The new offset is how far into that row the target lies. For example,
 			// with rows of 40, offset 10 and a scroll of 50, the target lands in the second row at
 			// 10 + 50 - 80 + 40 = 20.
-			if (this.topRowOffset + scrollValue < num2)
+			if (this.topRowOffset + scrollValue < heightSum)
 			{
-				this.topRowOffset = scrollValue + this.topRowOffset - num2 + num3;
+				this.topRowOffset = scrollValue + this.topRowOffset - heightSum + rowHeight;
 				// The last scrollable top row may only be offset by lastRowOverflow, so the final
 				// row stays aligned with the bottom edge and no blank space shows below it.
-				if (num == this.GetLastVisibleIndex() && this.topRowOffset > this.lastRowOverflow)
+				if (rowIndex == this.GetLastVisibleIndex() && this.topRowOffset > this.lastRowOverflow)
 				{
 					this.topRowOffset = this.lastRowOverflow;
 				}
-				this.SetTopIndex(num);
+				this.SetTopIndex(rowIndex);
 				return;
 			}
-			num++;
+			rowIndex++;
 		}
 		this.SetTopIndex(this.GetLastVisibleIndex());
 		this.topRowOffset = this.lastRowOverflow;
@@ -720,19 +720,19 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		{
 			return;
 		}
-		int num = this.GetItemCount() - 1;
-		int num2 = 0;
-		while (num > -1)
+		int rowIndex = this.GetItemCount() - 1;
+		int heightSum = 0;
+		while (rowIndex > -1)
 		{
-			int num3 = this.GetRowHeight(num);
-			num2 += num3;
-			if (num2 > base.Height)
+			int rowHeight = this.GetRowHeight(rowIndex);
+			heightSum += rowHeight;
+			if (heightSum > base.Height)
 			{
-				this.lastRowOverflow = num2 - base.Height;
-				this.SetLastVisibleIndex(num);
+				this.lastRowOverflow = heightSum - base.Height;
+				this.SetLastVisibleIndex(rowIndex);
 				return;
 			}
-			num--;
+			rowIndex--;
 		}
 		// When every row fits, the list never scrolls, so index 0 with no overflow is the resting
 		// position.
@@ -742,9 +742,8 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	protected string GetItemTextAt(int pos, int x, int y)
 	{
-		bool flag = pos == this.GetSelectedIndex();
 		ComboRow comboRow;
-		if (flag)
+		if (pos == this.GetSelectedIndex())
 		{
 			comboRow = this.rows.GetRow(this.GetSelectedRowKey(pos));
 		}
@@ -773,9 +772,8 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	protected int GetRowHeight(int position)
 	{
-		bool flag = position == this.GetSelectedIndex();
 		ComboRow comboRow;
-		if (flag)
+		if (position == this.GetSelectedIndex())
 		{
 			comboRow = this.rows.GetRow(this.GetSelectedRowKey(position));
 		}
@@ -888,25 +886,25 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private void ScrollToShow(int selectedPosition)
 	{
-		int num = selectedPosition;
-		int num2 = 0;
-		while (num >= 0)
+		int rowIndex = selectedPosition;
+		int heightSum = 0;
+		while (rowIndex >= 0)
 		{
-			num2 += this.GetRowHeight(num);
-			if (num2 > base.Height)
+			heightSum += this.GetRowHeight(rowIndex);
+			if (heightSum > base.Height)
 			{
 				break;
 			}
-			num--;
+			rowIndex--;
 		}
-		if (num > this.GetLastVisibleIndex())
+		if (rowIndex > this.GetLastVisibleIndex())
 		{
 			this.SetTopIndex(this.GetLastVisibleIndex());
 			this.topRowOffset = this.lastRowOverflow;
 			return;
 		}
-		this.SetTopIndex(num);
-		this.topRowOffset = num2 - base.Height;
+		this.SetTopIndex(rowIndex);
+		this.topRowOffset = heightSum - base.Height;
 	}
 
 	/// <summary>
@@ -915,13 +913,13 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private bool IsFullyVisible(int selectedPosition)
 	{
-		int num = this.GetTopIndex();
-		int num2 = -this.topRowOffset;
-		while (num <= selectedPosition)
+		int rowIndex = this.GetTopIndex();
+		int rowBottom = -this.topRowOffset;
+		while (rowIndex <= selectedPosition)
 		{
-			num2 += this.GetRowHeight(num);
-			num++;
-			if (num2 > base.Height)
+			rowBottom += this.GetRowHeight(rowIndex);
+			rowIndex++;
+			if (rowBottom > base.Height)
 			{
 				return false;
 			}
@@ -950,28 +948,28 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 			e.Handled = true;
 			return;
 		}
-		int num;
+		int targetIndex;
 		switch (e.KeyCode)
 		{
 		case Keys.Down:
-			num = this.GetSelectedIndex() + 1;
-			if (num < this.GetItemCount())
+			targetIndex = this.GetSelectedIndex() + 1;
+			if (targetIndex < this.GetItemCount())
 			{
 				// Disabled rows are skipped. If none is enabled below, SelectIndex gets ItemCount,
 				// one past the end, and only refreshes and raises the events.
 				do
 				{
-					LayoutCell cell = this.GetRowEntry(num);
+					LayoutCell cell = this.GetRowEntry(targetIndex);
 					if (cell.IsEnabled)
 					{
 						break;
 					}
-					num++;
+					targetIndex++;
 				}
-				while (num < this.GetItemCount());
-				if (num < this.GetItemCount())
+				while (targetIndex < this.GetItemCount());
+				if (targetIndex < this.GetItemCount())
 				{
-					this.SetSelectedIndex(num);
+					this.SetSelectedIndex(targetIndex);
 					this.SelectIndex(this.GetSelectedIndex(), true, SelectionType.ByKeyboard);
 					this.keyRepeating = true;
 					this.scrollDirection = ComboBoxList.ScrollDirection.Down;
@@ -985,22 +983,22 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 			}
 			break;
 		case Keys.Up:
-			num = this.GetSelectedIndex() - 1;
-			if (num >= 0)
+			targetIndex = this.GetSelectedIndex() - 1;
+			if (targetIndex >= 0)
 			{
 				do
 				{
-					LayoutCell cell2 = this.GetRowEntry(num);
-					if (cell2.IsEnabled)
+					LayoutCell cell = this.GetRowEntry(targetIndex);
+					if (cell.IsEnabled)
 					{
 						break;
 					}
-					num--;
+					targetIndex--;
 				}
-				while (num >= 0);
-				if (num >= 0)
+				while (targetIndex >= 0);
+				if (targetIndex >= 0)
 				{
-					this.SetSelectedIndex(num);
+					this.SetSelectedIndex(targetIndex);
 					this.SelectIndex(this.GetSelectedIndex(), true, SelectionType.ByKeyboard);
 					this.keyRepeating = true;
 					this.scrollDirection = ComboBoxList.ScrollDirection.Up;
@@ -1061,8 +1059,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	protected override void OnPaint(PaintEventArgs e)
 	{
 		this.UpdateScrollBarIfNeeded();
-		bool flag = this.offscreenBitmap == null;
-		if (flag)
+		if (this.offscreenBitmap == null)
 		{
 			this.offscreenBitmap = new Bitmap(base.ClientSize.Width, base.ClientSize.Height);
 			this.offscreenGraphics = Graphics.FromImage(this.offscreenBitmap);
@@ -1090,8 +1087,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	private void UpdateScrollBarIfNeeded()
 	{
-		bool flag = this.lastItemCount != this.GetItemCount();
-		if (flag)
+		if (this.lastItemCount != this.GetItemCount())
 		{
 			this.LayoutScrollBar();
 			this.lastItemCount = this.GetItemCount();
@@ -1101,21 +1097,19 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	private void Render(Graphics g)
 	{
 		this.DrawBackground(g);
-		int num = 0;
+		int messageTop = 0;
 		// Off the device, an empty list shows the template rows as a design-time preview. On
 		// Windows CE an empty list shows the empty message instead.
-		bool flag = this.GetItemCount() == 0 && Environment.OSVersion.Platform != PlatformID.WinCE;
-		if (flag)
+		if (this.GetItemCount() == 0 && Environment.OSVersion.Platform != PlatformID.WinCE)
 		{
 			this.RenderDesignRows(g);
 			this.GetScrollBar().Draw(g);
 		}
 		else
 		{
-			bool flag2 = this.GetItemCount() == 0 && Environment.OSVersion.Platform == PlatformID.WinCE;
-			if (flag2)
+			if (this.GetItemCount() == 0 && Environment.OSVersion.Platform == PlatformID.WinCE)
 			{
-				this.DrawEmptyMessage(g, num);
+				this.DrawEmptyMessage(g, messageTop);
 			}
 			else
 			{
@@ -1127,27 +1121,26 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	private void RenderDesignRows(Graphics g)
 	{
-		int num = 0;
+		int rowTop = 0;
 		for (int i = 0; i < this.rows.Count; i++)
 		{
 			ComboRow comboRow = this.rows.GetRow(i);
-			bool flag = comboRow.GetIsHighlighted();
-			if (flag)
+			if (comboRow.GetIsHighlighted())
 			{
-				this.DrawDivider(g, num, comboRow.GetHeight());
-				this.DrawCursor(g, num, comboRow.GetHeight());
+				this.DrawDivider(g, rowTop, comboRow.GetHeight());
+				this.DrawCursor(g, rowTop, comboRow.GetHeight());
 			}
 			else
 			{
-				this.DrawDivider(g, num, comboRow.GetHeight());
+				this.DrawDivider(g, rowTop, comboRow.GetHeight());
 			}
 			ComboBoxItemCollection items = comboRow.GetLayout();
 			for (int j = 0; j < items.Count; j++)
 			{
 				RowItemBase rowItemBase = items.GetItem(j);
-				this.DrawRowItem(g, i, rowItemBase, num);
+				this.DrawRowItem(g, i, rowItemBase, rowTop);
 			}
-			num += comboRow.GetHeight();
+			rowTop += comboRow.GetHeight();
 		}
 	}
 
@@ -1159,79 +1152,75 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private void RenderRows(Graphics g)
 	{
-		int num = this.GetTopIndex();
-		int num2 = -this.topRowOffset + this.overscrollTop;
-		while (num < this.GetItemCount())
+		int rowIndex = this.GetTopIndex();
+		int rowTop = -this.topRowOffset + this.overscrollTop;
+		while (rowIndex < this.GetItemCount())
 		{
-			LayoutCell cell = this.GetRowEntry(num);
-			bool flag = cell == null || cell.IsExpanded;
-			if (flag)
+			LayoutCell cell = this.GetRowEntry(rowIndex);
+			if (cell == null || cell.IsExpanded)
 			{
 				break;
 			}
-			bool flag2 = num == this.GetSelectedIndex();
+			bool isSelected = rowIndex == this.GetSelectedIndex();
 			ComboRow comboRow;
-			if (flag2)
+			if (isSelected)
 			{
 				// The selected row uses the selected template (cell.Height) only when its cell is
 				// enabled. Otherwise it is drawn with the normal template (cell.Width) and gets no
 				// cursor.
-				bool flag3 = this.rowViewport.GetCell(num).IsEnabled;
-				if (flag3)
+				if (this.rowViewport.GetCell(rowIndex).IsEnabled)
 				{
 					comboRow = this.rows.GetRow(cell.Height);
-					this.DrawDivider(g, num2, comboRow.GetHeight());
-					this.DrawCursor(g, num2, comboRow.GetHeight());
+					this.DrawDivider(g, rowTop, comboRow.GetHeight());
+					this.DrawCursor(g, rowTop, comboRow.GetHeight());
 				}
 				else
 				{
 					comboRow = this.rows.GetRow(cell.Width);
-					this.DrawDivider(g, num2, comboRow.GetHeight());
+					this.DrawDivider(g, rowTop, comboRow.GetHeight());
 				}
 			}
 			else
 			{
 				comboRow = this.rows.GetRow(cell.Width);
-				this.DrawDivider(g, num2, comboRow.GetHeight());
+				this.DrawDivider(g, rowTop, comboRow.GetHeight());
 			}
 			ComboBoxItemCollection items = comboRow.GetLayout();
 			for (int i = 0; i < items.Count; i++)
 			{
 				RowItemBase rowItemBase = items.GetItem(i);
-				bool flag4 = rowItemBase == null;
-				if (flag4)
+				if (rowItemBase == null)
 				{
 					Debugger.Break();
 				}
 				else
 				{
 					string key = rowItemBase.GetText();
-					RowItemBase2 rowItemBase2;
+					RowItemBase2 itemStyle;
 					// Item styles are cached per cell, keyed by the item's text, so the host's
 					// RequestRowItem runs once per row and text. Two items in one row with equal
 					// text share a single style.
-					bool flag5 = cell.Items.ContainsKey(key);
-					if (flag5)
+					if (cell.Items.ContainsKey(key))
 					{
-						rowItemBase2 = cell.Items[key];
+						itemStyle = cell.Items[key];
 					}
 					else
 					{
-						this.LoadRowItemStyle(out rowItemBase2, num, items.GetItem(i), flag2);
-						cell.Items.Add(key, rowItemBase2);
+						this.LoadRowItemStyle(out itemStyle, rowIndex, items.GetItem(i), isSelected);
+						cell.Items.Add(key, itemStyle);
 					}
-					RowItemBase pv = items.GetItem(i);
-					this.DrawRowItemStyled(g, rowItemBase2, num, pv, num2);
+					RowItemBase layoutItem = items.GetItem(i);
+					this.DrawRowItemStyled(g, itemStyle, rowIndex, layoutItem, rowTop);
 				}
 			}
-			num2 += comboRow.GetHeight();
-			num++;
-			if (num2 >= base.Height)
+			rowTop += comboRow.GetHeight();
+			rowIndex++;
+			if (rowTop >= base.Height)
 			{
 				break;
 			}
 		}
-		this.GetScrollBar().LargeChange = num - this.GetTopIndex();
+		this.GetScrollBar().LargeChange = rowIndex - this.GetTopIndex();
 	}
 
 	public int GetSelectedIndex()
@@ -1247,8 +1236,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	public void SetSelectedIndex(int value)
 	{
 		LayoutCell cell = this.GetRowEntry(value);
-		bool flag = cell == null || cell.IsEnabled;
-		if (flag)
+		if (cell == null || cell.IsEnabled)
 		{
 			this.selectedIndex = value;
 			this.lastVisibleIndex = -1;
@@ -1257,12 +1245,10 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	private void DrawRowItem(Graphics g, int position, RowItemBase rowItem, int offset)
 	{
-		bool flag = rowItem is TextRowItem2;
-		if (flag)
+		if (rowItem is TextRowItem2)
 		{
 			TextRowItem2 rowItemText = rowItem as TextRowItem2;
-			bool flag2 = rowItemText == null;
-			if (flag2)
+			if (rowItemText == null)
 			{
 				Debugger.Break();
 				return;
@@ -1271,12 +1257,10 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		}
 		else
 		{
-			bool flag3 = rowItem is ImageRowItem;
-			if (flag3)
+			if (rowItem is ImageRowItem)
 			{
 				ImageRowItem rowItemImage = rowItem as ImageRowItem;
-				bool flag4 = rowItemImage == null;
-				if (flag4)
+				if (rowItemImage == null)
 				{
 					Debugger.Break();
 					return;
@@ -1285,12 +1269,10 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 			}
 			else
 			{
-				bool flag5 = rowItem is RectangleRowItem;
-				if (flag5)
+				if (rowItem is RectangleRowItem)
 				{
 					RectangleRowItem rowItemRectangle = rowItem as RectangleRowItem;
-					bool flag6 = rowItemRectangle == null;
-					if (flag6)
+					if (rowItemRectangle == null)
 					{
 						Debugger.Break();
 						return;
@@ -1303,48 +1285,42 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	private void DrawRowItemStyled(Graphics g, RowItemBase2 rowItemBase, int position, RowItemBase rowItem, int offset)
 	{
-		bool flag = rowItemBase.ItemType == RowItemType.RowItemText;
-		if (flag)
+		if (rowItemBase.ItemType == RowItemType.RowItemText)
 		{
 			TextRowItem2 rowItemText = rowItem as TextRowItem2;
-			TextRowItem rowItemText2 = rowItemBase as TextRowItem;
-			bool flag2 = rowItemText == null || rowItemText2 == null;
-			if (flag2)
+			TextRowItem textStyle = rowItemBase as TextRowItem;
+			if (rowItemText == null || textStyle == null)
 			{
 				Debugger.Break();
 				return;
 			}
-			rowItemText.DrawTextFromSource(g, rowItemText2, offset);
+			rowItemText.DrawTextFromSource(g, textStyle, offset);
 		}
 		else
 		{
-			bool flag3 = rowItemBase.ItemType == RowItemType.RowItemImage;
-			if (flag3)
+			if (rowItemBase.ItemType == RowItemType.RowItemImage)
 			{
 				ImageRowItem rowItemImage = rowItem as ImageRowItem;
-				ImageItemStyle rowItemImage2 = rowItemBase as ImageItemStyle;
-				bool flag4 = rowItemImage == null || rowItemImage2 == null;
-				if (flag4)
+				ImageItemStyle imageStyle = rowItemBase as ImageItemStyle;
+				if (rowItemImage == null || imageStyle == null)
 				{
 					Debugger.Break();
 					return;
 				}
-				rowItemImage.DrawItem(g, rowItemImage2, offset);
+				rowItemImage.DrawItem(g, imageStyle, offset);
 			}
 			else
 			{
-				bool flag5 = rowItemBase.ItemType == RowItemType.RowItemRectangle;
-				if (flag5)
+				if (rowItemBase.ItemType == RowItemType.RowItemRectangle)
 				{
 					RectangleRowItem rowItemRectangle = rowItem as RectangleRowItem;
-					RectangleItemStyle rowItemRectangle2 = rowItemBase as RectangleItemStyle;
-					bool flag6 = rowItemRectangle == null || rowItemRectangle2 == null;
-					if (flag6)
+					RectangleItemStyle rectangleStyle = rowItemBase as RectangleItemStyle;
+					if (rowItemRectangle == null || rectangleStyle == null)
 					{
 						Debugger.Break();
 						return;
 					}
-					rowItemRectangle.PaintAt(g, rowItemRectangle2, offset);
+					rowItemRectangle.PaintAt(g, rectangleStyle, offset);
 				}
 			}
 		}
@@ -1352,8 +1328,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	private void DrawCursor(Graphics g, int y, int height)
 	{
-		bool flag = this.useGradientCursor;
-		if (flag)
+		if (this.useGradientCursor)
 		{
 			Rectangle rectangle = new Rectangle(0, y, base.ClientSize.Width - (this.GetScrollBar().Visible ? this.GetScrollBar().Size.Width : 0), height);
 			Color backColor = this.inkColors.Color4;
@@ -1371,18 +1346,17 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private void DrawGradientCursor(Graphics g, Rectangle r, InkColor color, Color backcolor)
 	{
-		bool flag = this.cursorBitmap == null;
-		if (flag)
+		if (this.cursorBitmap == null)
 		{
 			this.cursorBitmap = new Bitmap(r.Width, r.Height);
 			this.cursorAttributes = new ImageAttributes();
 			this.cursorAttributes.SetColorKey(this.transparentKey, this.transparentKey);
 			using (Graphics graphics = Graphics.FromImage(this.cursorBitmap))
 			{
-				Rectangle r2 = new Rectangle(0, 0, r.Width - 1, r.Height - 1);
+				Rectangle cursorBounds = new Rectangle(0, 0, r.Width - 1, r.Height - 1);
 				graphics.Clear(this.transparentKey);
 				this.renderer.SetRenderMode(DrawMode.TopToBottom);
-				this.renderer.DrawInkRectangle(graphics, r2, this.GetScaledRowHeight(), color, backcolor);
+				this.renderer.DrawInkRectangle(graphics, cursorBounds, this.GetScaledRowHeight(), color, backcolor);
 			}
 		}
 		g.DrawImage(this.cursorBitmap, r, 0, 0, this.cursorBitmap.Width, this.cursorBitmap.Height, GraphicsUnit.Pixel, this.cursorAttributes);
@@ -1390,8 +1364,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	private void DrawDivider(Graphics g, int y, int height)
 	{
-		bool flag = this.showDividers;
-		if (flag)
+		if (this.showDividers)
 		{
 			g.DrawLine(BrushFactory.GetPen(this.dividerColor), 0, y + height, base.ClientSize.Width - (this.GetScrollBar().Visible ? this.GetScrollBar().Size.Width : 0), y + height);
 		}
@@ -1409,11 +1382,9 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private void DrawBackground(Graphics g)
 	{
-		bool flag = this.backgroundImage != null;
-		if (flag)
+		if (this.backgroundImage != null)
 		{
-			bool flag2 = this.scaledBackground == null;
-			if (flag2)
+			if (this.scaledBackground == null)
 			{
 				this.scaledBackground = new Bitmap(base.Width, base.Height);
 				using (Graphics graphics = Graphics.FromImage(this.scaledBackground))
@@ -1427,25 +1398,22 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		}
 		else
 		{
-			bool flag3 = this.useGradientBackground;
-			if (flag3)
+			if (this.useGradientBackground)
 			{
 				this.DrawGradientBackground(g);
 			}
 			else
 			{
-				bool flag4 = ComboBoxHost.DefaultImage != null;
-				if (flag4)
+				if (ComboBoxHost.DefaultImage != null)
 				{
-					bool flag5 = this.scaledBackground == null;
-					if (flag5)
+					if (this.scaledBackground == null)
 					{
 						this.scaledBackground = new Bitmap(base.Width, base.Height);
-						using (Graphics graphics2 = Graphics.FromImage(this.scaledBackground))
+						using (Graphics graphics = Graphics.FromImage(this.scaledBackground))
 						{
 							Rectangle destRect = new Rectangle(0, 0, ComboBoxHost.DefaultImage.Width, ComboBoxHost.DefaultImage.Height);
 							Rectangle rectangle = new Rectangle(0, 0, base.Width, base.Height);
-							graphics2.DrawImage(ComboBoxHost.DefaultImage, rectangle, destRect, GraphicsUnit.Pixel);
+							graphics.DrawImage(ComboBoxHost.DefaultImage, rectangle, destRect, GraphicsUnit.Pixel);
 						}
 					}
 					g.DrawImage(this.scaledBackground, 0, 0);
@@ -1460,8 +1428,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	private void DrawGradientBackground(Graphics g)
 	{
-		bool flag = !this.useGradientBackground;
-		if (!flag)
+		if (this.useGradientBackground)
 		{
 			GradientFill.Fill(g, base.ClientRectangle, this.gradientFrom, this.gradientTo, this.backgroundFillDirection);
 		}
@@ -1473,8 +1440,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	protected override void OnMouseDown(MouseEventArgs e)
 	{
-		bool flag = e.Button != MouseButtons.Left;
-		if (flag)
+		if (e.Button != MouseButtons.Left)
 		{
 			base.OnMouseDown(e);
 		}
@@ -1484,13 +1450,12 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 			// A tap is tracked only when no flick is in motion. A point of (-1, -1) marks the tap
 			// as cancelled.
 			this.tapStart = (this.flickIdle ? new Point(e.X, e.Y) : new Point(-1, -1));
-			int num;
-			int num2 = this.GetRowAt(e.X, e.Y, out num);
+			int rowTop;
+			int rowIndex = this.GetRowAt(e.X, e.Y, out rowTop);
 			// A tap is cancelled once the pointer moves more than a third of the touched row's
 			// height.
-			this.tapTolerance = this.GetRowHeight(num2) / 3;
-			bool flag2 = this.ContextMenu != null && MouseMenuHelper.IsContextMenuGesture(e, base.Handle);
-			if (flag2)
+			this.tapTolerance = this.GetRowHeight(rowIndex) / 3;
+			if (this.ContextMenu != null && MouseMenuHelper.IsContextMenuGesture(e, base.Handle))
 			{
 				this.ContextMenu.Show(this, new Point(e.X, e.Y));
 			}
@@ -1505,11 +1470,9 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	protected override void OnMouseMove(MouseEventArgs e)
 	{
 		base.OnMouseMove(e);
-		bool flag = e.Button != MouseButtons.Left;
-		if (!flag)
+		if (e.Button == MouseButtons.Left)
 		{
-			bool flag2 = this.tapStart.Y != -1 && (Math.Abs(this.tapStart.Y - e.Y) > this.tapTolerance || Math.Abs(this.tapStart.X - e.X) > this.tapTolerance);
-			if (flag2)
+			if (this.tapStart.Y != -1 && (Math.Abs(this.tapStart.Y - e.Y) > this.tapTolerance || Math.Abs(this.tapStart.X - e.X) > this.tapTolerance))
 			{
 				this.tapStart = new Point(-1, -1);
 			}
@@ -1519,38 +1482,33 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	protected override void OnMouseUp(MouseEventArgs e)
 	{
-		bool flag = e.Button != MouseButtons.Left;
-		if (flag)
+		if (e.Button != MouseButtons.Left)
 		{
 			base.OnMouseUp(e);
 		}
 		else
 		{
 			this.mouseIsDown = false;
-			bool flag2 = this.tapStart.Y != -1 && Math.Abs(this.tapStart.Y - e.Y) < this.tapTolerance && Math.Abs(this.tapStart.X - e.X) < this.tapTolerance;
-			if (flag2)
+			if (this.tapStart.Y != -1 && Math.Abs(this.tapStart.Y - e.Y) < this.tapTolerance && Math.Abs(this.tapStart.X - e.X) < this.tapTolerance)
 			{
-				int num;
-				int num2 = this.GetRowAtMouse(e, out num);
-				bool flag3 = num >= 0 && this.rowItemClickedHandler != null;
-				if (flag3)
+				int rowTop;
+				int rowIndex = this.GetRowAtMouse(e, out rowTop);
+				if (rowTop >= 0 && this.rowItemClickedHandler != null)
 				{
 					// Item bounds are relative to the row, so y is given as an offset from the
 					// row's top.
-					string text = this.GetItemTextAt(num2, e.X, e.Y - num);
-					this.RaiseRowItemClicked(text, num2);
+					string text = this.GetItemTextAt(rowIndex, e.X, e.Y - rowTop);
+					this.RaiseRowItemClicked(text, rowIndex);
 				}
-				bool flag4 = num2 >= 0 && num2 < this.GetItemCount();
-				if (flag4)
+				if (rowIndex >= 0 && rowIndex < this.GetItemCount())
 				{
-					this.SetSelectedIndex(num2);
+					this.SetSelectedIndex(rowIndex);
 					this.SelectIndex(this.GetSelectedIndex(), true, SelectionType.ByMouse);
 				}
 			}
 			// With no overscroll the scroller may continue a flick. Otherwise it is stopped and
 			// the list springs back.
-			bool flag5 = this.overscrollTop == 0 && this.overscrollBottom == 0;
-			if (flag5)
+			if (this.overscrollTop == 0 && this.overscrollBottom == 0)
 			{
 				this.flickScroller.EndDrag(e.X, e.Y);
 			}
@@ -1576,26 +1534,23 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private int GetRowAt(int x, int y, out int startY)
 	{
-		int num = this.GetTopIndex();
-		int num2 = -this.topRowOffset;
+		int rowIndex = this.GetTopIndex();
+		int rowTop = -this.topRowOffset;
 		startY = -1;
 		do
 		{
-			bool flag = num < 0 || num >= this.GetItemCount();
-			if (flag)
+			if (rowIndex < 0 || rowIndex >= this.GetItemCount())
 			{
 				return -1;
 			}
-			LayoutCell cell = this.GetRowEntry(num);
-			bool flag2 = cell == null || cell.IsExpanded;
-			if (flag2)
+			LayoutCell cell = this.GetRowEntry(rowIndex);
+			if (cell == null || cell.IsExpanded)
 			{
 				Debugger.Break();
 				break;
 			}
-			bool flag3 = num == this.GetSelectedIndex();
 			ComboRow comboRow;
-			if (flag3)
+			if (rowIndex == this.GetSelectedIndex())
 			{
 				comboRow = this.rows.GetRow(cell.Height);
 			}
@@ -1603,12 +1558,12 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 			{
 				comboRow = this.rows.GetRow(cell.Width);
 			}
-			startY = num2;
-			num2 += comboRow.GetHeight();
-			num++;
+			startY = rowTop;
+			rowTop += comboRow.GetHeight();
+			rowIndex++;
 		}
-		while (num2 < y);
-		return num - 1;
+		while (rowTop < y);
+		return rowIndex - 1;
 	}
 
 	/// <summary>
@@ -1618,11 +1573,11 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private void ReboundBottom()
 	{
-		int num = 2;
+		int divisor = 2;
 		do
 		{
 			this.RedrawOnScreen();
-			this.overscrollBottom -= this.overscrollBottom / num;
+			this.overscrollBottom -= this.overscrollBottom / divisor;
 		}
 		while ((float)this.overscrollBottom > 10f * ComboBoxList.scaleFactor.Height);
 		this.overscrollBottom = 0;
@@ -1631,11 +1586,11 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	private void ReboundTop()
 	{
-		int num = 2;
+		int divisor = 2;
 		do
 		{
 			this.RedrawOnScreen();
-			this.overscrollTop -= this.overscrollTop / num;
+			this.overscrollTop -= this.overscrollTop / divisor;
 		}
 		while ((float)this.overscrollTop > 10f * ComboBoxList.scaleFactor.Height);
 		this.overscrollTop = 0;
@@ -1646,43 +1601,36 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	{
 		this.flickScroller.ResetDrag();
 		this.flickScroller.SetTarget(null);
-		bool flag = this.renderer != null;
-		if (flag)
+		if (this.renderer != null)
 		{
 			this.renderer.ReleaseNativeHandle();
 		}
-		bool flag2 = this.emptyMessageFont != null;
-		if (flag2)
+		if (this.emptyMessageFont != null)
 		{
 			this.emptyMessageFont.Dispose();
 			this.emptyMessageFont = null;
 		}
-		bool flag3 = this.backgroundImage != null;
-		if (flag3)
+		if (this.backgroundImage != null)
 		{
 			this.backgroundImage.Dispose();
 			this.backgroundImage = null;
 		}
-		bool flag4 = this.scaledBackground != null;
-		if (flag4)
+		if (this.scaledBackground != null)
 		{
 			this.scaledBackground.Dispose();
 			this.scaledBackground = null;
 		}
-		bool flag5 = this.cursorBitmap != null;
-		if (flag5)
+		if (this.cursorBitmap != null)
 		{
 			this.cursorBitmap.Dispose();
 			this.cursorBitmap = null;
 		}
-		bool flag6 = this.offscreenGraphics != null;
-		if (flag6)
+		if (this.offscreenGraphics != null)
 		{
 			this.offscreenGraphics.Dispose();
 			this.offscreenGraphics = null;
 		}
-		bool flag7 = this.offscreenBitmap != null;
-		if (flag7)
+		if (this.offscreenBitmap != null)
 		{
 			this.offscreenBitmap.Dispose();
 			this.offscreenBitmap = null;
@@ -1696,26 +1644,22 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	protected override void OnResize(EventArgs e)
 	{
 		this.lastVisibleIndex = -1;
-		bool flag = this.scaledBackground != null;
-		if (flag)
+		if (this.scaledBackground != null)
 		{
 			this.scaledBackground.Dispose();
 			this.scaledBackground = null;
 		}
-		bool flag2 = this.cursorBitmap != null;
-		if (flag2)
+		if (this.cursorBitmap != null)
 		{
 			this.cursorBitmap.Dispose();
 			this.cursorBitmap = null;
 		}
-		bool flag3 = this.offscreenGraphics != null;
-		if (flag3)
+		if (this.offscreenGraphics != null)
 		{
 			this.offscreenGraphics.Dispose();
 			this.offscreenGraphics = null;
 		}
-		bool flag4 = this.offscreenBitmap != null;
-		if (flag4)
+		if (this.offscreenBitmap != null)
 		{
 			this.offscreenBitmap.Dispose();
 			this.offscreenBitmap = null;
@@ -1727,13 +1671,11 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	public void LayoutScrollBar()
 	{
-		bool flag = this.scrollBar != null;
-		if (flag)
+		if (this.scrollBar != null)
 		{
 			this.scrollBar.Size = new Size(this.GetScaledScrollBarWidth(), base.Height);
 			this.scrollBar.Location = new Point(base.Width - this.scrollBar.Size.Width, 0);
-			bool flag2 = this.IsScrollBarNeeded();
-			if (flag2)
+			if (this.IsScrollBarNeeded())
 			{
 				this.scrollBar.Visible = true;
 			}
@@ -1741,23 +1683,21 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 			{
 				this.scrollBar.Visible = false;
 			}
-			int num;
-			bool flag3 = this.scrollBar != null && this.scrollBar.Visible;
-			if (flag3)
+			int itemWidth;
+			if (this.scrollBar != null && this.scrollBar.Visible)
 			{
-				num = base.Width - this.GetScaledScrollBarWidth();
+				itemWidth = base.Width - this.GetScaledScrollBarWidth();
 			}
 			else
 			{
-				num = base.Width;
+				itemWidth = base.Width;
 			}
-			bool flag4 = this.rows != null;
-			if (flag4)
+			if (this.rows != null)
 			{
 				int i = 0;
 				while (i < this.rows.Count)
 				{
-					this.rows.GetRow(i).SetItemWidth(num);
+					this.rows.GetRow(i).SetItemWidth(itemWidth);
 					i++;
 				}
 			}
@@ -1770,25 +1710,24 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	private bool IsScrollBarNeeded()
 	{
-		bool flag = LayoutCell.DefaultWidth == -1 && LayoutCell.DefaultHeight == -1 && this.rows.Count == 0;
 		bool result;
-		if (flag)
+		if (LayoutCell.DefaultWidth == -1 && LayoutCell.DefaultHeight == -1 && this.rows.Count == 0)
 		{
 			result = false;
 		}
 		else
 		{
-			int num = 0;
-			int num2 = 0;
+			int rowIndex = 0;
+			int heightSum = 0;
 			for (;;)
 			{
-				num2 += this.GetRowHeight(num);
-				num++;
-				if (num2 > base.Height)
+				heightSum += this.GetRowHeight(rowIndex);
+				rowIndex++;
+				if (heightSum > base.Height)
 				{
 					break;
 				}
-				if (num >= this.GetItemCount())
+				if (rowIndex >= this.GetItemCount())
 				{
 					return false;
 				}
@@ -1810,9 +1749,8 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 		{
 			// Uses the sum of the channels, 0 to 765. Above 256 the color counts as light and gets
 			// black text.
-			int num = (int)(c.R + c.G + c.B);
-			bool flag = num > 256;
-			if (flag)
+			int channelSum = (int)(c.R + c.G + c.B);
+			if (channelSum > 256)
 			{
 				result = Color.Black;
 			}
@@ -1835,16 +1773,14 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	protected int GetNormalRowKey(int position)
 	{
-		bool flag = position < 0 || position >= this.GetItemCount();
 		int result;
-		if (flag)
+		if (position < 0 || position >= this.GetItemCount())
 		{
 			result = -1;
 		}
 		else
 		{
-			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded;
-			if (flag2)
+			if (position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded)
 			{
 				result = LayoutCell.DefaultWidth;
 			}
@@ -1858,16 +1794,14 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	protected int GetSelectedRowKey(int position)
 	{
-		bool flag = position < 0 || position >= this.GetItemCount();
 		int result;
-		if (flag)
+		if (position < 0 || position >= this.GetItemCount())
 		{
 			result = -1;
 		}
 		else
 		{
-			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded;
-			if (flag2)
+			if (position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded)
 			{
 				result = LayoutCell.DefaultHeight;
 			}
@@ -1885,20 +1819,17 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	/// </summary>
 	protected LayoutCell GetRowEntry(int position)
 	{
-		bool flag = position < 0 || position >= this.GetItemCount();
 		LayoutCell result;
-		if (flag)
+		if (position < 0 || position >= this.GetItemCount())
 		{
 			result = null;
 		}
 		else
 		{
-			bool flag2 = position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded;
-			if (flag2)
+			if (position >= this.GetRowViewport().Count || this.GetRowViewport().GetCell(position).IsExpanded)
 			{
 				LayoutCell cell = this.LoadRowEntry(position);
-				bool flag3 = cell != null;
-				if (flag3)
+				if (cell != null)
 				{
 					this.GetRowViewport().SetCell(position, cell);
 					this.GetRowViewport().GetCell(position).IsExpanded = false;
@@ -1915,17 +1846,15 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	protected LayoutCell LoadRowEntry(int position)
 	{
-		bool flag = this.Parent == null;
 		LayoutCell result;
-		if (flag)
+		if (this.Parent == null)
 		{
 			result = null;
 		}
 		else
 		{
 			ComboBoxHost host = this.Parent as ComboBoxHost;
-			bool flag2 = host == null;
-			if (flag2)
+			if (host == null)
 			{
 				result = null;
 			}
@@ -1939,16 +1868,14 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 
 	protected void LoadRowItemStyle(out RowItemBase2 rowItem, int position, RowItemBase curRowItemBase, bool selected)
 	{
-		bool flag = this.Parent == null;
-		if (flag)
+		if (this.Parent == null)
 		{
 			rowItem = null;
 		}
 		else
 		{
 			ComboBoxHost host = this.Parent as ComboBoxHost;
-			bool flag2 = host == null;
-			if (flag2)
+			if (host == null)
 			{
 				rowItem = null;
 			}
@@ -1966,8 +1893,7 @@ internal sealed class ComboBoxList : UserControl, IGestureHandler
 	{
 		this.isDisposed = true;
 		this.ReleaseResources();
-		bool flag = disposing && this.components != null;
-		if (flag)
+		if (disposing && this.components != null)
 		{
 			this.components.Dispose();
 		}
