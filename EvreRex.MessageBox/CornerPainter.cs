@@ -409,15 +409,15 @@ internal static partial class CornerPainter
         Rectangle rectangle;
         if (lineDirect == StripeOrientation.Horizontal)
         {
-            // For example, r.Y = 25 and r.Height = 20 give num 5, so the first copy spans -15..5
+            // For example, r.Y = 25 and r.Height = 20 give phase 5, so the first copy spans -15..5
             // and the second spans 5..25.
-            int num = r.Y % r.Height;
-            rectangle = new Rectangle(0, -r.Height + num, r.Width, r.Height);
+            int phase = r.Y % r.Height;
+            rectangle = new Rectangle(0, -r.Height + phase, r.Width, r.Height);
         }
         else
         {
-            int num = r.X % r.Width;
-            rectangle = new Rectangle(-r.Width + num, 0, r.Width, r.Height);
+            int phase = r.X % r.Width;
+            rectangle = new Rectangle(-r.Width + phase, 0, r.Width, r.Height);
         }
         StripeRenderer.DrawLinearGradient(g, rectangle, borderCol.GetBackColor(), borderCol.GetAltBackColor(), lineDirect);
         if (lineDirect == StripeOrientation.Horizontal)
@@ -450,20 +450,20 @@ internal static partial class CornerPainter
     /// </summary>
     private static void DrawVerticalFourBandTexture(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
     {
-        int num1 = r.X % r.Width;
+        int phase = r.X % r.Width;
         // For example, width 11 gives bands of 5 and 6.
         int width = r.Width / 2;
-        int num2 = r.Width - width;
-        Rectangle rect = new Rectangle(-r.Width + num1, 0, width, r.Height);
+        int secondWidth = r.Width - width;
+        Rectangle rect = new Rectangle(-r.Width + phase, 0, width, r.Height);
         StripeRenderer.DrawLinearGradient(g, rect, borderCol.GetBackColor(), borderCol.GetForeColor(), lineDirect);
         rect.Offset(width, 0);
-        rect.Width = num2;
+        rect.Width = secondWidth;
         StripeRenderer.DrawLinearGradient(g, rect, borderCol.GetAltForeColor(), borderCol.GetAltBackColor(), lineDirect);
-        rect.Offset(num2, 0);
+        rect.Offset(secondWidth, 0);
         rect.Width = width;
         StripeRenderer.DrawLinearGradient(g, rect, borderCol.GetBackColor(), borderCol.GetForeColor(), lineDirect);
         rect.Offset(width, 0);
-        rect.Width = num2;
+        rect.Width = secondWidth;
         StripeRenderer.DrawLinearGradient(g, rect, borderCol.GetAltForeColor(), borderCol.GetAltBackColor(), lineDirect);
     }
 
@@ -473,19 +473,19 @@ internal static partial class CornerPainter
     /// </summary>
     private static void DrawHorizontalFourBandTexture(Graphics g, Rectangle r, ColorPalette borderCol, StripeOrientation lineDirect)
     {
-        int num1 = r.Y % r.Height;
+        int phase = r.Y % r.Height;
         int height = r.Height / 2;
-        int num2 = r.Height - height;
-        Rectangle rectangle = new Rectangle(0, -r.Height + num1, r.Width, height);
+        int secondHeight = r.Height - height;
+        Rectangle rectangle = new Rectangle(0, -r.Height + phase, r.Width, height);
         StripeRenderer.DrawLinearGradient(g, rectangle, borderCol.GetBackColor(), borderCol.GetForeColor(), lineDirect);
         rectangle.Offset(0, height);
-        rectangle.Height = num2;
+        rectangle.Height = secondHeight;
         StripeRenderer.DrawLinearGradient(g, rectangle, borderCol.GetAltForeColor(), borderCol.GetAltBackColor(), lineDirect);
-        rectangle.Offset(0, num2);
+        rectangle.Offset(0, secondHeight);
         rectangle.Height = height;
         StripeRenderer.DrawLinearGradient(g, rectangle, borderCol.GetBackColor(), borderCol.GetForeColor(), lineDirect);
         rectangle.Offset(0, height);
-        rectangle.Height = num2;
+        rectangle.Height = secondHeight;
         StripeRenderer.DrawLinearGradient(g, rectangle, borderCol.GetAltForeColor(), borderCol.GetAltBackColor(), lineDirect);
     }
 
