@@ -139,14 +139,14 @@ internal sealed class PathGradientBrush : GdiBrush
             {
                 return SetStatus(GdiStatus.InsufficientBuffer);
             }
-            int[] carry = new int[res];
-            SetStatus(GdiPlusNative.GdipGetPathGradientSurroundColorsWithCount((PathGradientHandle)nativeBrush, carry, out res));
+            int[] argb = new int[res];
+            SetStatus(GdiPlusNative.GdipGetPathGradientSurroundColorsWithCount((PathGradientHandle)nativeBrush, argb, out res));
             if (status == GdiStatus.Ok)
             {
                 for (int i = 0; i < res; i++)
                 {
                     ref System.Drawing.Color reference = ref colors[i];
-                    reference = System.Drawing.Color.FromArgb(carry[i]);
+                    reference = System.Drawing.Color.FromArgb(argb[i]);
                 }
                 count = res;
             }
@@ -213,12 +213,12 @@ internal sealed class PathGradientBrush : GdiBrush
 
     public GdiStatus SetPresetBlend(System.Drawing.Color[] colors, float[] positions)
     {
-        int[] array = new int[colors.Length];
-        for (int i = 0; i < array.Length; i++)
+        int[] argb = new int[colors.Length];
+        for (int i = 0; i < argb.Length; i++)
         {
-            array[i] = colors[i].ToArgb();
+            argb[i] = colors[i].ToArgb();
         }
-        return SetStatus(GdiPlusNative.GdipSetPathGradientPresetBlend((PathGradientHandle)nativeBrush, array, positions, array.Length));
+        return SetStatus(GdiPlusNative.GdipSetPathGradientPresetBlend((PathGradientHandle)nativeBrush, argb, positions, argb.Length));
     }
 
     /// <summary>
@@ -227,21 +227,21 @@ internal sealed class PathGradientBrush : GdiBrush
     /// </summary>
     public GdiStatus SetSurroundColors(System.Drawing.Color[] colors, ref int count)
     {
-        int num = GetPointCount();
-        if (count > num || num <= 0)
+        int colorCount = GetPointCount();
+        if (count > colorCount || colorCount <= 0)
         {
             return SetStatus(GdiStatus.InvalidParameter);
         }
-        num = count;
-        int[] array = new int[num];
-        for (int i = 0; i < num; i++)
+        colorCount = count;
+        int[] argb = new int[colorCount];
+        for (int i = 0; i < colorCount; i++)
         {
-            array[i] = colors[i].ToArgb();
+            argb[i] = colors[i].ToArgb();
         }
-        SetStatus(GdiPlusNative.GdipSetPathGradientSurroundColorsWithCount((PathGradientHandle)nativeBrush, array, ref num));
+        SetStatus(GdiPlusNative.GdipSetPathGradientSurroundColorsWithCount((PathGradientHandle)nativeBrush, argb, ref colorCount));
         if (status == GdiStatus.Ok)
         {
-            count = num;
+            count = colorCount;
         }
         return status;
     }
