@@ -50,22 +50,7 @@ namespace EvreRex.iMenu
         {
             InitializeComponent();
             InitializeControl();
-            _pages = new iMenuPages();
-            _pages.AddItemsChangedHandler(new iMenuItem.ItemEventHandler(iMenu_ItemsChanged));
-            _pages.PropertyChanged += ((sender, args) =>
-            {
-                // When a removal leaves the active index past the end, it is moved to the last
-                // page. That setter clears the cache and repaints, so this handler returns early.
-                if (args.PropertyName.Equals("SelectedPage") && ActivePageIndex >= Pages.Count && Pages.Count > 0)
-                {
-                    // if single page is removed the current page pointer will be poiting to a null page and thus NullException will be thrown.
-                    // The following code will ensure that this pointer points to a valid page.
-                    ActivePageIndex = Pages.Count - 1;
-                    return;
-                }
-                ClearBackgroundImage();
-                Invalidate();
-            });
+            Pages = new iMenuPages();
 
             // Repaints when a parent that raises PropertyChanged reports a change;
             // PageProperty_Changed ignores notifications raised while the background is being
@@ -103,8 +88,12 @@ namespace EvreRex.iMenu
                 _pages.AddItemsChangedHandler(new iMenuItem.ItemEventHandler(iMenu_ItemsChanged));
                 _pages.PropertyChanged += ((sender, args) =>
                 {
+                    // When a removal leaves the active index past the end, it is moved to the last
+                    // page. That setter clears the cache and repaints, so this handler returns early.
                     if (args.PropertyName.Equals("SelectedPage") && ActivePageIndex >= Pages.Count && Pages.Count > 0)
                     {
+                        // if single page is removed the current page pointer will be poiting to a null page and thus NullException will be thrown.
+                        // The following code will ensure that this pointer points to a valid page.
                         ActivePageIndex = Pages.Count - 1;
                         return;
                     }
