@@ -111,20 +111,14 @@ namespace EvreRex.iWheel
             }
         }
 
+        /// <summary>
+        /// A replaced cylinder is detached and announced as removed, the new one attached and
+        /// announced as inserted.
+        /// </summary>
         protected override void OnSetComplete(int index, object oldValue, object newValue)
         {
-            Cylinder oldC = oldValue as Cylinder;
-            if (oldC != null)
-            {
-                oldC.Detach();
-                OnCylindersChanged(new CylindersChangedEventArgs(CylinderChangeType.OneCylinderRemoved, -1));
-            }
-            Cylinder newC = newValue as Cylinder;
-            if (newC != null)
-            {
-                newC.Attach(this);
-                OnCylindersChanged(new CylindersChangedEventArgs(CylinderChangeType.CylinderInserted, index));
-            }
+            OnRemoveComplete(index, oldValue);
+            OnInsertComplete(index, newValue);
             base.OnSetComplete(index, oldValue, newValue);
         }
        
