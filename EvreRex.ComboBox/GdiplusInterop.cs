@@ -23,17 +23,11 @@ sealed internal class GdiplusInterop
 		{
 			return GdiplusStartup(out token, input, out output);
 		}
-		catch (MissingMethodException)
+		catch (Exception e) when (e is MissingMethodException || e is TypeLoadException)
 		{
-			// A missing library yields a zero token and FileNotFound instead of an exception.
-			gdiplusMissing = true;
-			token = IntPtr.Zero;
-			output = default(HandlePair);
-			return GdiStatus.FileNotFound;
-		}
-		catch (TypeLoadException)
-		{
-			// DllNotFoundException and EntryPointNotFoundException also mean the library is missing.
+			// A missing library (MissingMethod on the device; DllNotFound or EntryPointNotFound,
+			// both TypeLoadExceptions, here) yields a zero token and FileNotFound instead of an
+			// exception.
 			gdiplusMissing = true;
 			token = IntPtr.Zero;
 			output = default(HandlePair);

@@ -17,12 +17,7 @@ internal static class GdiPlusHost {
     internal static GdiStatus TryStartGdiplus(out IntPtr token, GdiplusStartupInput input, out GdiPlusStartupOutput output) {
         try {
             return GdiplusStartup(out token, input, out output);
-        } catch (MissingMethodException) {
-            gdiplusMissing = true;
-            token = IntPtr.Zero;
-            output = default(GdiPlusStartupOutput);
-            return GdiStatus.FileNotFound;
-        } catch (TypeLoadException) {
+        } catch (Exception e) when (e is MissingMethodException || e is TypeLoadException) {
             // DllNotFoundException and EntryPointNotFoundException also mean the library is missing.
             gdiplusMissing = true;
             token = IntPtr.Zero;
