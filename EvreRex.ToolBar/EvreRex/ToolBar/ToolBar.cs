@@ -593,24 +593,12 @@ namespace EvreRex.ToolBar
             {
                 // The slot index comes from the same start, usable length and slot split as the
                 // horizontal tool drawing. On page 1, slot 2 is tool 6.
-                buttonSize = (int)(Math.Round(GetB(Border.Left)));
-                if (this.Dock == DockStyle.Left || this.Dock == DockStyle.Right)
-                    buttonSize = this.Width - buttonSize - this.Radius;
-                else if (this.Dock == DockStyle.Fill)
-                    buttonSize = this.Width - buttonSize;
-                else
-                    buttonSize = this.Width - buttonSize - (this.Radius + this.Radius);
+                buttonSize = ToolsLength((int)(Math.Round(GetB(Border.Left))));
                 indice = SlotAt(point.X, (this.Dock != DockStyle.Left && this.Dock != DockStyle.Fill) ? this.Radius : 0, buttonSize);
             }
             else
             {
-                buttonSize = (int)(Math.Round(GetB(Border.Top)));
-                if (Dock == DockStyle.Top || Dock == DockStyle.Bottom)
-                    buttonSize = this.Height - buttonSize - this.Radius;
-                else if (Dock == DockStyle.Fill)
-                    buttonSize = this.Height - buttonSize;
-                else
-                    buttonSize = this.Height - buttonSize - this.Radius * 2;
+                buttonSize = ToolsLength((int)(Math.Round(GetB(Border.Top))));
                 indice = SlotAt(point.Y, (Dock != DockStyle.Fill) ? this.Radius : 0, buttonSize);
             }
             
@@ -625,6 +613,27 @@ namespace EvreRex.ToolBar
         #endregion
 
         #region Private
+
+        /// <summary>
+        /// The length the tools share along the orientation: the control's size less the border
+        /// and the rounded ends that the dock leaves.
+        /// </summary>
+        private int ToolsLength(int border)
+        {
+            if (Orientation == Orientation.Vertical)
+            {
+                if (Dock == DockStyle.Top || Dock == DockStyle.Bottom)
+                    return this.Height - border - this.Radius;
+                if (Dock == DockStyle.Fill)
+                    return this.Height - border;
+                return this.Height - border - this.Radius * 2;
+            }
+            if (this.Dock == DockStyle.Left || this.Dock == DockStyle.Right)
+                return this.Width - border - this.Radius;
+            if (this.Dock == DockStyle.Fill)
+                return this.Width - border;
+            return this.Width - border - (this.Radius + this.Radius);
+        }
 
         /// <summary>
         /// Returns the slot under a position, using the same start, length and remainder split as
@@ -995,13 +1004,7 @@ namespace EvreRex.ToolBar
             
             {
                 starty = (int)(Math.Round(GetB(Border.Top)));
-
-                if (Dock == DockStyle.Top || Dock == DockStyle.Bottom)
-                    size = this.Height - starty - this.Radius;
-                else if (Dock == DockStyle.Fill)
-                    size = this.Height - starty - 0;
-                else
-                    size = this.Height - starty - this.Radius * 2;
+                size = ToolsLength(starty);
 
                 // The slot size is the usable length divided by ToolsPerPage. The remainder is
                 // spread one pixel at a time over the first slots. For example, 150 px at 4 per
@@ -1120,13 +1123,7 @@ namespace EvreRex.ToolBar
             
             {
                 x = (int)(Math.Round(GetB(Border.Left)));
-
-                if (this.Dock == DockStyle.Left || this.Dock == DockStyle.Right)
-                    size = this.Width - x - this.Radius;
-                else if (this.Dock == DockStyle.Fill)
-                    size = this.Width - x - 0;
-                else
-                    size = this.Width - x - (this.Radius + this.Radius);
+                size = ToolsLength(x);
                 // Same slot split as the vertical layout, using width. For example, a width of 150
                 // with 4 per page gives 37 px slots, and the first two are widened to 38.
                 i = size / ToolsPerPage;
