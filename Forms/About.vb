@@ -20,8 +20,9 @@ Public Class About
 
             'Open the release notes into the text box
             If System.IO.File.Exists(szPath) Then
-                Dim sFile As System.IO.StreamReader = System.IO.File.OpenText(szPath)
-                TextBox1.Text = sFile.ReadToEnd()
+                Using sFile As System.IO.StreamReader = System.IO.File.OpenText(szPath)
+                    TextBox1.Text = sFile.ReadToEnd()
+                End Using
             Else
                 TextBox1.Text = "Release Notes not found."
             End If
