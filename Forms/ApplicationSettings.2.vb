@@ -330,15 +330,17 @@ Partial Public Class ApplicationSettings
          Try
             Dim StoredSite As Boolean = False
             Dim sError As String = String.Empty
-            ' The combo index is advanced in step with the list walk, so it ends on the matching
+            ' A counter is advanced in step with the list walk, and the combo is set to the matching
             ' entry. For example, with IDs {5, 9, 12} and Value 9, the loop exits at index 1.
             cmbSite.SelectedItemIndex = 0
+            Dim intIndex As Integer = 0
             For Each lst As ComboBoxItem In lstSites
                If lst.ID = Value Then
+                  cmbSite.SelectedItemIndex = intIndex
                   StoredSite = True
                   Exit For
                End If
-               cmbSite.SelectedItemIndex += 1
+               intIndex += 1
             Next
 
             ' When no ID matches, the index is reset to the first site, the user is told, and the
