@@ -89,11 +89,11 @@ Partial Class ApplicationSettings
 
         Dim ctlTempControl As Control
         For Each ctlTempControl In pnlSettings3.Controls
-            ' Every page 3 control below Y 115 moves up 60, so Y 200 becomes 140.
-            If ctlTempControl.Location.Y > 115 Then
-                ctlTempControl.Location = New Point(ctlTempControl.Location.X, ctlTempControl.Location.Y - 60)
-            ElseIf ctlTempControl.Location.Y > 260 Then
+            ' Page 3 controls below Y 115 move up 60, so Y 200 becomes 140, and those below Y 260 move up 65.
+            If ctlTempControl.Location.Y > 260 Then
                 ctlTempControl.Location = New Point(ctlTempControl.Location.X, ctlTempControl.Location.Y - 65)
+            ElseIf ctlTempControl.Location.Y > 115 Then
+                ctlTempControl.Location = New Point(ctlTempControl.Location.X, ctlTempControl.Location.Y - 60)
             End If
         Next
 
@@ -148,9 +148,6 @@ Partial Class ApplicationSettings
                 Return True
             End If
 
-            ' Resetting to 0 makes the loop below adopt the first returned site as current. If a
-            ' later step fails, the setting is left at 0 in memory.
-            BusinessObjects.Common.gobjSettings.CurrentSiteID = 0
             mobjAccessMyData = New DataAccess.AccessMyData(BusinessObjects.Common.gobjSettings.DatabaseConnectionString)
 
             Dim tblDetails As New DataSet("SiteMasterdata")
@@ -163,6 +160,10 @@ Partial Class ApplicationSettings
                 szErrorMessage = "No Sites have been returned from TelroVik."
                 Return False
             End If
+
+            ' Resetting to 0 makes the loop below adopt the first returned site as current. If a
+            ' later step fails, the setting is left at 0 in memory.
+            BusinessObjects.Common.gobjSettings.CurrentSiteID = 0
 
             szSQLStatement = "DELETE FROM Site"
 
@@ -426,6 +427,7 @@ Partial Class ApplicationSettings
                 BinReceiptsUsePickBlock = .BinReceiptsUsePickBlock
             End With
         Catch ex As Exception
+            BusinessObjects.Common.DisplayMessageBox(BusinessObjects.Common.ErrorType.Error, Me, "Setup Error", ex.Message, BusinessObjects.Common.gobjRFConnection.IsConnected)
             Stop
         End Try
 
