@@ -249,14 +249,15 @@ Partial Public Class BinReceipt
             BusinessObjects.Common.DisplayMessageBox(BusinessObjects.Common.ErrorType.Err, Me _
                     , "Open Form Error", ex.Message _
                     , BusinessObjects.Common.gobjRFConnection.IsConnected)
+            Exit Sub
         Finally
 
             mbFormIsLoading = False
             RePopulateRoomsBySite()
         End Try
 
-        ' Reached only when no Exit Sub ran, so a missing scanner or empty masterdata leaves the
-        ' form hidden.
+        ' Reached only when no Exit Sub ran, so a missing scanner, empty masterdata or a setup
+        ' error leaves the form hidden.
         Me.Show()
 
         Cursor.Current = Cursors.Default
@@ -281,8 +282,7 @@ Partial Public Class BinReceipt
                 ' Assumes the combo items are in the same order as lstTruckingCompany, so the loop
                 ' counter is also the combo index.
                 For Each itm As ComboBoxItem In lstTruckingCompany
-                    cmbTruckCompany.SelectedItemIndex = iCount
-                    If itm.ID = .BinReceiptTruckCompanyDefault Then Exit For
+                    If itm.ID = .BinReceiptTruckCompanyDefault Then cmbTruckCompany.SelectedItemIndex = iCount : Exit For
                     iCount += 1
                 Next
             End If
@@ -294,8 +294,7 @@ Partial Public Class BinReceipt
                 ' Same matching as the truck company: lstPickGang order must match the order of
                 ' the cmbPickGang items.
                 For Each itm As ComboBoxItem In lstPickGang
-                    cmbPickGang.SelectedItemIndex = iCount
-                    If itm.ID = .BinReceiptPickGangDefault Then Exit For
+                    If itm.ID = .BinReceiptPickGangDefault Then cmbPickGang.SelectedItemIndex = iCount : Exit For
                     iCount += 1
                 Next
             End If
@@ -307,8 +306,7 @@ Partial Public Class BinReceipt
                 ' Same matching again: lstBinType order must match the order of the cmbBinType
                 ' items.
                 For Each itm As ComboBoxItem In lstBinType
-                    cmbBinType.SelectedItemIndex = iCount
-                    If itm.ID = .BinReceiptBinTypeDefault Then Exit For
+                    If itm.ID = .BinReceiptBinTypeDefault Then cmbBinType.SelectedItemIndex = iCount : Exit For
                     iCount += 1
                 Next
             End If
