@@ -42,6 +42,7 @@ Partial Public Class BinReceipt
                             If Not SaveReceipt(szError) Then
                                 ' Exit Function returns False, so the envelope stays up.
                                 ' SaveReceipt has already shown its own message.
+                                Me.Menu = New MainMenu
                                 Exit Function
                             Else
                                 Me.mbIsDirty = False
@@ -105,6 +106,7 @@ Partial Public Class BinReceipt
                             .BinReceiptStickyRowID = Me.lstLocationRow.Item(Me.cmbRow.SelectedItemIndex).ID
                             If Not .SaveSettings Then
                                 szError = "Error saving Room and Row ID's"
+                                DisplayMessageBox(ErrorType.Critical, Me, "SwapPanels", szError, gobjRFConnection.IsConnected)
                                 ' Exit Function returns False. The panel is not swapped and the
                                 ' bin count warning is skipped.
                                 Exit Function
@@ -354,8 +356,8 @@ Partial Public Class BinReceipt
             mobjReceipt.ReceivedDate = New Date(ReceivedDate.Year, ReceivedDate.Month, ReceivedDate.Day, Now.Hour, Now.Minute, Now.Second)
             mobjReceipt.ExpectedQuantity = ExpectedQuantity
             mobjReceipt.SiteID = Me.lstSites.Item(Me.cmbSite.SelectedItemIndex).ID
-            ' A non-numeric temperature throws here. The Catch then returns False without showing
-            ' a message.
+            ' A non-numeric temperature throws here. The Catch then shows a message and returns
+            ' False.
             mobjReceipt.TempMin = CDec(TempMin)
             mobjReceipt.TempMax = CDec(TempMax)
             mobjReceipt.TempAvg = CDec(TempAvg)
@@ -366,6 +368,7 @@ Partial Public Class BinReceipt
             Return True
         Catch ex As Exception
             szErrorMessage = ex.Message
+            DisplayMessageBox(ErrorType.Info, Me.pnlEnvelope, "Save Receipt Error :", szErrorMessage, gobjRFConnection.IsConnected)
         Finally
             ' Finally runs on success, on failure and on the early return. If CInt throws here,
             ' that exception goes to the caller, because it is outside the Catch.
