@@ -477,10 +477,11 @@ Partial Public Class BinReceipt
                 objCmbDT.Columns.Add(nMasterdata.ToString & "ID", System.Type.GetType("System.String"))
                 objCmbDT.Columns.Add("Description", System.Type.GetType("System.String"))
 
-                ' If a read fails, loading stops with no message, leaving the later lists and
-                ' combos unfilled.
+                ' If a read fails, its message is shown, and an empty table shows none. Either way
+                ' loading moves on to the next list.
                 If Not GetMasterdata(objCmbDT, gobjSettings.DatabaseConnectionString, szErrorMessage, "") Then
-                    Exit Sub
+                    If szErrorMessage.Length > 0 Then DisplayMessageBox(ErrorType.Error, Me, "LoadCombos", szErrorMessage, gobjRFConnection.IsConnected)
+                    Continue For
                 End If
                 For Each objRow As DataRow In objCmbDT.Rows
                     objComboItem = New ComboBoxItem
