@@ -264,7 +264,7 @@ Partial Public Class ConditionCheck
     Private Function ValidateAndUpdateQCPin(ByRef szErrorMessage As String) As Boolean
         Dim bRetVal As Boolean
         Dim datQCPin As New DataTable("QCPin")
-        Dim odatQCPin As AccessMyData
+        Dim odatQCPin As AccessMyData = Nothing
         Dim strSQL As String = String.Empty
         Dim szQCPinDescription As String = String.Empty
 
@@ -323,6 +323,8 @@ Partial Public Class ConditionCheck
             bRetVal = True
         Catch ex As Exception
             szErrorMessage = "ValidateAndUpdateQCPin :" & ex.Message
+        Finally
+            If odatQCPin IsNot Nothing Then odatQCPin.Dispose()
         End Try
         Return bRetVal
     End Function
@@ -334,7 +336,7 @@ Partial Public Class ConditionCheck
     Private Function ValidateAndUpdateQCUser(ByRef szErrorMessage As String) As Boolean
         Dim bRetVal As Boolean
         Dim datQCPin As New DataTable("QCPin")
-        Dim odatQCPin As AccessMyData
+        Dim odatQCPin As AccessMyData = Nothing
         Dim strSQL As String = String.Empty
 
         Try
@@ -372,6 +374,8 @@ Partial Public Class ConditionCheck
             bRetVal = True
         Catch ex As Exception
             szErrorMessage = "ValidateQCPin :" & ex.Message
+        Finally
+            If odatQCPin IsNot Nothing Then odatQCPin.Dispose()
         End Try
         Return bRetVal
     End Function
