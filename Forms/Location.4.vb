@@ -323,9 +323,10 @@ Partial Public Class Location
                         Exit Sub
                     End If
 
-                    ' On a failed save the error text is not shown here, and the entered values
+                    ' On a failed save the error text is shown here, and the entered values
                     ' stay in place.
                     If Not obj.SaveLocation(szErrorMessage) Then
+                        DisplayMessageBox(ErrorType.Stop, Me, "Save Location Error", szErrorMessage, gobjRFConnection.IsConnected)
                         Exit Sub
                     End If
 
