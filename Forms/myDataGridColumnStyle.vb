@@ -9,20 +9,22 @@ Public Class myDataGridColumnStyle : Inherits DataGridColumnStyle
             RaiseEvent PaintCell(bounds.X + (bounds.Width / 2), bounds.Y + (bounds.Height / 2), szData, foreBrush, backBrush, MappingName)
 
             Dim sizestring As SizeF
-            Do
-                sizestring = g.MeasureString(szData, New Font("Tahoma", 9.0, FontStyle.Regular))
-                ' Drops one trailing character per pass until the text is strictly narrower than
-                ' the cell.
-                If sizestring.Width < bounds.Width Then
-                    Exit Do
-                End If
-                szData = Mid(szData, 1, szData.Length - 1)
-            Loop
+            Using cellFont As New Font("Tahoma", 9.0, FontStyle.Regular)
+                Do
+                    sizestring = g.MeasureString(szData, cellFont)
+                    ' Drops one trailing character per pass until the text is strictly narrower than
+                    ' the cell.
+                    If sizestring.Width < bounds.Width Then
+                        Exit Do
+                    End If
+                    szData = Mid(szData, 1, szData.Length - 1)
+                Loop
 
-            ' Uses the brush the handler may have swapped.
-            g.FillRectangle(backBrush, bounds)
+                ' Uses the brush the handler may have swapped.
+                g.FillRectangle(backBrush, bounds)
 
-            g.DrawString(szData, New Font("Tahoma", 9.0, FontStyle.Regular), foreBrush, bounds.X, bounds.Y)
+                g.DrawString(szData, cellFont, foreBrush, bounds.X, bounds.Y)
+            End Using
         Catch ex As Exception
         End Try
 
