@@ -185,6 +185,9 @@ Public Class Bin
             End If
         Catch ex As Exception
             szErrorMessage = "DeleteBin :" & ex.Message
+        Finally
+            If dataDB IsNot Nothing Then dataDB.Dispose()
+            dataDB = Nothing
         End Try
 
     End Function
@@ -256,7 +259,7 @@ Public Class Bin
         Finally
             ' Finally also runs after each early Return above, so the data object is disposed on
             ' the duplicate and failure paths too.
-            dataDB.Dispose()
+            If dataDB IsNot Nothing Then dataDB.Dispose()
             dataDB = Nothing
         End Try
 
