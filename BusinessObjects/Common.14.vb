@@ -5,7 +5,7 @@ Partial Public Module Common
         Try
             objAccessMyData = New DataAccess.AccessMyData(szDatabaseConnectionString)
             If Not objAccessMyData.OpenRecord(szSQL, dat, szErrorMessage) Then
-                If dat.Rows.Count = 0 Then szErrorMessage = "No Material Group(s) cached in TelroVik Mobile."
+                If String.IsNullOrEmpty(szErrorMessage) AndAlso dat.Rows.Count = 0 Then szErrorMessage = "No Material Group(s) cached in TelroVik Mobile."
                 Return False
             End If
             Return True
