@@ -11,6 +11,8 @@ Partial Public Module Common
             Return True
         Catch ex As Exception
             szErrorMEssage = "GetRecordCount :" & ex.Message
+        Finally
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
     End Function
 End Module
