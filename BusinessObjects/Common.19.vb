@@ -18,6 +18,7 @@ Partial Public Module Common
 
         Catch ex As Exception
             szErrorMessage = "GetMaterialGroupPalletTypeIDIfExists :" & ex.Message
+            Return False
         Finally
             objAccessMyData.Dispose()
         End Try
