@@ -32,6 +32,9 @@ Partial Public Module Common
             Return True
         Catch ex As Exception
             Debugger.Break()
+            UnSetupScanner()
+            MsgBox("Scanner setup failed: " & ex.Message)
+            Return False
         End Try
 
     End Function
