@@ -13,7 +13,7 @@ Partial Public Module Common
             For Each dr As DataRow In tbl.Rows
                 Dim szDesc As String = CType(dr(tbl.Columns(1).ColumnName), String)
                 If szDesc.Contains("'") Then
-                    szDesc = Replace(szDesc, "'", "")
+                    szDesc = Replace(szDesc, "'", "''")
                 End If
                 If dr(tbl.Columns(0).ColumnName) = -1 Then
                     Continue For
