@@ -103,6 +103,7 @@ Partial Public Module Common
             szErrorMessage = "SendAllLocations :" & ex.Message
         Finally
             Windows.Forms.Cursor.Current = Cursors.Default
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
     End Function
 
