@@ -18,6 +18,7 @@ Partial Public Module Common
             szString = Mid(szString, 1, Len(szString) - 1)
         End While
 
+        g.Dispose()
         Return szString
     End Function
 End Module
