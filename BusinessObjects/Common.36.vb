@@ -40,7 +40,7 @@ Partial Public Module Common
             Catch ex As Exception
                 Return Nothing
             Finally
-                objAccessMyData.Dispose()
+                If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
             End Try
 
         End Get
@@ -96,7 +96,7 @@ Partial Public Module Common
             Catch ex As Exception
                 Return Nothing
             Finally
-                objAccessMyData.Dispose()
+                If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
             End Try
 
         End Get
