@@ -67,10 +67,10 @@ Partial Public Module Common
             gobjTelroVikWeb.Url = szURL
             dtServerTime = gobjTelroVikWeb.GetServerDateTime
 
-            OpenNETCF.Win32.DateTimeEx.SetLocalTime(dtServerTime)
             If dtServerTime = Nothing Then
                 Return False
             End If
+            OpenNETCF.Win32.DateTimeEx.SetLocalTime(dtServerTime)
             gobjSettings.WebserviceAddress = szURL
             If Not gobjSettings.SaveSettings Then
                 szErrorMessage = "Could not save Settings File"
