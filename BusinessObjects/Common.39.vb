@@ -83,7 +83,7 @@ Partial Public Module Common
 
             If nReceiptID = -1 Then Return objTable
             objAccessMyData = New DataAccess.AccessMyData(DatabaseConnectionString)
-            szSQL = "SELECT COUNT(Bin.BinID) AS Current, Receipt.ExpectedBins as Expected FROM Bin LEFT OUTER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE Receipt.ReceiptID =" & nReceiptID
+            szSQL = "SELECT COUNT(Bin.BinID) AS Current, Receipt.ExpectedBins as Expected FROM Bin LEFT OUTER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE Receipt.ReceiptID =" & nReceiptID & " GROUP BY Receipt.ExpectedBins"
             If Not objAccessMyData.OpenRecord(szSQL, objTable, szErrorMessage) Then
                 MsgBox("GarnevikCurrentBinsProgressBarUpdate.objAccessMyData.OpenRecord :" & szErrorMessage)
             End If
