@@ -16,6 +16,7 @@ Partial Public Module Common
                 szSQL = "SELECT DISTINCT Bin.BinLotID AS BinLot, Bin.EndOfMA, Bin.Temperature AS BinTemperature FROM Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE Receipt.ReceiptID =" & nReceiptID
             End If
             objAccessMyData.OpenRecord(szSQL, dt, szErrorMessage)
+            If szErrorMessage <> String.Empty Then Throw New Exception(szErrorMessage)
             For Each dr As DataRow In dt.Rows
                 If dr("EndOfMA") = 0 Then
                     dr("EndOfMA") = "False"
@@ -28,7 +29,7 @@ Partial Public Module Common
             Next
             Return dt
         Catch ex As Exception
-            Return dt
+            Throw
         End Try
     End Function
 
@@ -48,9 +49,10 @@ Partial Public Module Common
             objAccessMyData = New DataAccess.AccessMyData(szDataBaseConnection)
             Dim szSQL As String = "SELECT DISTINCT Bin.BinLotID AS BinLot, Bin.Temperature AS BinTemperature FROM Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE Receipt.ReceiptID =" & nReceiptID
             objAccessMyData.OpenRecord(szSQL, dt, szErrorMessage)
+            If szErrorMessage <> String.Empty Then Throw New Exception(szErrorMessage)
             Return dt
         Catch ex As Exception
-            Return dt
+            Throw
         End Try
     End Function
 
@@ -74,9 +76,10 @@ Partial Public Module Common
             objAccessMyData = New DataAccess.AccessMyData(szDataBaseConnection)
             Dim szSQL As String = "SELECT DISTINCT Bin.BinLotID , Bin.BinLotID AS BinLot, Bin.Temperature FROM Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE Receipt.ReceiptID =" & nReceiptID
             objAccessMyData.OpenRecord(szSQL, dt, szErrorMessage)
+            If szErrorMessage <> String.Empty Then Throw New Exception(szErrorMessage)
             Return dt
         Catch ex As Exception
-            Return dt
+            Throw
         End Try
     End Function
 
