@@ -58,7 +58,7 @@ Partial Public Module Common
                         Case "PickGangPrefix"
                             .BinReceiptPickGangPrefix = dr("Value").ToString
                         Case "AlertUserToSettingsChange"
-                            bAlertUserToSETTINGSChange = True
+                            bAlertUserToSETTINGSChange = CBool(dr("Value"))
                         Case "AllowUsersToChangeGlobalSettings"
                             .AllowUsersToChangeGlobalSettings = dr("Value")
                         Case "AutoLogout"
