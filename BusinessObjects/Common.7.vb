@@ -68,7 +68,7 @@ Partial Public Module Common
             End Select
 
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
 
     End Function
@@ -136,10 +136,9 @@ Partial Public Module Common
                 Else
                     szData &= "Success - Time Taken = "
                 End If
+                objTimeTaken = Now - dtStart
+                szData &= CLng(objTimeTaken.TotalMilliseconds) & vbCrLf
             Next
-
-            objTimeTaken = Now - dtStart
-            szData &= objTimeTaken.Milliseconds & vbCrLf
 
             szData &= "Contacting Web Service :" & vbCrLf & gobjTelroVikWeb.Url & vbCrLf
             dtServer = gobjTelroVikWeb.GetServerDateTime
