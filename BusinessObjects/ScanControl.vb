@@ -17,16 +17,6 @@ Public Class ScanControlSerialPort1
 
             'Serial Port 2 
             With MySerialPort2
-                ' The DataReceived handler is attached only when Open succeeds. Otherwise
-                ' Available stays False and this instance never raises OnScan.
-                If Not .Open() Then
-                    mbAvailable = False
-                    MsgBox("Serial Port #2 is not available.")
-                Else
-                    mbAvailable = True
-                    AddHandler MySerialPort2.DataReceived, AddressOf pvteSerialDataReceived
-                End If
-
                 .Settings.BaudRate = OpenNETCF.IO.Serial.BaudRates.CBR_9600
                 .Settings.Parity = OpenNETCF.IO.Serial.Parity.NOPARITY
                 .Settings.StopBits = OpenNETCF.IO.Serial.StopBits.ONESTOPBIT
@@ -40,6 +30,16 @@ Public Class ScanControlSerialPort1
                 .InputLen = 0
 
                 .DetailedSettings.RTSControl = OpenNETCF.IO.Serial.RTSControlFlows.Handshake
+
+                ' The DataReceived handler is attached only when Open succeeds. Otherwise
+                ' Available stays False and this instance never raises OnScan.
+                If Not .Open() Then
+                    mbAvailable = False
+                    MsgBox("Serial Port #2 is not available.")
+                Else
+                    mbAvailable = True
+                    AddHandler MySerialPort2.DataReceived, AddressOf pvteSerialDataReceived
+                End If
             End With
 
         Catch ex As System.Exception
