@@ -29,7 +29,7 @@ Public Class ScanControlSymbolSeries
             objBarcode = New Symbol.Barcode.Barcode
             objBarcode.EnableScanner = True
         Catch ex As Exception
-            RaiseEvent ErrorHasOccured(ex.Message)
+            Throw
         End Try
     End Sub
 
