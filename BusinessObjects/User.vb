@@ -168,6 +168,7 @@ Public Class User
                                     Return False
                                 End If
                                 AppUserID = datUser.Rows(0)("AppUserID")
+                                szUsername = gobjSettings.LastUserLogin
                                 GoTo AppIDSet
                             End If
                         Else
@@ -176,6 +177,10 @@ Public Class User
                         End If
                     End If
 
+                End If
+                If datUser.Rows(0)("Password").ToString() <> szPassword Then
+                    szErrorMessage = "Invalid password"
+                    Return False
                 End If
                 AppUserID = datUser.Rows(0)("AppUserID")
             End If
