@@ -60,7 +60,7 @@ Public Class AccessMyData
             ' SQLite can open an empty file as a new database. The tables are created later by
             ' CheckDatabaseStructure.
             If Not File.Exists(szDatabasePath) Then
-                File.Create(szDatabasePath)
+                File.Create(szDatabasePath).Close()
             End If
             GC.Collect()
             '-- checking open database
@@ -203,8 +203,10 @@ Public Class AccessMyData
                 szQuery = "DELETE FROM MaterialGroup"
                 tblData = New AccessMyData(szDatabaseConnection)
                 If Not tblData.ExecuteNonQuery(szQuery, szErrorMessage) Then
+                    tblData.Dispose()
                     Return False
                 End If
+                tblData.Dispose()
             End If
             bIsNewColumn = False
             If Not HandleColumnAdditions(szDatabaseConnection, "Room", "ProductionFacilityID", "INTEGER", "-1", szErrorMessage, bIsNewColumn) Then
@@ -217,12 +219,15 @@ Public Class AccessMyData
                 szQuery = "DELETE FROM PickGang"
                 tblData = New AccessMyData(szDatabaseConnection)
                 If Not tblData.ExecuteNonQuery(szQuery, szErrorMessage) Then
+                    tblData.Dispose()
                     Return False
                 End If
+                tblData.Dispose()
 
                 szQuery = "DELETE FROM Room"
                 tblData = New AccessMyData(szDatabaseConnection)
                 If Not tblData.ExecuteNonQuery(szQuery, szErrorMessage) Then
+                    tblData.Dispose()
                     Return False
                 End If
                 tblData.Dispose()
@@ -234,6 +239,7 @@ Public Class AccessMyData
             If Not HandleColumnAdditions(szDatabaseConnection, "MaterialGroup", "TruckCompanyID", "INTEGER", "-1", szErrorMessage, bIsNewColumn) Then
                 Return False
             End If
+            Dim bMaterialGroupColumnsExist As Boolean = bIsNewColumn
             '-- delete the data
             If Not bIsNewColumn Then
                 Dim tblData As AccessMyData = Nothing
@@ -241,17 +247,22 @@ Public Class AccessMyData
                 szQuery = "DELETE FROM BinType"
                 tblData = New AccessMyData(szDatabaseConnection)
                 If Not tblData.ExecuteNonQuery(szQuery, szErrorMessage) Then
+                    tblData.Dispose()
                     Return False
                 End If
+                tblData.Dispose()
 
                 szQuery = "DELETE FROM PickGang"
                 tblData = New AccessMyData(szDatabaseConnection)
                 If Not tblData.ExecuteNonQuery(szQuery, szErrorMessage) Then
+                    tblData.Dispose()
                     Return False
                 End If
+                tblData.Dispose()
                 szQuery = "DELETE FROM TruckCOmpany"
                 tblData = New AccessMyData(szDatabaseConnection)
                 If Not tblData.ExecuteNonQuery(szQuery, szErrorMessage) Then
+                    tblData.Dispose()
                     Return False
                 End If
                 tblData.Dispose()
@@ -265,14 +276,16 @@ Public Class AccessMyData
                 Return False
             End If
             '-- delete the data
-            If Not bIsNewColumn Then
+            If Not bMaterialGroupColumnsExist Then
                 Dim tblData As AccessMyData = Nothing
 
                 szQuery = "DELETE FROM MaterialGroup"
                 tblData = New AccessMyData(szDatabaseConnection)
                 If Not tblData.ExecuteNonQuery(szQuery, szErrorMessage) Then
+                    tblData.Dispose()
                     Return False
                 End If
+                tblData.Dispose()
             End If
 
             bIsNewColumn = False
