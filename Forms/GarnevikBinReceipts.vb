@@ -216,11 +216,13 @@ Partial Class GarnevikBinReceipts
                     If mbIsDirty Then
                         If Not FormIsValid(pnlOld, szErrorMessage) Then
                             Common.DisplayMessageBox(Common.ErrorType.Warning, pnlEnvelope, "Invalid Envelope", szErrorMessage, Common.gobjRFConnection.IsConnected())
+                            Me.Menu = New MainMenu()
                             Return False
                         End If
                         If Not SaveReceipt(szErrorMessage) Then
                             MsgBox("Save Receipt Error :" & szErrorMessage)
                             ' Exit Function returns False, so the panel does not change.
+                            Me.Menu = New MainMenu()
                             Exit Function
                         End If
                         With Common.gobjSettings
