@@ -9,7 +9,7 @@ Partial Public Module Common
         Catch ex As Exception
             szErrorMessage = "DeleteBin :" & ex.Message
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
 
     End Function

@@ -12,7 +12,7 @@ Partial Public Module Common
         Catch ex As Exception
             szErrorMessage = "GetMaterialGroups :" & ex.Message
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
     End Function
 End Module

@@ -23,7 +23,7 @@ Partial Public Module Common
         Catch ex As Exception
             szErrorMessage = "GetMaterialGroupVersion :" & ex.Message
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
     End Function
 End Module

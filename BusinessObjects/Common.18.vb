@@ -23,7 +23,7 @@ Partial Public Module Common
         Catch ex As Exception
             szErrorMessage = "GetMasterdata :" & ex.Message
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
 
     End Function

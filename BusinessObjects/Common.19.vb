@@ -20,7 +20,7 @@ Partial Public Module Common
             szErrorMessage = "GetMaterialGroupPalletTypeIDIfExists :" & ex.Message
             Return False
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
         Return True
 

@@ -41,7 +41,7 @@ Partial Public Module Common
             szErrorMessage = ": " & ex.Message & " for table " & tbl.TableName
 
         Finally
-            objAccessLocalData.Dispose()
+            If objAccessLocalData IsNot Nothing Then objAccessLocalData.Dispose()
         End Try
 
     End Function
@@ -75,7 +75,7 @@ Partial Public Module Common
             szErrorMessage = ":" & ex.Message
 
         Finally
-            objAccessLocalData.Dispose()
+            If objAccessLocalData IsNot Nothing Then objAccessLocalData.Dispose()
         End Try
 
     End Function

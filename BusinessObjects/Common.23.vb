@@ -12,7 +12,7 @@ Partial Public Module Common
         Catch ex As Exception
             szErrorMessage = "SaveSiteColour :" & ex.Message
         Finally
-            objAccessLocalData.Dispose()
+            If objAccessLocalData IsNot Nothing Then objAccessLocalData.Dispose()
         End Try
 
     End Function

@@ -30,7 +30,7 @@ Partial Public Module Common
         Catch ex As Exception
             szErrorMessage = "GetSites :" & ex.Message
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
     End Function
 End Module

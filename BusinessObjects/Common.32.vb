@@ -17,7 +17,7 @@ Partial Public Module Common
         Catch ex As Exception
             szErrorMessage = "GetMaterialGroupTruckCompanyIDIfExists :" & ex.Message
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
         Return -1
     End Function

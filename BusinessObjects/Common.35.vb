@@ -151,7 +151,7 @@ Partial Public Module Common
         Catch ex As Exception
             szErrorMessage = "GetBatchedLocationCount :" & ex.Message
         Finally
-            objAccessMyData.Dispose()
+            If objAccessMyData IsNot Nothing Then objAccessMyData.Dispose()
         End Try
     End Function
 

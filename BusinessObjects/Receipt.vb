@@ -309,7 +309,7 @@ Public Class Receipt
         Catch ex As Exception
             szErrorMessage = "OpenReceipt :" & ex.Message
         Finally
-            objDataAccess.Dispose()
+            If objDataAccess IsNot Nothing Then objDataAccess.Dispose()
             objDataAccess = Nothing
         End Try
     End Function
@@ -378,7 +378,7 @@ Public Class Receipt
         Catch ex As Exception
             szErrorMessage = "SaveEnvelope :" & ex.Message
         Finally
-            objDataAccess.Dispose()
+            If objDataAccess IsNot Nothing Then objDataAccess.Dispose()
             objDataAccess = Nothing
         End Try
     End Function

@@ -179,7 +179,7 @@ Partial Public Class ConditionCheck
     Private Function SendConditionCheckToTelroVik(ByRef szErrorMessage As String) As Boolean
         Dim dtHeader As System.Data.DataTable,
             dtSampleDefects As System.Data.DataTable,
-            oFD As DataAccess.AccessMyData
+            oFD As DataAccess.AccessMyData = Nothing
         Dim strSQL As String = String.Empty
         Dim strEventLogFunctionType As String = String.Empty
         Dim strEventLogNotes As String = String.Empty
@@ -280,6 +280,7 @@ Partial Public Class ConditionCheck
             szErrorMessage = "SendConditionCheckToTelroVik :" & ex.Message
         Finally
             Cursor.Current = Cursors.Default
+            If oFD IsNot Nothing Then oFD.Dispose()
         End Try
     End Function
 
@@ -329,7 +330,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "UpdateTransfer :" & ex.Message
         Finally
-            oFD.Dispose()
+            If oFD IsNot Nothing Then oFD.Dispose()
             oFD = Nothing
         End Try
     End Function
@@ -360,7 +361,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "SetConditionCheckStatus :" & ex.Message
         Finally
-            oFD.Dispose()
+            If oFD IsNot Nothing Then oFD.Dispose()
             oFD = Nothing
         End Try
     End Function
@@ -406,7 +407,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "UpdateTransfer :" & ex.Message
         Finally
-            oFD.Dispose()
+            If oFD IsNot Nothing Then oFD.Dispose()
             oFD = Nothing
         End Try
     End Function
@@ -448,7 +449,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "UpdateTransfer :" & ex.Message
         Finally
-            oFD.Dispose()
+            If oFD IsNot Nothing Then oFD.Dispose()
             oFD = Nothing
         End Try
     End Function
@@ -486,7 +487,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "SaveSampleSize :" & ex.Message
         Finally
-            oFD.Dispose()
+            If oFD IsNot Nothing Then oFD.Dispose()
             oFD = Nothing
         End Try
     End Function
@@ -512,7 +513,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "UpdateTransfer :" & ex.Message
         Finally
-            oFD.Dispose()
+            If oFD IsNot Nothing Then oFD.Dispose()
             oFD = Nothing
         End Try
     End Function

@@ -457,7 +457,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "NewConditionCheck :" & ex.Message
         Finally
-            odatCommonData.Dispose()
+            If odatCommonData IsNot Nothing Then odatCommonData.Dispose()
             odatCommonData = Nothing
         End Try
         Return bRetVal
@@ -507,7 +507,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "NewConditionCheck :" & ex.Message
         Finally
-            odatCommonData.Dispose()
+            If odatCommonData IsNot Nothing Then odatCommonData.Dispose()
             odatCommonData = Nothing
         End Try
         Return bRetVal
@@ -658,7 +658,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "DisplayDefects :" & ex.Message
         Finally
-            datAccess.Dispose()
+            If datAccess IsNot Nothing Then datAccess.Dispose()
             datAccess = Nothing
         End Try
     End Function
@@ -712,7 +712,7 @@ Partial Public Class ConditionCheck
         Catch ex As Exception
             szErrorMessage = "DisplayDefects :" & ex.Message
         Finally
-            datAccess.Dispose()
+            If datAccess IsNot Nothing Then datAccess.Dispose()
             datAccess = Nothing
         End Try
     End Function
