@@ -55,6 +55,12 @@ Public Class ServerJobTests
         Dim objReloaded As New Settings(Path.Combine(Path.GetDirectoryName(Common.gobjSettings.DatabaseConnectionString.Substring(Common.DatabaseConnectionString.Length)), Common.DeviceSettingsFileName), szError)
         Assert.Equal("W", objReloaded.RowPrefix)
         Assert.Equal(1, objReloaded.CurrentSiteID)
+
+        ' offline, the password stored at the last logon is checked
+        Common.gobjSettings.DevMode = True
+        Assert.False(objUser.Logon("picker", "wrong", szError, Nothing, bSiteFound, szSites))
+        szError = ""
+        Assert.True(objUser.Logon("picker", "kiwi1", szError, Nothing, bSiteFound, szSites), szError)
     End Sub
 
     <Fact>
@@ -79,6 +85,14 @@ Public Class ServerJobTests
         Assert.True(ResetMasterdata(TelroVikRFServer.MasterDataType.BinReceipts, Common.gobjSettings.DatabaseConnectionString, szError), szError)
         Assert.True(CheckForMasterdataAndDownload(TelroVikRFServer.MasterDataType.BinReceipts, szError), szError)
         Assert.Equal(2, Count("SELECT COUNT(*) FROM TruckCompany"))
+
+        ' a description keeps its apostrophe
+        Dim tblTruckCompany As New DataTable("TruckCompany")
+        tblTruckCompany.Columns.Add("TruckCompanyID")
+        tblTruckCompany.Columns.Add("Description")
+        tblTruckCompany.Rows.Add(7, "Bob's Haulage")
+        Assert.True(SaveMasterdata(tblTruckCompany, Common.gobjSettings.DatabaseConnectionString, szError), szError)
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM TruckCompany WHERE Description='Bob''s Haulage'"))
     End Sub
 
     Private Shared Function NewReceipt(szDocket As String, ParamArray arBins() As String) As Receipt

@@ -40,6 +40,20 @@ Public Class DatabaseStructureTests
                 Assert.True(objData.ExecuteNonQuery("INSERT INTO SystemSetting (Description, Value) VALUES ('Probe','1')", szError), szError)
                 Dim nCount As Integer = 0
                 Assert.True(objData.DoesThisRecordExist("SELECT COUNT(*) FROM User WHERE Username='torvovia'", nCount, szError), szError)
+                ' a material group table from before the pick gang and truck company columns
+                Assert.True(objData.ExecuteNonQuery("DROP TABLE MaterialGroup", szError), szError)
+                Assert.True(objData.ExecuteNonQuery("CREATE TABLE MaterialGroup (MaterialGroupID INTEGER, Description STRING, Colour STRING, PalletTypeID INTEGER, ProduceID INTEGER)", szError), szError)
+                Assert.True(objData.ExecuteNonQuery("INSERT INTO MaterialGroup (MaterialGroupID, Description) VALUES (1, 'Kiwifruit')", szError), szError)
+            Finally
+                objData.Dispose()
+            End Try
+            ' is upgraded and its rows, which lack those defaults, deleted
+            Assert.True(AccessMyData.CheckDatabaseStructure(szConnection, szError), szError)
+            objData = New AccessMyData(szConnection)
+            Try
+                Dim nCount As Integer = -1
+                objData.DoesThisRecordExist("SELECT COUNT(*) FROM MaterialGroup", nCount, szError)
+                Assert.Equal(0, nCount)
             Finally
                 objData.Dispose()
             End Try
