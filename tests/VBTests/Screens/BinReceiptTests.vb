@@ -102,9 +102,15 @@ Public Class BinReceiptTests
             Assert.Equal(1, ScreenDriver.Count("Receipt WHERE DocketNumber = '12350' AND TruckingCompanyID = 1"))
             d.Scan("1000000019")
             ScreenDriver.Tap(frm, "btnBack2")
+            ' a default truck company that the list lacks leaves the first one selected
+            Dim objData As New DataAccess.AccessMyData(Common.gobjSettings.DatabaseConnectionString)
+            Dim szError As String = ""
+            Assert.True(objData.ExecuteNonQuery("UPDATE BinReceiptDefaults SET TruckingCompanyID = 99", szError), szError)
+            objData.Dispose()
             ScreenDriver.Tap(frm, "btnNew")
             d.Scan("D00012351")
             ScreenDriver.Tap(frm, "btnNext1")
+            Assert.Equal(1, ScreenDriver.Count("Receipt WHERE DocketNumber = '12351' AND TruckingCompanyID = (SELECT TruckCompanyID FROM TruckCompany ORDER BY Description LIMIT 1)"))
             d.Scan("1000000019")
             ' a bin scanned twice on this docket only sounds
             d.Scan("1000000020")
