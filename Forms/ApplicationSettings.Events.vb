@@ -592,7 +592,7 @@ Partial Public Class ApplicationSettings
 
             ' The loop walks the Masterdata enum values from TargetLocation up to 5. Every member
             ' handled in the Select below must fall in that range.
-            For intColumnLoopCounter As Masterdata = Masterdata.TargetLocation To CType(5, Masterdata)
+            For intColumnLoopCounter As Masterdata = Masterdata.TargetLocation To Masterdata.ThirdParties
                 objData = New DataTable(intColumnLoopCounter.ToString)
                 ' TargetLocation reads from the Room table with an explicit query and uses RoomID.
                 ' The other tables are named after the enum member, with a "<Name>ID" column and

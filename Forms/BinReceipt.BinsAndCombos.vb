@@ -471,7 +471,7 @@ Partial Public Class BinReceipt
         Try
             ' The table name and ID column come from the enum name. For example, PickGang reads
             ' the column "PickGangID".
-            For nMasterdata As Masterdata = Masterdata.TruckCompany To CType(2, Masterdata)
+            For nMasterdata As Masterdata = Masterdata.TruckCompany To Masterdata.BinType
 
                 objCmbDT = New DataTable(nMasterdata.ToString)
                 objCmbDT.Columns.Add(nMasterdata.ToString & "ID", System.Type.GetType("System.String"))
