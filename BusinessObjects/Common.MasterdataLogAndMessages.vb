@@ -114,15 +114,15 @@ Partial Public Module Common
 
         Dim objPing As ICMPPing
         Dim nRetryCount As Integer = 0
-        Dim szPopulateDocketNumbers() As String
+        Dim szUrlParts() As String
         Dim dtServer As DateTime
         Dim objTimeTaken As TimeSpan
         Dim dtStart As DateTime
 
         Try
             objPing = New ICMPPing
-            szPopulateDocketNumbers = Split(gobjTelroVikWeb.Url, "/")
-            Dim ipHostInformation As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(Split(szPopulateDocketNumbers(2), ":")(0))
+            szUrlParts = Split(gobjTelroVikWeb.Url, "/")
+            Dim ipHostInformation As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(Split(szUrlParts(2), ":")(0))
 
             szData &= "* Network Diagnostics" & vbCrLf
             szData &= "Device Name : " & Net.Dns.GetHostName & vbCrLf

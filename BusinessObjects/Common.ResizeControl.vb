@@ -21,12 +21,12 @@ Partial Public Module Common
 
             ctl.Anchor = AnchorStyles.Top Or AnchorStyles.Left
 
-            Dim temp2 As Integer
+            Dim nClampedHeight As Integer
 
-            Dim temp3 As Integer
+            Dim nClampedWidth As Integer
 
-            temp2 = Math.Min(.Height, MyHeight)
-            temp3 = Math.Min(.Width, MyWidth)
+            nClampedHeight = Math.Min(.Height, MyHeight)
+            nClampedWidth = Math.Min(.Width, MyWidth)
             If .GetType().GetProperty("Top").CanRead() Then
                 .Top = CType((.Top * yScale), Integer)
             End If
@@ -34,10 +34,10 @@ Partial Public Module Common
                 .Left = CType((.Left * xScale), Integer)
             End If
             If .GetType().GetProperty("Width").CanRead() = True Then
-                .Width = CType((temp3 * xScale), Integer)
+                .Width = CType((nClampedWidth * xScale), Integer)
             End If
             If .GetType().GetProperty("Height").CanRead() Then
-                .Height = CType((temp2 * yScale), Integer)
+                .Height = CType((nClampedHeight * yScale), Integer)
             End If
 
             'Regular Text Fonts
