@@ -12,6 +12,7 @@ Partial Public Module Common
         Dim objTimeTaken As TimeSpan = Nothing
         Dim dsAllData As New DataSet("Data")
         Dim htReport As New Hashtable
+        Dim bFailed As Boolean = False
 
         Try
 
@@ -133,7 +134,7 @@ Start:
                         Dim szValue As String
                         If MsgBox(szMessageBoxArray(0), MsgBoxStyle.YesNo, "Existing Load") = MsgBoxResult.Yes Then
                             szValue = InputBox("Please enter the new Expected Quantity." & vbCrLf & "The original load had " & szMessageBoxArray(1) & vbCrLf & " bins." & vbCrLf & "This load has " & datBin.Rows.Count & " bins.", "Modify Expected Quantity", CInt(szMessageBoxArray(1) + datBin.Rows.Count))
-                            If szValue.Length > 0 Then
+                            If IsNumeric(szValue) Then
                                 dsAllData.Tables("Receipt").Rows(0).Item("ExpectedBins") = szValue
                                 If Not objAccessMyData.ExecuteNonQuery("UPDATE Receipt SET ExpectedBins =" & CInt(szValue) & " WHERE DocketNumber ='" & Replace(dataRowReceiptMaster("DocketNumber").ToString, "'", "''") & "'", szErrorMessage) Then Debugger.Break()
                                 bAllowDuplicateUploads = True
@@ -208,11 +209,13 @@ NextReceipt:
                 szErrorMessage = String.Empty
                 For Each szError As String In htReport.Values
                     szErrorMessage &= szError & "|"
+                    ' A docket's report is a failure unless it is the success line alone.
+                    bFailed = bFailed OrElse Not szError.EndsWith(" processed in Telrovik successfully.")
                 Next
             End If
 
             If szErrorMessage.EndsWith("|") Then szErrorMessage = Mid(szErrorMessage, 1, Len(szErrorMessage) - 1)
-            If szErrorMessage.Length > 0 Then Return False
+            If bFailed Then Return False
 
             Return True
 

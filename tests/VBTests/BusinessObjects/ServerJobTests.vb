@@ -158,8 +158,8 @@ Public Class ServerJobTests
         NewReceipt("D20000001", "1000000032")
         NewReceipt("D20000002", "2000000015")
 
-        ' SendAllReceipts reports each docket; the report comes back as its message
-        Assert.False(SendAllReceipts(Common.gobjSettings.DatabaseConnectionString, szError))
+        ' SendAllReceipts reports each docket in its message, and succeeds when every one was processed
+        Assert.True(SendAllReceipts(Common.gobjSettings.DatabaseConnectionString, szError))
         Assert.Contains("Docket D20000001 processed in Telrovik successfully.", szError)
         Assert.Contains("Docket D20000002 processed in Telrovik successfully.", szError)
         Assert.Equal(0, Count("SELECT COUNT(*) FROM Receipt"))
@@ -171,13 +171,32 @@ Public Class ServerJobTests
         Dim szError As String = ""
         LogOn()
         NewReceipt("D30000001", "3000000014")
-        Assert.False(SendAllReceipts(Common.gobjSettings.DatabaseConnectionString, szError))
+        Assert.True(SendAllReceipts(Common.gobjSettings.DatabaseConnectionString, szError))
         ' the same bin on another docket: the server keeps it out, so it and its receipt stay
         NewReceipt("D30000002", "3000000014")
         Assert.False(SendAllReceipts(Common.gobjSettings.DatabaseConnectionString, szError))
         Assert.Contains("3000000014 has already been received", szError)
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Bin WHERE BinNumber='3000000014'"))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Receipt WHERE DocketNumber='D30000002'"))
+
+        ' a docket the server has, to which the bins are added with a quantity that is no number, is
+        ' kept, and the next docket is sent
+        NewReceipt("D30000001", "3000000026")
+        NewReceipt("D30000003", "3000000038")
+        Using tmrAnswer As New Windows.Forms.Timer With {.Interval = 50}
+            AddHandler tmrAnswer.Tick, Sub()
+                                           For Each frm In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.Visible).ToList()
+                                               Dim txtAnswer = frm.Controls.OfType(Of Windows.Forms.TextBox)().FirstOrDefault()
+                                               If txtAnswer IsNot Nothing Then txtAnswer.Text = "many"
+                                               frm.DialogResult = If(txtAnswer Is Nothing, Windows.Forms.DialogResult.Yes, Windows.Forms.DialogResult.OK)
+                                           Next
+                                       End Sub
+            tmrAnswer.Start()
+            Assert.False(SendAllReceipts(Common.gobjSettings.DatabaseConnectionString, szError))
+        End Using
+        Assert.Contains("Docket D30000001 exists.", szError)
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM Receipt WHERE DocketNumber='D30000001'"))
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM Receipt WHERE DocketNumber='D30000003'"))
     End Sub
 
     Private Shared Function NewLocation(szItem As String, szRoom As String, szRow As String, szCol As String, szHei As String) As Location
