@@ -103,7 +103,9 @@ Partial Public Class ConditionCheck
                 DisplayMessageBox(ErrorType.ErrorMsg, Me, "Sample Size Too Large", "The Sample Size you have selected exceeds the current Defect count.", gobjRFConnection.IsConnected)
                 Dim i As Integer = 0
                 ' Each pass selects index i before testing, so the loop stops with the matching
-                ' item selected. If nothing matches, the last item stays selected.
+                ' item selected. If nothing matches, the last item stays selected. The selections
+                ' made here raise this event again, so it is skipped as during loading.
+                mbFormIsLoading = True
                 For Each item As ComboBoxItem In lstSampleSizes
                     cmbSampleSize.SelectedItemIndex = i
                     If item.Description = mszCurrentSampleSize Then
@@ -111,6 +113,7 @@ Partial Public Class ConditionCheck
                     End If
                     i += 1
                 Next
+                mbFormIsLoading = False
 
             Else
                 ''Set the new selected samplesize

@@ -166,9 +166,11 @@ Partial Public Class Enquiry
                     Item = szScan
                 Case 20
                     ' A 20-character scan carries the item code in characters 13 to 20. Mid is
-                    ' 1-based, so Mid(szScan, 13, 8) takes the last eight characters. Any length
-                    ' other than 10 or 20 leaves Item as the previous scan set it.
+                    ' 1-based, so Mid(szScan, 13, 8) takes the last eight characters. A scan of any
+                    ' other length is enquired on as it is.
                     Item = Mid(szScan, 13, 8)
+                Case Else
+                    Item = szScan
             End Select
             ' DisplayData runs only after a successful enquiry. On failure szError is shown
             ' instead.

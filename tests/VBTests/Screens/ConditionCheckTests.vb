@@ -113,16 +113,21 @@ Public Class ConditionCheckTests
     Public Sub RefusedSampleSizeGoesBackAndANewCheckAfterTheSendIsNotRefused()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
             Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
+            ' a third ZIL size, listed after 60
+            Dim objData As New DataAccess.AccessMyData(Common.gobjSettings.DatabaseConnectionString)
+            Dim szError As String = ""
+            Assert.True(objData.ExecuteNonQuery("INSERT INTO SampleSize (SampleSizeID, Description, Type) VALUES (4, '45', 1)", szError), szError)
+            objData.Dispose()
             BeginCheck(d, frm, "9000000011", "REF23")
-            ' 30 -> 60, 57 defects, then 30 again
+            ' 30 -> 45, 40 defects, then 30 again: back to 45, past 60
             Dim cmbSampleSize As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbSampleSize")
-            cmbSampleSize.SelectedItemIndex = Array.IndexOf(cmbSampleSize.Items, "60")
-            ScreenDriver.Find(Of Control)(frm, "txtDefectQuantity").Text = "57"
+            cmbSampleSize.SelectedItemIndex = Array.IndexOf(cmbSampleSize.Items, "45")
+            ScreenDriver.Find(Of Control)(frm, "txtDefectQuantity").Text = "40"
             ScreenDriver.Tap(frm, "btnAddDefect")
             cmbSampleSize.SelectedItemIndex = Array.IndexOf(cmbSampleSize.Items, "30")
             Ui.Pump(200)
             Assert.Equal("Sample Size Too Large: The Sample Size you have selected exceeds the current Defect count.", d.Messages.Last())
-            Assert.Equal("60", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
+            Assert.Equal("45", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
 
             ScreenDriver.Tap(frm, "btnNext2")
             d.Scan("P0000044")
@@ -137,7 +142,7 @@ Public Class ConditionCheckTests
             BeginCheck(d, frm, "P0000044", "REF28")
             Assert.Equal(nMessages, d.Messages.Count)
             ' no refusal; the size is the sticky one that Next saved for ZIL pallets
-            Assert.Equal("60", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
+            Assert.Equal("45", cmbSampleSize.Items(cmbSampleSize.SelectedItemIndex))
             ' a donor without the last donor's pack run is taken at its first line
             ScreenDriver.Tap(frm, "btnNext2")
             d.Scan("9000000011")
@@ -180,6 +185,9 @@ Public Class ConditionCheckTests
 
             d.Scan("9999999999")
             Assert.Equal("Enquiry Error: Pallet 9999999999 is unknown.", d.Messages.Single())
+            ' a scan of another length is asked for as it is, not the last one again
+            d.Scan("12345")
+            Assert.Equal("Enquiry Error: Pallet 12345 is unknown.", d.Messages.Last())
         End Using
     End Sub
 
