@@ -293,7 +293,7 @@ Partial Public Class BinReceipt
 
             ' This runs after the bin is already saved and listed. A False here reports an error
             ' for a bin that stays on the docket.
-            If Not SetTemperatureForBinIfOneExists(txtScannedBin.Text, szErrorMessage) Then
+            If Not SetTemperatureForBinIfOneExists(txtScannedBin.Text, objBin.BinLotID, szErrorMessage) Then
                 Return False
             End If
 
@@ -312,7 +312,7 @@ Partial Public Class BinReceipt
 
     End Function
 
-    Private Function SetTemperatureForBinIfOneExists(szBinNumber As String, ByRef szErrorMessage As String) As Boolean
+    Private Function SetTemperatureForBinIfOneExists(szBinNumber As String, nBinLotID As Integer, ByRef szErrorMessage As String) As Boolean
 
         Dim objReceiptBinLots As New DataTable
         Dim mdcTemperature As Decimal
@@ -324,11 +324,11 @@ Partial Public Class BinReceipt
 
             objReceiptBinLots = GetBinLotsForReceipt(mobjReceipt.ReceiptID, gobjSettings.DatabaseConnectionString)
 
-            ' Every lot row on the receipt is checked, not only the scanned bin's lot.
-            ' UpdateBinTemperature is called once for each row holding a positive temperature.
+            ' Only the rows of the scanned bin's lot are checked. UpdateBinTemperature is called
+            ' for such a row holding a positive temperature.
             For Each objBinLot As DataRow In objReceiptBinLots.Rows
 
-                If objBinLot.Item("Temperature").ToString.Length > 0 Then
+                If objBinLot.Item("Temperature").ToString.Length > 0 AndAlso objBinLot.Item("BinLotID").ToString = CStr(nBinLotID) Then
 
                     Try
                         mdcTemperature = CDec(objBinLot.Item("Temperature").ToString)

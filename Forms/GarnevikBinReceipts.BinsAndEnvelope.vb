@@ -549,8 +549,9 @@ Partial Public Class GarnevikBinReceipts
                         nCounter = nCounter + 1
                     End If
                 Next
-                ' lets just check thise worked 
-                If bFlag Then cmbPickGang.SelectedItemIndex = nCounter
+                ' lets just check thise worked. Without a match the search above has left the last
+                ' gang selected, so the placeholder is selected again.
+                If bFlag Then cmbPickGang.SelectedItemIndex = nCounter Else cmbPickGang.SelectedItemIndex = 0
 
             End If
             ' Cleared again for the bin type search.

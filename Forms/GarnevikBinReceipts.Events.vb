@@ -911,8 +911,8 @@ Partial Public Class GarnevikBinReceipts
     End Sub
 
     ''' <summary>
-    ''' Keeps each of the harvest wheel's first two cylinders at an index no greater than the same
-    ''' cylinder on the received wheel; each cylinder is compared on its own.
+    ''' Keeps the harvest wheel's date no later than the received wheel's: the month is pulled back
+    ''' to the received month, and the day only when both wheels then show the same month.
     ''' </summary>
     Private Sub ForceHarvestDateToBeReceiptDate()
 
@@ -920,7 +920,7 @@ Partial Public Class GarnevikBinReceipts
             iwHarvestDate.Cylinders(0).SelectedIndex = iwReceivedDate.Cylinders(0).SelectedIndex
         End If
 
-        If iwHarvestDate.Cylinders(1).SelectedIndex > iwReceivedDate.Cylinders(1).SelectedIndex Then
+        If iwHarvestDate.Cylinders(0).SelectedIndex = iwReceivedDate.Cylinders(0).SelectedIndex AndAlso iwHarvestDate.Cylinders(1).SelectedIndex > iwReceivedDate.Cylinders(1).SelectedIndex Then
             iwHarvestDate.Cylinders(1).SelectedIndex = iwReceivedDate.Cylinders(1).SelectedIndex
         End If
 

@@ -59,6 +59,7 @@ Public Class BinReceiptTests
             Assert.Equal("**Docket 12345 has already been received with 3 bins. Add these bins to that load?|3", ServerAnswerFor("12345"))
             Assert.Equal(0, ScreenDriver.Count("Bin"))
             Assert.Equal(0, ScreenDriver.Count("Receipt"))
+            Assert.Equal("Close", ScreenDriver.Find(Of Control)(frm, "btnSend").Text)
             Assert.Equal({"Incorrect No. Of Bins Scanned: You have scanned 4 which is below the Expected number on the Load of 72", "Delete Bin: Are you sure you wish to delete this Bin?"}, d.Messages)
         End Using
     End Sub
@@ -116,6 +117,31 @@ Public Class BinReceiptTests
             d.Scan("1000000020")
             d.Scan("1000000020")
             Assert.Equal({"Bin Exists: Bin exists on Docket 12350"}, d.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BinScannedAfterTheLotTemperaturesTakesItsOwnLots()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.BinReceipt = d.Open(Of Forms.BinReceipt)("btnBinReceipt")
+            d.Scan("D00012353")
+            ScreenDriver.Tap(frm, "btnNext1")
+            d.Scan("1000000019")
+            d.Scan("1001000007")
+            ScreenDriver.Tap(frm, "btnNext2")
+            ScreenDriver.Tap(frm, "btnNext4")
+            ' each lot's temperature typed on the comments page
+            Dim cmbBinLot As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbBinLot")
+            Dim txtTemperature As Control = ScreenDriver.Find(Of Control)(frm, "txtTemperature")
+            For Each szLot In {"1000", "1001"}
+                cmbBinLot.SelectedItemIndex = Array.IndexOf(cmbBinLot.Items, szLot)
+                txtTemperature.Text = If(szLot = "1000", "3", "5")
+                GetType(EvreRex.RoundTextBox.RoundTextBox).GetMethod("OnEnterPressed", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(txtTemperature, {EventArgs.Empty})
+            Next
+            ScreenDriver.Tap(frm, "btnBack5")
+            ScreenDriver.Tap(frm, "btnBack4")
+            d.Scan("1000000020")
+            Assert.Equal(1, ScreenDriver.Count("Bin WHERE BinNumber = '1000000020' AND Temperature = '3'"))
         End Using
     End Sub
 
@@ -192,16 +218,33 @@ Public Class BinReceiptTests
         End Using
     End Sub
 
-    ''' <summary>Edit of a load scanned since the screen opened opens it and takes bins.</summary>
+    ''' <summary>A new load's defaults and dates; edit of a load scanned since the screen opened opens it and takes bins.</summary>
     <Fact>
     Public Sub GarnevikEditsALoadScannedInTheSession()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            ' a default pick gang that the list lacks leaves "< SELECT >"
+            Dim objData As New DataAccess.AccessMyData(Common.gobjSettings.DatabaseConnectionString)
+            Dim szError As String = ""
+            Assert.True(objData.ExecuteNonQuery("UPDATE BinReceiptDefaults SET PickingGangID = 99", szError), szError)
+            objData.Dispose()
             Dim frm As Forms.GarnevikBinReceipts = d.Open(Of Forms.GarnevikBinReceipts)("btnGarnevikBinReceipts")
+            Dim cmbPickGang As EvreRex.ComboBox.RoundComboBox = ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbPickGang")
+            Assert.Equal(0, cmbPickGang.SelectedItemIndex)
+            cmbPickGang.SelectedItemIndex = 1
             d.Scan("D00022342")
             ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbTruckCompany").SelectedItemIndex = 1
+            ' harvested 20 April, received 10 June: the harvest date stays as it is
+            Dim iwReceived As EvreRex.iWheel.iWheel = ScreenDriver.Find(Of EvreRex.iWheel.iWheel)(frm, "iwReceivedDate")
+            Dim iwHarvest As EvreRex.iWheel.iWheel = ScreenDriver.Find(Of EvreRex.iWheel.iWheel)(frm, "iwHarvestDate")
+            iwReceived.Cylinders(0).SelectedIndex = 5
+            iwReceived.Cylinders(1).SelectedIndex = 9
+            iwHarvest.Cylinders(0).SelectedIndex = 3
+            iwHarvest.Cylinders(1).SelectedIndex = 19
             ScreenDriver.Tap(frm, "btnNext1")
+            Assert.Equal({3, 19}, {iwHarvest.Cylinders(0).SelectedIndex, iwHarvest.Cylinders(1).SelectedIndex})
             ScreenDriver.Find(Of EvreRex.ComboBox.RoundComboBox)(frm, "cmbBinType").SelectedItemIndex = 1
             d.Scan("1000000019")
+            Assert.Equal(1, ScreenDriver.Count("Bin WHERE BinNumber = '1000000019' AND PickDate LIKE '20/04/%'"))
             ScreenDriver.Tap(frm, "btnNext2")
             ScreenDriver.TapAt(ScreenDriver.Find(Of Control)(frm, "tlBatchedLoads").Controls(0).Controls(0), 60, 10)
             ScreenDriver.Tap(frm, "btnEdit")
