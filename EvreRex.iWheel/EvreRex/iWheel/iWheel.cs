@@ -143,7 +143,8 @@ namespace EvreRex.iWheel
 		/// <summary>
 		/// Starts a new spin run. It throws when there are more SpinInfo entries than cylinders. A
 		/// previous spin thread is told to stop and is joined before the new one starts, so only
-		/// one spin thread runs at a time.
+		/// one spin thread runs at a time. While joining, the caller processes its messages, so the
+		/// previous spin's Invoke calls to the UI thread still run and it can end.
 		/// </summary>
 		public void BeginSpinning(List<SpinInfo> spinInfo)
 		{
@@ -155,7 +156,8 @@ namespace EvreRex.iWheel
 			if (_thrdSpin != null)
 			{
 				_boolSpinning = false;
-				_thrdSpin.Join();
+				while (!_thrdSpin.Join(10))
+					Application.DoEvents();
 			}
 			_boolSpinning = true;
 			_thrdSpin = new Thread(new ThreadStart(_threadProc));

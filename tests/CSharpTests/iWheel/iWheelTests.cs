@@ -181,7 +181,13 @@ namespace CSharpTests.iWheel
 		[Fact]
 		public void BeginSpinningSpinsToTheSpinInfoTargetsAndReportsTheEnd()
 		{
+			// Started again on this (the UI) thread while a spin runs: the first spin stops and
+			// reports its end, then the new one runs.
+			wheel.BeginSpinning(new List<SpinInfo> { new SpinInfo(1, 20, 10, 10000) });
+			Thread.Sleep(50);
 			wheel.BeginSpinning(new List<SpinInfo> { new SpinInfo(1, 14, 10, 300), new SpinInfo(0, 4, 5, 150) });
+			WaitFor("spun");
+			events.Clear();
 			WaitFor("spun");
 			Assert.Equal(4, month.SelectedIndex);
 			Assert.Equal(14, day.SelectedIndex);
