@@ -1252,8 +1252,9 @@ namespace EvreRex.iWheel
 			object[] oSpinningCompleteObject = new object[1];
 			oSpinningCompleteObject[0] = EventArgs.Empty;
 			// Raised on the UI thread after the loop ends, whether all cylinders landed or
-			// spinning was stopped early.
-			this.Invoke(aSpinningCompleteHandler, oSpinningCompleteObject);
+			// spinning was stopped early. BeginInvoke does not wait for the handlers, so a
+			// handler that starts the next spin does not join a thread that waits for it.
+			this.BeginInvoke(aSpinningCompleteHandler, oSpinningCompleteObject);
 		}
 		#endregion
 	}

@@ -196,6 +196,23 @@ namespace CSharpTests.iWheel
 		}
 
 		[Fact]
+		public void SpinningCompleteCanStartTheNextSpin()
+		{
+			bool first = true;
+			wheel.SpinningComplete += delegate
+			{
+				if (first)
+					wheel.BeginSpinning(new List<SpinInfo> { new SpinInfo(1, 14, 10, 100) });
+				first = false;
+			};
+			wheel.BeginSpinning(new List<SpinInfo> { new SpinInfo(1, 3, 10, 100) });
+			WaitFor("spun");
+			events.Remove("spun");
+			WaitFor("spun");
+			Assert.Equal(14, day.SelectedIndex);
+		}
+
+		[Fact]
 		public void ASpinInfoListLargerThanTheCylindersIsRefused()
 		{
 			List<SpinInfo> spinInfo = new List<SpinInfo> { new SpinInfo(0, 1, 5, 100), new SpinInfo(1, 1, 5, 100), new SpinInfo(2, 1, 5, 100) };
