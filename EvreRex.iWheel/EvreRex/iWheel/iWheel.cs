@@ -197,6 +197,20 @@ namespace EvreRex.iWheel
 				_blnDisposed = true;
 			}
 		}
+
+		/// <summary>
+		/// The window goes when the form closes or the control is disposed. A running spin is
+		/// stopped and joined here as in BeginSpinning, while the window still takes its Invoke
+		/// calls, so the spin thread never invokes on a control without a window.
+		/// </summary>
+		protected override void OnHandleDestroyed(EventArgs e)
+		{
+			_boolSpinning = false;
+			if (_thrdSpin != null)
+				while (!_thrdSpin.Join(10))
+					Application.DoEvents();
+			base.OnHandleDestroyed(e);
+		}
 		#endregion 
 
 		#region Overrides

@@ -213,6 +213,18 @@ namespace CSharpTests.iWheel
 		}
 
 		[Fact]
+		public void ClosingTheFormMidSpinEndsTheSpinThread()
+		{
+			// A spin thread left running would Invoke on the closed wheel; the exception on that
+			// thread ends the process.
+			wheel.BeginSpinning(new List<SpinInfo> { new SpinInfo(1, 20, 10, 10000) });
+			Thread.Sleep(50);
+			Thread spin = (Thread)typeof(Wheel).GetField("_thrdSpin", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(wheel);
+			form.Close();
+			Assert.False(spin.IsAlive);
+		}
+
+		[Fact]
 		public void ASpinInfoListLargerThanTheCylindersIsRefused()
 		{
 			List<SpinInfo> spinInfo = new List<SpinInfo> { new SpinInfo(0, 1, 5, 100), new SpinInfo(1, 1, 5, 100), new SpinInfo(2, 1, 5, 100) };
