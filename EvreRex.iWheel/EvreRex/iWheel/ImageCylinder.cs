@@ -101,10 +101,12 @@ namespace EvreRex.iWheel
 			if(m_imageList == null)
 				return;
 			// Only Bitmap images are drawn; others leave the slot empty. An index outside the
-			// image list throws.
-			if (m_imageList.Images[(int)m_Data[aIndex]] is System.Drawing.Bitmap)
+			// image list throws. Each read of Images[] makes a new copy, so it is read once and
+			// disposed after drawing.
+			System.Drawing.Image item = m_imageList.Images[(int)m_Data[aIndex]];
+			if (item is System.Drawing.Bitmap)
 			{
-				System.Drawing.Bitmap image = (System.Drawing.Bitmap)m_imageList.Images[(int)m_Data[aIndex]];
+				System.Drawing.Bitmap image = (System.Drawing.Bitmap)item;
 				Rectangle source = new Rectangle(0, 0, image.Width, image.Height);
 				Rectangle target = Rectangle.Round(aRectF);
 				AdjustForAlignment(ref source, ref target);
@@ -113,7 +115,9 @@ namespace EvreRex.iWheel
 				System.Drawing.Color transparentColor = image.GetPixel(0, 0);
 				imagetAttr.SetColorKey( transparentColor, transparentColor);
 				aGraphics.DrawImage(image, target, source.X, source.Y, source.Width, source.Height, GraphicsUnit.Pixel, imagetAttr);
+				imagetAttr.Dispose();
 			}
+			item.Dispose();
 		}
 		#endregion
 		#endregion
