@@ -24,31 +24,41 @@ internal sealed class GraphicsRenderer
 
 	//
 	// Summary:
+	//     How many renderers use the shared session, and whether this one is among them.
+	private static int sessionUsers;
+	private bool usesSession;
+
+	//
+	// Summary:
 	//     Starts GDI+ once unless managed drawing is forced.
 	public GraphicsRenderer()
 	{
 		// GDI+ starts on the first renderer only; later instances reuse the token while it is
-		// non-zero.
+		// non-zero. Each counts as a user of the session.
 		if (UseManagedFallback == false)
 		{
 			if (gdiplusToken == IntPtr.Zero)
 			{
 				GdiplusInterop.TryStartGdiplus(out gdiplusToken, new GdiplusStartupInput(), out startupOutput);
 			}
+			sessionUsers++;
+			usesSession = true;
 		}
 	}
 
 	//
 	// Summary:
-	//     Shuts GDI+ down.
+	//     Releases this renderer's use of GDI+; the last user to release it shuts GDI+ down.
 	public void ReleaseNativeHandle()
 	{
-		// Shutdown is static-wide: it ends GDI+ for every renderer instance, not just this one.
-		if (UseManagedFallback)
+		// Shutdown is static-wide: it would end GDI+ for every renderer instance, so it waits
+		// until no other renderer uses the session. A renderer releases its use once.
+		if (UseManagedFallback || !usesSession)
 		{
 			return;
 		}
-		if (gdiplusToken != IntPtr.Zero)
+		usesSession = false;
+		if (--sessionUsers == 0 && gdiplusToken != IntPtr.Zero)
 		{
 			GdiplusInterop.TryShutdownGdiplus(gdiplusToken);
 			gdiplusToken = IntPtr.Zero;
