@@ -13,6 +13,8 @@ Partial Public Module Common
         Dim dsAllData As New DataSet("Data")
         Dim htReport As New Hashtable
         Dim bFailed As Boolean = False
+        ' The end of a docket's success line; a report that ends otherwise is a failure.
+        Const szProcessed As String = " processed in Telrovik successfully."
 
         Try
 
@@ -175,7 +177,7 @@ Start:
                 Else
                     objTimeTaken = dtStart - Now
                     If gobjSettings.BinReceiptExtraLogging Then WriteToLog("", "", "Receipt processed by TelroVik, time taken :" & objTimeTaken.TotalSeconds.ToString & " seconds.", False, True)
-                    htReport.Add(dataRowReceiptMaster("ReceiptID"), "Docket " & dataRowReceiptMaster("DocketNumber") & " processed in Telrovik successfully.")
+                    htReport.Add(dataRowReceiptMaster("ReceiptID"), "Docket " & dataRowReceiptMaster("DocketNumber") & szProcessed)
                 End If
 
                 'Delete the bins returned by the server from the local database.
@@ -209,8 +211,7 @@ NextReceipt:
                 szErrorMessage = String.Empty
                 For Each szError As String In htReport.Values
                     szErrorMessage &= szError & "|"
-                    ' A docket's report is a failure unless it is the success line alone.
-                    bFailed = bFailed OrElse Not szError.EndsWith(" processed in Telrovik successfully.")
+                    bFailed = bFailed OrElse Not szError.EndsWith(szProcessed)
                 Next
             End If
 
