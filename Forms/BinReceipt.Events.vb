@@ -43,17 +43,17 @@ Partial Public Class BinReceipt
 
     ''' <summary>
     ''' Both quantity buttons share this handler and are told apart by control Name, so renaming
-    ''' either button stops it working. The box must hold a whole number for CInt. Minus stops
-    ''' at 0, so the buttons never make the quantity negative.
+    ''' either button stops it working. An empty box counts as 0. Minus stops at 0, so the
+    ''' buttons never make the quantity negative.
     ''' </summary>
     Private Sub TVistaButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
                                      Handles btnExpectedQuantityMinus.Click, btnExpectedQuantityPlus.Click
         Select Case CType(sender, TVistaButton).Name
             Case "btnExpectedQuantityPlus"
-                Me.txtExpectedQuantity.Text = CInt(Me.txtExpectedQuantity.Text) + 1
+                Me.txtExpectedQuantity.Text = CInt(Val(Me.txtExpectedQuantity.Text)) + 1
             Case "btnExpectedQuantityMinus"
-                If CInt(Me.txtExpectedQuantity.Text) > 0 Then
-                    Me.txtExpectedQuantity.Text = CInt(Me.txtExpectedQuantity.Text) - 1
+                If CInt(Val(Me.txtExpectedQuantity.Text)) > 0 Then
+                    Me.txtExpectedQuantity.Text = CInt(Val(Me.txtExpectedQuantity.Text)) - 1
                 End If
         End Select
         ' Changes only count as unsaved once a docket number has been entered.
@@ -62,7 +62,7 @@ Partial Public Class BinReceipt
         End If
         ' The progress bar's maximum follows the expected quantity. For example, 24 plus one
         ' gives a bar scaled to 25 bins.
-        Me.prgCurrentBinCount.Maximum = CInt(Me.txtExpectedQuantity.Text)
+        Me.prgCurrentBinCount.Maximum = CInt(Val(Me.txtExpectedQuantity.Text))
         ResetAutoLogon()
     End Sub
 

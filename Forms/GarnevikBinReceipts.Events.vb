@@ -394,8 +394,8 @@ Partial Public Class GarnevikBinReceipts
     End Function
 
     ''' <summary>
-    ''' Steps the expected quantity by one; minus stops at 0, so these buttons never make it
-    ''' negative.
+    ''' Steps the expected quantity by one, an empty box counting as 0; minus stops at 0, so
+    ''' these buttons never make it negative.
     ''' </summary>
     Private Sub TVistaButton1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExpectedQuantityPlus.Click, btnExpectedQuantityMinus.Click
 
@@ -403,10 +403,10 @@ Partial Public Class GarnevikBinReceipts
 
         Select Case CType(sender, TVistaButton).Name
             Case "btnExpectedQuantityPlus"
-                txtExpectedQuantity.Text = CInt(txtExpectedQuantity.Text) + 1
+                txtExpectedQuantity.Text = CInt(Val(txtExpectedQuantity.Text)) + 1
             Case "btnExpectedQuantityMinus"
-                If CInt(txtExpectedQuantity.Text) > 0 Then
-                    txtExpectedQuantity.Text = CInt(txtExpectedQuantity.Text) - 1
+                If CInt(Val(txtExpectedQuantity.Text)) > 0 Then
+                    txtExpectedQuantity.Text = CInt(Val(txtExpectedQuantity.Text)) - 1
                 End If
         End Select
 
@@ -416,7 +416,7 @@ Partial Public Class GarnevikBinReceipts
         End If
 
         ' The progress bar scale follows the expected quantity.
-        prgCurrentBinCount.Maximum = txtExpectedQuantity.Text
+        prgCurrentBinCount.Maximum = CInt(Val(txtExpectedQuantity.Text))
 
     End Sub
 
