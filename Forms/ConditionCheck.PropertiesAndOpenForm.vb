@@ -410,7 +410,7 @@ Partial Public Class ConditionCheck
 
     ''' <summary>
     ''' Fills defects and sample sizes for the current IsZespri value. An exception returns False
-    ''' with szErrorMessage left unchanged.
+    ''' with its message in szErrorMessage.
     ''' </summary>
     Private Function LoadClassSpecificCombos(ByRef szErrorMessage As String) As Boolean
         'Normally LoadClassSpecificCombos() is called when the donor is scanned, but in this instance we need them populated before that happens.
@@ -503,7 +503,7 @@ Partial Public Class ConditionCheck
             Return True
 
         Catch ex As Exception
-
+            szErrorMessage = "LoadClassSpecificCombos :" & ex.Message
         End Try
     End Function
 

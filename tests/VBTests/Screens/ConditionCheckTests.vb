@@ -107,6 +107,26 @@ Public Class ConditionCheckTests
         Next
     End Sub
 
+    ''' <summary>A saved check whose defects fail to load is reported and keeps its grower lines for the next open.</summary>
+    <Fact>
+    Public Sub ResumedCheckWhoseDefectsFailToLoadKeepsItsGrowerLines()
+        Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
+            Dim frm As Forms.ConditionCheck = d.Open(Of Forms.ConditionCheck)("btnConditionCheck")
+            BeginCheck(d, frm, "9000000011", "REF31")
+            Ui.CloseScreen(frm)
+            ' a ZIL defect with no description
+            Dim objData As New DataAccess.AccessMyData(Common.gobjSettings.DatabaseConnectionString)
+            Dim szError As String = ""
+            Assert.True(objData.ExecuteNonQuery("INSERT INTO Defect (DefectID, Description, Type) VALUES (9, NULL, 1)", szError), szError)
+            ScreenDriver.Tap(d.Start, "btnConditionCheck")
+            Assert.StartsWith("LoadExistingConditionCheck Error: LoadClassSpecificCombos :", d.Messages.Last())
+
+            Assert.True(objData.ExecuteNonQuery("DELETE FROM Defect WHERE DefectID = 9", szError), szError)
+            objData.Dispose()
+            Assert.Contains("PR1001", Summary(d.Open(Of Forms.ConditionCheck)("btnConditionCheck")))
+        End Using
+    End Sub
+
     ''' <summary>A sample size refused for the defects goes back to the one in force.
     ''' Once that check is sent, New starts one with no defects and no refusal.</summary>
     <Fact>
