@@ -138,9 +138,8 @@ Start:
                             szValue = InputBox("Please enter the new Expected Quantity." & vbCrLf & "The original load had " & szMessageBoxArray(1) & vbCrLf & " bins." & vbCrLf & "This load has " & datBin.Rows.Count & " bins.", "Modify Expected Quantity", CInt(szMessageBoxArray(1) + datBin.Rows.Count))
                             If IsNumeric(szValue) Then
                                 dsAllData.Tables("Receipt").Rows(0).Item("ExpectedBins") = szValue
-                                If Not objAccessMyData.ExecuteNonQuery("UPDATE Receipt SET ExpectedBins =" & CInt(szValue) & " WHERE DocketNumber ='" & Replace(dataRowReceiptMaster("DocketNumber").ToString, "'", "''") & "'", szErrorMessage) Then Debugger.Break()
+                                bHasBeenSorted = objAccessMyData.ExecuteNonQuery("UPDATE Receipt SET ExpectedBins =" & CInt(szValue) & " WHERE DocketNumber ='" & Replace(dataRowReceiptMaster("DocketNumber").ToString, "'", "''") & "'", szErrorMessage)
                                 bAllowDuplicateUploads = True
-                                bHasBeenSorted = True
                             Else
                                 szErrorMessage = "Docket " & dataRowReceiptMaster("DocketNumber").ToString & " exists."
                             End If
@@ -154,8 +153,7 @@ Start:
 
                                 dataRowReceiptMaster("DocketNumber") = szValue
 
-                                If Not objAccessMyData.ExecuteNonQuery("UPDATE Receipt SET DocketNumber = '" & Replace(szValue, "'", "''") & "' WHERE DocketNumber ='" & Replace(szOldDocketNumber, "'", "''") & "'", szErrorMessage) Then Debugger.Break()
-                                bHasBeenSorted = True
+                                bHasBeenSorted = objAccessMyData.ExecuteNonQuery("UPDATE Receipt SET DocketNumber = '" & Replace(szValue, "'", "''") & "' WHERE DocketNumber ='" & Replace(szOldDocketNumber, "'", "''") & "'", szErrorMessage)
                             Else
                                 szErrorMessage = "Docket " & dataRowReceiptMaster("DocketNumber").ToString & " exists."
                             End If

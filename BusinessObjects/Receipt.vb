@@ -276,9 +276,9 @@ Public Class Receipt
                 DocketNumber = CStr(row("DocketNumber"))
                 TruckCompanyID = CInt(row("TruckingCompanyID"))
 
-                ' ReceiptDateTime is text written by SaveReceipt as "dd/MM/yyyy hh:mm:ss tt"; the
-                ' time part is dropped and the pieces [dd, MM, yyyy] are passed as New Date(yyyy,
-                ' MM, dd).
+                ' ReceiptDateTime is text written by SaveReceipt as "dd/MM/yyyy hh:mm:ss tt", with
+                ' slashes whatever the culture's date separator; the time part is dropped and the
+                ' pieces [dd, MM, yyyy] are passed as New Date(yyyy, MM, dd).
                 Dim szday As String = CStr(row("ReceiptDateTime"))
                 Dim srParse As String() = Split(szday, " ")
                 szday = srParse(0)
@@ -338,16 +338,17 @@ Public Class Receipt
             If bExists Then
                 ' Comments are not written here; the INSERT stores an empty comment and
                 ' UpdateCommentsPanel writes it afterwards.
+                ' Str writes the temperatures with a decimal point, whatever the culture.
                 szSQL = "UPDATE Receipt " & _
                            "SET TruckingCompanyID = " & Me.TruckCompanyID & _
                                ", SiteID = " & Me.SiteID & _
-                               ", ReceiptDateTime ='" & Me.ReceivedDate.ToString("dd/MM/yyyy hh:mm:ss tt") & "'" & _
+                               ", ReceiptDateTime ='" & Me.ReceivedDate.ToString("dd\/MM\/yyyy hh:mm:ss tt") & "'" & _
                                ", ExpectedBins ='" & Me.ExpectedQuantity & "'" & _
                                ", LastLoad =" & IIf(Me.LastLoad = True, 1, 0) & _
                                ", ProblemLoad =" & IIf(Me.ProblemLoad = True, 1, 0) & _
-                               ", TempMin =" & Me.TempMin & _
-                               ", TempMax =" & Me.TempMax & _
-                               ", TempAvg =" & Me.TempAvg & _
+                               ", TempMin =" & Str(Me.TempMin) & _
+                               ", TempMax =" & Str(Me.TempMax) & _
+                               ", TempAvg =" & Str(Me.TempAvg) & _
                                " WHERE DocketNumber = '" & Replace(Me.DocketNumber, "'", "''") & "'"
 
                 If objDataAccess.ExecuteNonQuery(szSQL, szErrorMessage) = False Then
@@ -359,13 +360,13 @@ Public Class Receipt
                             "','" & Me.TruckCompanyID & _
                             "','" & Replace(Me.DocketNumber, "'", "''") & _
                             "','" & "" & _
-                            "','" & Me.ReceivedDate.ToString("dd/MM/yyyy hh:mm:ss tt") & _
+                            "','" & Me.ReceivedDate.ToString("dd\/MM\/yyyy hh:mm:ss tt") & _
                             "','" & Me.ExpectedQuantity & _
                             "','" & IIf(Me.LastLoad = True, 1, 0) & _
                             "','" & IIf(Me.ProblemLoad = True, 1, 0) & _
-                            "'," & Me.TempMin & _
-                            "," & Me.TempMax & _
-                            "," & Me.TempAvg & _
+                            "'," & Str(Me.TempMin) & _
+                            "," & Str(Me.TempMax) & _
+                            "," & Str(Me.TempAvg) & _
                             ")"
 
                 If objDataAccess.ExecuteScalar(szSQL, "Receipt", ReceiptID, szErrorMessage) = False Then

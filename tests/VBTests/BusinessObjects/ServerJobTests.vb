@@ -149,6 +149,21 @@ Public Class ServerJobTests
         Assert.True(objByID.DeleteReceipt(szError), szError)
         Assert.Equal(0, Count("SELECT COUNT(*) FROM Receipt"))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM Bin"))
+
+        ' under a culture with dots in its dates and a decimal comma, a load is saved and opened again
+        Dim ciBefore As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            objReceipt = NewReceipt("D10000002")
+            objReceipt.TempAvg = 2.5D
+            szError = ""
+            Assert.True(objReceipt.SaveReceipt(szError), szError)
+            Assert.True(objByID.OpenReceipt(, objReceipt.ReceiptID, szError), szError)
+            Assert.Equal(New Date(2026, 3, 4), objByID.ReceivedDate)
+            Assert.Equal(2.5D, objByID.TempAvg)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ciBefore
+        End Try
     End Sub
 
     <Fact>
@@ -183,20 +198,30 @@ Public Class ServerJobTests
         ' kept, and the next docket is sent
         NewReceipt("D30000001", "3000000026")
         NewReceipt("D30000003", "3000000038")
+        Dim szAnswer As String = "many"
         Using tmrAnswer As New Windows.Forms.Timer With {.Interval = 50}
             AddHandler tmrAnswer.Tick, Sub()
                                            For Each frm In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.Visible).ToList()
                                                Dim txtAnswer = frm.Controls.OfType(Of Windows.Forms.TextBox)().FirstOrDefault()
-                                               If txtAnswer IsNot Nothing Then txtAnswer.Text = "many"
+                                               If txtAnswer IsNot Nothing Then txtAnswer.Text = szAnswer
                                                frm.DialogResult = If(txtAnswer Is Nothing, Windows.Forms.DialogResult.Yes, Windows.Forms.DialogResult.OK)
                                            Next
                                        End Sub
             tmrAnswer.Start()
             Assert.False(SendAllReceipts(Common.gobjSettings.DatabaseConnectionString, szError))
+            Assert.Contains("Docket D30000001 exists.", szError)
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM Receipt WHERE DocketNumber='D30000001'"))
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM Receipt WHERE DocketNumber='D30000003'"))
+
+            ' a quantity that the device database fails to store: the docket is reported with the failure, not sent
+            Dim objData As New DataAccess.AccessMyData(Common.gobjSettings.DatabaseConnectionString)
+            Assert.True(objData.ExecuteNonQuery("CREATE TRIGGER ReceiptLocked BEFORE UPDATE ON Receipt BEGIN SELECT RAISE(ABORT, 'Receipt is locked'); END", szError), szError)
+            objData.Dispose()
+            szAnswer = "5"
+            Assert.False(SendAllReceipts(Common.gobjSettings.DatabaseConnectionString, szError))
         End Using
-        Assert.Contains("Docket D30000001 exists.", szError)
+        Assert.Contains("Receipt is locked", szError)
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Receipt WHERE DocketNumber='D30000001'"))
-        Assert.Equal(0, Count("SELECT COUNT(*) FROM Receipt WHERE DocketNumber='D30000003'"))
     End Sub
 
     Private Shared Function NewLocation(szItem As String, szRoom As String, szRow As String, szCol As String, szHei As String) As Location
