@@ -209,10 +209,11 @@ namespace EvreRex.ToolBar
                 if (!_scrollingMode)
                     _oldSelectedIndex = _livedSelectedToolIndex;
 
-                // Refresh runs Draw, and Draw calls CleanSelectedToolIndex. That method decides
-                // PropertyChange, so the event below fires only when the new index was accepted.
+                // CleanSelectedToolIndex decides PropertyChange, so the event below fires only when
+                // the new index was accepted. It runs here because a hidden control is not painted.
                 _scrollingMode = true;
                 _livedSelectedToolIndex = value;
+                CleanSelectedToolIndex();
                 DirtyForeground = true;
                 Refresh();
 
@@ -488,8 +489,8 @@ namespace EvreRex.ToolBar
                 else
                     _activePage = Tools.Count / ToolsPerPage;
 
-            // This has to run inside Draw. SelectedToolIndex calls Refresh, and this is where a
-            // pending index is checked against the tool list before the change event is allowed.
+            // SelectedToolIndex has already checked a pending index against the tool list; Draw
+            // checks it again.
             CleanSelectedToolIndex();
 
             // When the tools fill the pages exactly, Tools.Count / ToolsPerPage points one page

@@ -76,6 +76,20 @@ namespace CSharpTests.ToolBar
 		}
 
 		[Fact]
+		public void SelectedToolIndexSetBeforeTheToolBarIsShownIsCheckedAndReported()
+		{
+			EvreRex.ToolBar.ToolBar toolBar = NewToolBar();
+			int changed = 0;
+			toolBar.SelectedToolIndexChanged += delegate { changed++; };
+			toolBar.SelectedToolIndex = 0;
+			Assert.Equal(1, changed);
+			// an index past the tools keeps the one before
+			toolBar.SelectedToolIndex = 9;
+			Assert.Equal(0, toolBar.SelectedToolIndex);
+			Assert.Equal(1, changed);
+		}
+
+		[Fact]
 		public void DisposingAToolBarLeavesSystemDrawingWorking()
 		{
 			using (Form form = T.ShowForm(new Size(240, 64), NewToolBar()))
