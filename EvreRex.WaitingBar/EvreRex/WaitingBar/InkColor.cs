@@ -27,13 +27,14 @@ namespace EvreRex.WaitingBar
         private Color m_color4 = System.Drawing.Color.Empty;
 
         /// <summary>
-        /// Values against which ShouldSerialize and Reset compare; this stays null after the
-        /// parameterless constructor, so those methods then throw until SetAllColors runs.
+        /// Values against which ShouldSerialize and Reset compare; after the parameterless
+        /// constructor they are the empty colors the instance starts with.
         /// </summary>
         internal InkColor defaultColors = null;
 
         public InkColor()
         {
+            this.defaultColors = (InkColor)this.MemberwiseClone();
         }
 
         /// <summary>

@@ -91,6 +91,12 @@ namespace CSharpTests.WaitingBar
 				bar.Update();
 				Color c = Draw(bar).GetPixel(12, (int)(0.75f * bar.Height + 2));
 				Assert.True(c.R > 200 && c.G < 60 && c.B < 60, c.ToString());
+
+				// the designer's serialize and reset of a color the bar was built without
+				System.ComponentModel.PropertyDescriptor color1 = System.ComponentModel.TypeDescriptor.GetProperties(bar.GradientColors)["Color1"];
+				Assert.True(color1.ShouldSerializeValue(bar.GradientColors));
+				color1.ResetValue(bar.GradientColors);
+				Assert.Equal(Color.Empty, bar.GradientColors.Color1);
 			}
 		}
 	}
