@@ -902,12 +902,13 @@ namespace EvreRex.iWheel
 					}
 					else if (this.BackColorFill == BackColorFillType.Transparent)
 					{
-						// Panel types are looked up by name so that no assembly reference is
-						// needed. For any other parent, the parent's plain BackColor is used.
+						// The third-party panel type is looked up by name so that no assembly
+						// reference is needed. For any parent other than a panel, the parent's
+						// plain BackColor is used.
 						Type aParentType = System.Type.GetType("DevExpress.XtraEditors.PanelControl");
 						if (aParentType == null)
 						{
-							aParentType = System.Type.GetType("System.Windows.Forms.Panel");
+							aParentType = typeof(System.Windows.Forms.Panel);
 						}
 						if (aParentType == null || !aParentType.IsInstanceOfType(this.Parent))
 						{

@@ -138,6 +138,21 @@ namespace CSharpTests.iWheel
 		}
 
 		[Fact]
+		public void ATransparentWheelOnAPanelShowsThePanelsBackgroundImage()
+		{
+			Panel panel = new Panel();
+			panel.Bounds = new Rectangle(0, 0, 170, 220);
+			panel.BackColor = Color.White;
+			panel.BackgroundImage = new Bitmap(170, 220);
+			using (Graphics g = Graphics.FromImage(panel.BackgroundImage))
+				g.Clear(Color.Magenta);
+			form.Controls.Add(panel);
+			panel.Controls.Add(wheel);
+			wheel.BackColorFill = BackColorFillType.Transparent;
+			Assert.Equal(Color.Magenta.ToArgb(), Capture().GetPixel(2, 2).ToArgb());
+		}
+
+		[Fact]
 		public void DraggingACylinderScrollsItAndLandsCentredOnAnItem()
 		{
 			day.SelectedIndex = 10;
