@@ -222,9 +222,6 @@ namespace EvreRex.WaitingBar
         /// </summary>
         internal void SetAllColors(Color aColor1, Color aColor2, Color aColor3, Color aColor4)
         {
-            if (this.defaultColors == null)
-                this.defaultColors = new InkColor();
-
             this.defaultColors.Color1 = aColor1;
             this.Color1 = aColor1;
 

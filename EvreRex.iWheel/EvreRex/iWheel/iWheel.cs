@@ -910,7 +910,7 @@ namespace EvreRex.iWheel
 						{
 							aParentType = typeof(System.Windows.Forms.Panel);
 						}
-						if (aParentType == null || !aParentType.IsInstanceOfType(this.Parent))
+						if (!aParentType.IsInstanceOfType(this.Parent))
 						{
 							gxOffLocalMask.Clear(this.Parent.BackColor);
 						}
