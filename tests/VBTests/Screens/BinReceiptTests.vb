@@ -26,6 +26,14 @@ Public Class BinReceiptTests
         Return szError
     End Function
 
+    ''' <summary>Minus, then plus, on an emptied expected quantity: it counts as 0, so plus gives 1.</summary>
+    Private Shared Sub EmptiedExpectedQuantityCountsAsZero(frm As Form)
+        ScreenDriver.Find(Of Control)(frm, "txtExpectedQuantity").Text = ""
+        ScreenDriver.Tap(frm, "btnExpectedQuantityMinus")
+        ScreenDriver.Tap(frm, "btnExpectedQuantityPlus")
+        Assert.Equal("1", ScreenDriver.Find(Of Control)(frm, "txtExpectedQuantity").Text)
+    End Sub
+
     <Fact>
     Public Sub ReceiptWithThreeBinsIsSavedListedAndSent()
         Using d As New ScreenDriver(mobjServer, "picker", "kiwi1")
@@ -117,11 +125,7 @@ Public Class BinReceiptTests
             d.Scan("1000000020")
             d.Scan("1000000020")
             Assert.Equal({"Bin Exists: Bin exists on Docket 12350"}, d.Messages)
-            ' an emptied expected quantity counts as 0 for minus and plus
-            ScreenDriver.Find(Of Control)(frm, "txtExpectedQuantity").Text = ""
-            ScreenDriver.Tap(frm, "btnExpectedQuantityMinus")
-            ScreenDriver.Tap(frm, "btnExpectedQuantityPlus")
-            Assert.Equal("1", ScreenDriver.Find(Of Control)(frm, "txtExpectedQuantity").Text)
+            EmptiedExpectedQuantityCountsAsZero(frm)
         End Using
     End Sub
 
@@ -258,11 +262,7 @@ Public Class BinReceiptTests
             ScreenDriver.Tap(frm, "btnNext1")
             d.Scan("1000000020")
             Assert.Equal(2, ScreenDriver.Count("Bin INNER JOIN Receipt ON Bin.ReceiptID = Receipt.ReceiptID WHERE DocketNumber = '22342'"))
-            ' an emptied expected quantity counts as 0 for minus and plus
-            ScreenDriver.Find(Of Control)(frm, "txtExpectedQuantity").Text = ""
-            ScreenDriver.Tap(frm, "btnExpectedQuantityMinus")
-            ScreenDriver.Tap(frm, "btnExpectedQuantityPlus")
-            Assert.Equal("1", ScreenDriver.Find(Of Control)(frm, "txtExpectedQuantity").Text)
+            EmptiedExpectedQuantityCountsAsZero(frm)
         End Using
     End Sub
 
